@@ -1,0 +1,68 @@
+''' <summary>
+''' Its handlers only create and show other forms.
+''' </summary>
+Public Class frmMaintenance
+
+    '============================================================================
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
+    '============================================================================
+    Private Sub btnPalletSetup_Click(sender As Object, e As EventArgs) Handles btnPalletSetup.Click
+        Dim frmPalletSetup = New frmPalletSetup
+        ' Pallet setup opens modally, so this menu waits for it to close; the other editors open
+        ' modeless.
+        frmPalletSetup.ShowDialog()
+    End Sub
+
+    '============================================================================
+    Private Sub btnEmployee_Click(sender As Object, e As EventArgs) Handles btnEmployee.Click
+        Dim frmEmployees = New frmEmployees
+        ' Modeless, so each click opens one more employee editor.
+        frmEmployees.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnProducts_Click(sender As Object, e As EventArgs) Handles btnProducts.Click
+        Dim frmProducts = New frmProducts
+        frmProducts.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnDestination_Click(sender As Object, e As EventArgs) Handles btnDestination.Click
+        Dim frmDestination = New frmDestination
+        frmDestination.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnSpecies_Click(sender As Object, e As EventArgs) Handles btnSpecies.Click
+        Dim frmFishSpecies = New frmFishSpecie
+        frmFishSpecies.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnBoats_Click(sender As Object, e As EventArgs) Handles btnBoats.Click
+        Dim frmBoats = New frmBoat
+        frmBoats.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnViewPalletStockValue_Click(sender As Object, e As EventArgs) Handles btnViewPalletStockValue.Click
+        ' The Using block disposes the password form on every path, even if the report dialog
+        ' throws.
+        Using frmPassword = New frmPassword
+            ' Only DialogResult.Yes opens the report; OK, No, Cancel or closing the box from its
+            ' title bar all take the Else branch.
+            If frmPassword.ShowDialog = System.Windows.Forms.DialogResult.Yes Then
+                frmPassword.Close()
+                Dim frmStockValueReport = New frmStockValueReport()
+                frmStockValueReport.ShowDialog()
+            Else
+                frmPassword.Close()
+            End If
+        End Using
+
+    End Sub
+
+End Class
