@@ -1,0 +1,24 @@
+' Stand-in for Infragistics.Win.Misc.UltraPanel (Infragistics WinForms): a Panel whose child controls go
+' into ClientArea, an inner panel filling it.
+Namespace Infragistics.Win.Misc
+
+    Public Class UltraPanel
+        Inherits Panel
+
+        Private ReadOnly m_ClientArea As New Panel()
+
+        Public Sub New()
+            m_ClientArea.Dock = DockStyle.Fill
+            m_ClientArea.Name = "ClientArea"
+            Me.Controls.Add(m_ClientArea)
+        End Sub
+
+        Public ReadOnly Property ClientArea As Panel
+            Get
+                Return m_ClientArea
+            End Get
+        End Property
+
+    End Class
+
+End Namespace
