@@ -1,0 +1,74 @@
+Imports System.Data.SqlClient
+
+''' <summary>
+''' Program-wide declarations that the forms, modules and data classes share.
+''' </summary>
+Module mdlDeclaration
+    ''' <summary>
+    ''' The settings of this machine. frmLogon loads them from the settings file; until then, and
+    ''' on a first run, they hold their defaults.
+    ''' </summary>
+    Public Settings As New SettingsStore
+
+    ''' <summary>
+    ''' The SQL Server connection string of every data access, taken from the settings.
+    ''' </summary>
+    Public ReadOnly Property g_strConnectionString As String
+        Get
+            Return Settings.ConnectionString
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The label printer of this machine, loaded by frmMainMenu from Config("PrinterName").
+    ''' Nothing prints to the default printer.
+    ''' </summary>
+    Public PrinterName As String
+
+    ''' <summary>
+    ''' The value of a key in tblLocalConfig for this machine, or Nothing when it is not set.
+    ''' </summary>
+    Public Function Config(ByVal strKey As String) As String
+        Using scConnection As New SqlConnection(g_strConnectionString)
+            scConnection.Open()
+            Dim dt As clsDttblLocalConfig = clsDbtblLocalConfig.GetDataTable(scConnection, Nothing, clsDbtblLocalConfig.ParamLocalConfigMachine(Environment.MachineName), clsDbtblLocalConfig.ParamLocalConfigKey(strKey))
+            If dt.Rows.Count = 0 Then Return Nothing
+            Return dt(0).LocalConfigValue
+        End Using
+    End Function
+End Module
+
+''' <summary>
+''' Settings of the application itself, the same on every machine.
+''' </summary>
+Module AppSettings
+    Public ReadOnly Property Version As String
+        Get
+            Return strVersion
+        End Get
+    End Property
+
+    Public ReadOnly Property FullVersion As System.Version
+        Get
+            Return New System.Version(strVersion)
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The key handed to the Syncfusion licence registration. No key is held here.
+    ''' </summary>
+    Public ReadOnly Property SyncfusionKey As String
+        Get
+            Return String.Empty
+        End Get
+    End Property
+
+    ''' <summary>
+    ''' The background colour of the forms (the designers' Teal).
+    ''' </summary>
+    Public ReadOnly Property BackgroundColour As Color
+        Get
+            Return Color.Teal
+        End Get
+    End Property
+End Module
