@@ -61,7 +61,7 @@ Namespace Existco.ExLabel.SDK
             Directory.CreateDirectory(OutputFolder)
             Dim intJob As Integer = Threading.Interlocked.Increment(s_intJobNumber)
             Dim strFile As String = Path.Combine(OutputFolder, String.Format("label-{0:yyyyMMdd-HHmmss-fff}-{1}-{2}.txt", Date.Now, Diagnostics.Process.GetCurrentProcess().Id, intJob))
-            File.WriteAllText(strFile, sbJob.ToString(), Encoding.UTF8)
+            File.WriteAllText(strFile, sbJob.ToString())
         End Sub
 
         Private Shared Function FieldText(ByVal objValue As Object) As String
