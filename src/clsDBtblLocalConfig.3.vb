@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table and returns the first row. Returning a
     ''' clsDrtblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow _
+    Friend Shared Function GetDataRow _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection _
             ) As clsDrtblLocalConfig
         ' Stays Nothing unless a row is found, and Nothing is what callers get when the query
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' applying the WHERE clause arguments. Returning a 
     ''' clsDrtblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRow _
+    Friend Shared Function GetDataRow _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As _
             System.Data.SqlClient.SqlParameter) As clsDrtblLocalConfig
@@ -388,7 +388,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' clsDrtblLocalConfig object. Like comparison is used for string values
     ''' in the WHERE clause.
     ''' </summary>
-    Friend Overloads Shared Function GetDataRowLike _
+    Friend Shared Function GetDataRowLike _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As _
             System.Data.SqlClient.SqlParameter) As clsDrtblLocalConfig
@@ -474,7 +474,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table and returns all rows. Returning a 
     ''' clsDttblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable _
+    Friend Shared Function GetDataTable _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection _
             ) As clsDttblLocalConfig
         ' Every row of the table is returned, in whatever order the server produces.
@@ -513,7 +513,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table and returns all rows sorted by the 
     ''' strOrderBy argument. Returning a clsDttblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort _
+    Friend Shared Function GetDataTableSort _
             (ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection _
             ) As clsDttblLocalConfig
 
@@ -555,7 +555,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table applying the arguments to the WHERE clause.
     ''' Returning a clsDttblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable _
+    Friend Shared Function GetDataTable _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDttblLocalConfig
@@ -625,7 +625,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Returning a clsDttblLocalConfig object. The returned data is ordered by the 
     ''' strOrderBy argument.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort _
+    Friend Shared Function GetDataTableSort _
             (ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDttblLocalConfig
@@ -698,7 +698,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Like comparison is used for string values in the WHERE clause. Returning a 
     ''' clsDttblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike _
+    Friend Shared Function GetDataTableLike _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDttblLocalConfig
@@ -776,7 +776,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' clsDttblLocalConfig object. The returned data is ordered by the strOrderBy 
     ''' argument.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLikeSort _
+    Friend Shared Function GetDataTableLikeSort _
             (ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDttblLocalConfig
@@ -852,7 +852,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table and returns all rows. Returning a 
     ''' clsDstblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet _
+    Friend Shared Function GetDataSet _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection _
             ) As clsDstblLocalConfig
         ' Returns all rows in a typed data set, using the caller's connection.
@@ -889,7 +889,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table and returns all rows sorted by the 
     ''' strOrderBy argument. Returning a clsDstblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
             (ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection _
             ) As clsDstblLocalConfig
 
@@ -930,7 +930,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Queries the tblLocalConfig table applying the arguments to the WHERE clause.
     ''' Returning a clsDstblLocalConfig object.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSet _
+    Friend Shared Function GetDataSet _
             (ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDstblLocalConfig
@@ -1000,7 +1000,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' Returning a clsDstblLocalConfig object. The returned data is ordered by the 
     ''' strOrderBy argument.
     ''' </summary>
-    Friend Overloads Shared Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
             (ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter _
             ) As clsDstblLocalConfig

@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''</summary>
     '''<param name="scConnection">Active SQL Connection</param>
     '''<param name="drRow">tblBin DataRow</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal drRow As clsDrtblBin)
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal drRow As clsDrtblBin)
 
         'Variables
         Dim strSql As String    'SQL Statement
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''<param name="scConnection">Active SQL Connection</param>
     '''<param name="intBinID">Lookup field</param>
     '''<param name="aspParams">Array of Fieldname and ValueType Pairs</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal intBinID As Integer, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal intBinID As Integer, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
 
         'Variables
         Dim strSql As String    'SQL Statement
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''<param name="scConnection">Active SQL Connection</param>
     '''<param name="stTransaction">Active SQL Transaction</param>
     '''<param name="intBinID">Primary Key</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intBinID As Integer, ByVal intBinSheetID As Integer?, ByVal dtBinDate As Date?, ByVal dtBinTime As Date?, ByVal intBinDestinationID As Integer?, ByVal intBinBoatID As Integer?, ByVal intBinFishSpeciesID As Integer?, ByVal intBinProductID As Integer?, ByVal sngBinTotalWeight As Single?, ByVal intBinTotalCount As Integer?, ByVal sngBinTemperature As Single?, ByVal sngBinAccurateWeight As Single?, ByVal blnBinMix As Boolean?, ByVal blnBinSplit As Boolean?, ByVal strBoxSerialNo As String, ByVal blnBinMark As Boolean?, ByVal sngBinGradeMaxWeight As Single?, ByVal sngBinGradeMinWeight As Single?, ByVal intBinGraderBay As Integer?, ByVal intBinPalletID As Integer?, ByVal strBinPalletIDPart As String, ByVal strBinNote As String, ByVal strBinNewWeight As String)
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intBinID As Integer, ByVal intBinSheetID As Integer?, ByVal dtBinDate As Date?, ByVal dtBinTime As Date?, ByVal intBinDestinationID As Integer?, ByVal intBinBoatID As Integer?, ByVal intBinFishSpeciesID As Integer?, ByVal intBinProductID As Integer?, ByVal sngBinTotalWeight As Single?, ByVal intBinTotalCount As Integer?, ByVal sngBinTemperature As Single?, ByVal sngBinAccurateWeight As Single?, ByVal blnBinMix As Boolean?, ByVal blnBinSplit As Boolean?, ByVal strBoxSerialNo As String, ByVal blnBinMark As Boolean?, ByVal sngBinGradeMaxWeight As Single?, ByVal sngBinGradeMinWeight As Single?, ByVal intBinGraderBay As Integer?, ByVal intBinPalletID As Integer?, ByVal strBinPalletIDPart As String, ByVal strBinNote As String, ByVal strBinNewWeight As String)
 
         ' This is the same statement as the row overloads, but each value comes from its own
         ' argument. The command is enlisted in stTransaction, which must belong to scConnection;
@@ -302,7 +302,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''<param name="scConnection">Active SQL Connection</param>
     '''<param name="stTransaction">Active SQL Transaction</param>
     '''<param name="drRow">tblBin DataRow</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal drRow As clsDrtblBin)
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal drRow As clsDrtblBin)
 
         'Variables
         Dim strSql As String    'SQL Statement
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''<param name="stTransaction">Active SQL Transaction</param>
     '''<param name="intBinID">Lookup field</param>
     '''<param name="aspParams">Array of Fieldname and ValueType Pairs</param>
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intBinID As Integer, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intBinID As Integer, ByVal ParamArray aspParams() As SqlClient.SqlParameter)
 
         'Variables
         Dim strSql As String    'SQL Statement
@@ -427,7 +427,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''Returns the first row of the tblBin table
     '''</summary>
     '''<remarks>SELECT  statement derived from all the columns in tblBin table</remarks>
-    Friend Overloads Shared Function GetDataRow() As clsDrtblBin
+    Friend Shared Function GetDataRow() As clsDrtblBin
 
         'Variables
         Dim dtReturnValue As clsDrtblBin = Nothing    'DataRow returned by this function
@@ -484,7 +484,7 @@ Partial Friend NotInheritable Class clsDbtblBin
     '''Returns the first row of the tblBin table matching the given fields
     '''</summary>
     '''<remarks>SELECT  statement derived from all the columns in tblBin table</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBin
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBin
 
         'Variables
         Dim dtReturnValue As clsDrtblBin = Nothing    'DataRow returned by this function

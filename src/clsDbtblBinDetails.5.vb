@@ -34,7 +34,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSetSort(
+    Friend Shared Function GetDataSetSort(
                                     ByVal strOrderBy As String,
                                     ByVal scConnection As SqlConnection,
                                     ByVal ParamArray aspParams() As SqlParameter
@@ -130,7 +130,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSetLike(
+    Friend Shared Function GetDataSetLike(
                                     ByVal scConnection As SqlConnection,
                                     ByVal ParamArray aspParams() As SqlParameter
                                     ) As _
@@ -205,7 +205,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSetLikeSort(
+    Friend Shared Function GetDataSetLikeSort(
                                     ByVal strOrderBy As String,
                                     ByVal scConnection As SqlConnection,
                                     ByVal ParamArray aspParams() As SqlParameter
@@ -278,7 +278,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSet(
+    Friend Shared Function GetDataSet(
                                     ByVal scConnection As SqlConnection,
                                     ByVal intBinDetailsID As Integer,
                                     ByVal intBinDetailsBoatID As Integer,
@@ -347,7 +347,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataSetSort(
+    Friend Shared Function GetDataSetSort(
                                     ByVal strOrderBy As String,
                                     ByVal scConnection As SqlConnection,
                                     ByVal intBinDetailsID As Integer,
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetRecord(
+    Friend Shared Function GetRecord(
                                     ByVal scConnection As SqlConnection,
                                     ByVal intBinDetailsID As Integer,
                                     ByVal intBinDetailsBoatID As Integer,
@@ -475,7 +475,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetRecord(
+    Friend Shared Function GetRecord(
                                     ByVal scConnection As SqlConnection,
                                     ByVal ParamArray aspParams() As SqlParameter
                                     ) As _
@@ -540,7 +540,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetRecordLike(
+    Friend Shared Function GetRecordLike(
                                     ByVal scConnection As SqlConnection,
                                     ByVal ParamArray aspParams() As SqlParameter
                                     ) As _
@@ -611,7 +611,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction
                                     ) As _
@@ -672,7 +672,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction,
                                     ByVal ParamArray aspParams() As SqlParameter
@@ -745,7 +745,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRowLike(
+    Friend Shared Function GetDataRowLike(
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction,
                                     ByVal ParamArray aspParams() As SqlParameter
@@ -821,7 +821,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(
+    Friend Shared Function GetDataRow(
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction,
                                     ByVal intBinDetailsID As Integer,
@@ -894,7 +894,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTable(
+    Friend Shared Function GetDataTable(
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction
                                     ) As _
@@ -949,7 +949,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
     ' Revisions:
     ' 2021.0.109    Initial Release
     '------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableSort(
+    Friend Shared Function GetDataTableSort(
                                     ByVal strOrderBy As String,
                                     ByVal scConnection As SqlConnection,
                                     ByVal stTransaction As SqlTransaction

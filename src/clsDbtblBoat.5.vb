@@ -1047,25 +1047,6 @@ Partial Friend NotInheritable Class clsDbtblBoat
 	End Sub
 
 #End Region
-
-	''' <summary>
-	''' Allows only column names, brackets, dots, commas and spaces in an order expression.
-	''' </summary>
-	Private Shared Function CheckOrderBy(strOrderBy As String) As String
-
-		' The pattern allows only letters, digits, underscores, square brackets, dots, commas and
-		' whitespace. "[BoatName] DESC, BoatID" passes, because ASC and DESC are plain words.
-		' "BoatName; BoatID" fails on the semicolon, and "LEN(BoatName)" fails on the parentheses.
-		' The empty string also matches, and Nothing skips the test entirely.
-		If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
-			Throw New ApplicationException("Invalid order expression: " & strOrderBy)
-		End If
-
-		' The expression is returned unchanged and placed directly after "ORDER BY ". Callers must
-		' therefore name at least one column. With Nothing or an empty string nothing follows the
-		' keyword and the server rejects the statement.
-		Return strOrderBy
-
-	End Function
+	' CheckOrderBy is declared once, in clsDbtblBoat.4.vb.
 
 End Class

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDrtblBoatSplits = >clsDrtblBoatSplits object.</returns>
     ''' <remarks>Will return Nothing if no record is found.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDrtblBoatSplits
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDrtblBoatSplits
         ' Returns the first row of the whole table, with no filter. There is no ORDER BY, so the
         ' server may return rows in any order, and which row comes back is not fixed when the
         ' table holds more than one.
@@ -74,7 +74,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDrtblBoatSplits = >clsDrtblBoatSplits object.</returns>
     ''' <remarks>Will return Nothing if no record is found.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatSplits
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatSplits
         ' Each parameter becomes an equality filter on the column named by the parameter, and the
         ' filters are joined with AND. For example, @fldBoatID and @fldGraderBin give "WHERE
         ' [fldBoatID] = @fldBoatID AND [fldGraderBin] = @fldGraderBin". With no parameters, no
@@ -167,7 +167,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDrtblBoatSplits = >clsDrtblBoatSplits object.</returns>
     ''' <remarks>Will return Nothing if no record is found.</remarks>
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatSplits
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatSplits
         ' Works like GetDataRow with parameters, except that a parameter whose Value is a String
         ' is compared with LIKE, so the caller's value can carry wildcards. For example,
         ' @fldGraderBin set to "A%" gives "[fldGraderBin] LIKE @fldGraderBin" and matches every
@@ -255,7 +255,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDrtblBoatSplits = >clsDrtblBoatSplits object.</returns>
     ''' <remarks>Will return Nothing if no record is found.</remarks>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDrtblBoatSplits
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDrtblBoatSplits
         ' Looks the row up by fldBoatSplitID alone. Guid is a value type, so a key is always sent.
         Dim drDataRow As clsDrtblBoatSplits = Nothing
 
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblBoatSplits
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblBoatSplits
         ' The table is created inside the adapter's Using block but is not disposed, because it is
         ' returned and the caller owns it. If Fill fails, the table is dropped and the wrapped
         ' exception is thrown instead. Rows come back in no fixed order.
@@ -361,7 +361,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblBoatSplits
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblBoatSplits
         ' The order clause goes into the SQL text because ORDER BY columns cannot be passed as SQL
         ' parameters. CheckOrderByClause runs first so that only column names and directions reach
         ' the text.
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
         ' Uses the same equality filter as GetDataRow with parameters, but keeps every matching
         ' row. With no parameters, the whole table is returned, and with no match the table is
         ' empty.
@@ -487,7 +487,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
         ' Combines the equality filters with a checked ORDER BY.
         Dim dtDataTable As clsDttblBoatSplits
 
@@ -562,7 +562,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
         ' Returns every row that matches. String values are compared with LIKE and all other
         ' values with equality, so wildcards in a string value widen the match.
         Dim dtDataTable As clsDttblBoatSplits
@@ -638,7 +638,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatSplits
         ' Applies the LIKE and equality filters first, then the checked ORDER BY, in that order so
         ' the SQL stays valid.
         Dim dtDataTable As clsDttblBoatSplits
@@ -716,7 +716,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no rows are found.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDttblBoatSplits
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDttblBoatSplits
         ' Returns a table rather than one row, so every row with this ID is kept. No match gives
         ' an empty table.
         Dim dtDataTable As clsDttblBoatSplits
@@ -764,7 +764,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDttblBoatSplits = >clsDttblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no rows are found.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDttblBoatSplits
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal guidfldBoatSplitID As Guid) As clsDttblBoatSplits
         ' The sort only changes the result when more than one row shares the ID.
         Dim dtDataTable As clsDttblBoatSplits
 
@@ -818,7 +818,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDstblBoatSplits = >clsDstblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblBoatSplits
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblBoatSplits
         ' Fill writes into the data set table named "tblBoatSplits". If the typed data set has no
         ' table by that name, Fill adds a new one, and the typed table stays empty.
         Dim dsDataSet As clsDstblBoatSplits
@@ -863,7 +863,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="stTransaction">SqlClient.SqlTransaction object.</param>
     ''' <returns clsDstblBoatSplits = >clsDstblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblBoatSplits
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblBoatSplits
         ' The order clause is checked before any SQL runs, and the results go into the same named
         ' table as GetDataSet.
         Dim dsDataSet As clsDstblBoatSplits
@@ -910,7 +910,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDstblBoatSplits = >clsDstblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblBoatSplits
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblBoatSplits
         ' Uses the same equality filter as the table methods, with the results loaded into the
         ' data set table named "tblBoatSplits".
         Dim dsDataSet As clsDstblBoatSplits
@@ -984,7 +984,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' <param name="aspParams">Array of SqlClient.SqlParameter objects.</param>
     ''' <returns clsDstblBoatSplits = >clsDstblBoatSplits object.</returns>
     ''' <remarks>Will return an empty table if no records are found.</remarks>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblBoatSplits
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblBoatSplits
         ' Applies the equality filters, then the checked ORDER BY, and loads the results into the
         ' data set table named "tblBoatSplits".
         Dim dsDataSet As clsDstblBoatSplits

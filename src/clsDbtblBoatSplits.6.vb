@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' DstblBoatSplits - Contains the returned data based on the SQL parameters supplied
         ''' </returns>
-        Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
+        Friend Shared Function GetDataSetLike(ByVal scConnection As SqlConnection, _
                                                    ByVal stTransaction As SqlTransaction, _
                                                    ByVal ParamArray aspParams() As SqlParameter) As clsDstblBoatSplits
 
@@ -142,7 +142,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' DstblBoatSplits - Contains the returned data based on the SQL parameters supplied
         ''' </returns>
-        Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
+        Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, _
                                                        ByVal scConnection As SqlConnection, _
                                                        ByVal stTransaction As SqlTransaction, _
                                                        ByVal ParamArray aspParams() As SqlParameter) As clsDstblBoatSplits
@@ -220,7 +220,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' DstblBoatSplits - Contains the returned data
         ''' </returns>
-        Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
+        Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, _
                                                     ByVal stTransaction As SqlTransaction, _
                                                     ByVal guidfldBoatSplitID As System.Guid) _
                                                     As clsDstblBoatSplits
@@ -279,7 +279,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' clsDstblBoatSplits - Contains the returned data
         ''' </returns>
-        Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+        Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                             ByVal stTransaction As SqlTransaction, _
                                             ByVal guidfldBoatSplitID As System.Guid) _
                                             As clsDstblBoatSplits
@@ -330,7 +330,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' clsDstblBoatSplits - Contains the returned data
         ''' </returns>
-        Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlConnection, _
+        Friend Shared Function GetRecord(ByVal scConnection As SqlConnection, _
                                                     ByVal stTransaction As SqlTransaction, _
                                                     ByVal ParamArray aspParams() As SqlParameter) _
                                                     As clsDstblBoatSplits
@@ -401,7 +401,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <returns>
         ''' clsDstblBoatSplits - Contains the returned data
         ''' </returns>
-        Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
+        Friend Shared Function GetRecordLike(ByVal scConnection As SqlConnection, _
                                                     ByVal stTransaction As SqlTransaction, _
                                                     ByVal ParamArray aspParams() As SqlParameter) _
                                                     As clsDstblBoatSplits
@@ -471,7 +471,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">
         ''' Is the declared and instantiated clsDstblBoatSplits
         ''' </param>
-        Friend Overloads Shared Sub Fill(ByVal dsDataSet As DataSet)
+        Friend Shared Sub Fill(ByVal dsDataSet As DataSet)
 
             Try
                 Dim strSql As String
@@ -521,7 +521,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' </summary>
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="strOrderBy">Is the sort order to be used</param>
-        Friend Overloads Shared Sub FillSort(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, _
                                              ByVal strOrderBy As String)
 
             Try
@@ -567,7 +567,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' </summary>
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="aspParams">Contains the SQL parameters to be used</param>
-        Friend Overloads Shared Sub Fill(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub Fill(ByVal dsDataSet As DataSet, _
                                          ByVal ParamArray aspParams() As SqlParameter)
 
             Try
@@ -634,7 +634,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="strOrderBy">Is the sort order to be used</param>
         ''' <param name="aspParams">Contains the SQL parameters to be used</param>
-        Friend Overloads Shared Sub FillSort(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, _
                                              ByVal strOrderBy As String, _
                                              ByVal ParamArray aspParams() As SqlParameter)
 
@@ -699,7 +699,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' </summary>
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="aspParams">Contains the SQL parameters to be used</param>
-        Friend Overloads Shared Sub FillLike(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillLike(ByVal dsDataSet As DataSet, _
                                              ByVal ParamArray aspParams() As SqlParameter)
 
             Try
@@ -767,7 +767,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="strOrderBy">Is the sort order to be used</param>
         ''' <param name="aspParams">Contains the SQL parameters to be used</param>
-        Friend Overloads Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, _
                                                  ByVal strOrderBy As String, _
                                                  ByVal ParamArray aspParams() As SqlParameter)
 
@@ -843,7 +843,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="guidfldBoatSplitID">
         ''' Is the primary key of the record
         ''' </param>
-        Friend Overloads Shared Sub Fill(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub Fill(ByVal dsDataSet As DataSet, _
                                          ByVal guidfldBoatSplitID As System.Guid)
 
             Try
@@ -891,7 +891,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">Is a declared and instantiate clsDstblBoatSplits that the data is retrieved into</param>
         ''' <param name="strOrderBy">Is the sort order to be used</param>
         ''' <param name="guidfldBoatSplitID">Is the primary key of the record</param>
-        Friend Overloads Shared Sub FillSort(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, _
                                              ByVal strOrderBy As String, _
                                              ByVal guidfldBoatSplitID As System.Guid)
 
@@ -940,7 +940,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' </summary>
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="scConnection">Is the declared and instantiated SqlConnection to be used</param>
-        Friend Overloads Shared Sub Fill(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub Fill(ByVal dsDataSet As DataSet, _
                                          ByVal scConnection As SqlConnection)
 
             Try
@@ -983,7 +983,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="strOrderBy">Is the sort order to be used</param>
         ''' <param name="scConnection">Is the declared and instantiated SqlConnection to be used</param>
-        Friend Overloads Shared Sub FillSort(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, _
                                              ByVal strOrderBy As String, _
                                              ByVal scConnection As SqlConnection)
 
@@ -1026,7 +1026,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ''' <param name="dsDataSet">Is the declared and instantiated clsDstblBoatSplits</param>
         ''' <param name="scConnection">Is the declared and instantiated SqlConnection to be used</param>
         ''' <param name="aspParams">Contains the SQL parameters to be used</param>
-        Friend Overloads Shared Sub Fill(ByVal dsDataSet As DataSet, _
+        Friend Shared Sub Fill(ByVal dsDataSet As DataSet, _
                                          ByVal scConnection As SqlConnection, _
                                          ByVal ParamArray aspParams() As SqlParameter)
 

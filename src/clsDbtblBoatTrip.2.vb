@@ -3,7 +3,7 @@ Partial Friend Class clsDbtblBoatTrip
 #Region "Data Access Methods"
     ' Table "tblBoatTrip": Update
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal intfldBoatTripSheetID As Integer, _
         ByVal intfldBoatTripBoatID As Integer, _
@@ -76,7 +76,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Update with DataRow
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal drRow As clsDrtblBoatTrip)
 
@@ -122,7 +122,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Update with SqlParameters
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal stTransaction As SqlClient.SqlTransaction, _
         ByVal intfldBoatTripSheetID As Integer, _
         ByVal intfldBoatTripBoatID As Integer, _
@@ -186,7 +186,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select Single
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow() As clsDrtblBoatTrip
+    Friend Shared Function GetDataRow() As clsDrtblBoatTrip
 
         ' Purpose: Select a single record from table "tblBoatTrip"
         ' ----------------------------------------------------------------
@@ -241,7 +241,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select Single with SqlParameters
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatTrip
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatTrip
 
         ' Purpose: Select a single record from table "tblBoatTrip"
         '          using optional SqlParameters to filter data
@@ -320,7 +320,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select Single with filtering on a LIKE statement, typically on a character or string-type field
     ' ---------------------------------------------------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatTrip
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDrtblBoatTrip
 
         ' Purpose: Select a single record from table "tblBoatTrip"
         '          using optional SqlParameters to filter data
@@ -399,7 +399,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Select Single
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataRow(ByVal intfldBoatTripSheetID As Integer, _
+    Friend Shared Function GetDataRow(ByVal intfldBoatTripSheetID As Integer, _
         ByVal intfldBoatTripBoatID As Integer) As clsDrtblBoatTrip
 
         ' Purpose: Select a single record from table "tblBoatTrip"
@@ -461,7 +461,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Complete Select
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTable() As clsDttblBoatTrip
+    Friend Shared Function GetDataTable() As clsDttblBoatTrip
 
         ' Purpose: Select all records from table "tblBoatTrip"
         ' ----------------------------------------------------------------
@@ -509,7 +509,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Complete Select with Sort Order
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDttblBoatTrip
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDttblBoatTrip
 
         ' Purpose: Select all records from table "tblBoatTrip"
         '          using a user-defined sort order
@@ -560,7 +560,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select using SqlParameter
     ' ----------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
 
         ' Purpose: Select certain records from table "tblBoatTrip"
         '          using SqlParameters to filter data
@@ -630,7 +630,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select using SqlParameter with Sort Order
     ' ---------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
 
         ' Purpose: Select certain records from table "tblBoatTrip"
@@ -701,7 +701,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select using SqlParameter and using a LIKE statement, typically on a character or string-type field
     ' -------------------------------------------------------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
 
         ' Purpose: Select certain records from table "tblBoatTrip"
         '          using SqlParameters to filter data
@@ -773,7 +773,7 @@ Partial Friend Class clsDbtblBoatTrip
 
     ' Table "tblBoatTrip": Typed Select with LIKE, using SqlParameter with Sort Order
     ' --------------------------------------------------------------------------------
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBoatTrip
 
         ' Purpose: Select certain records from table "tblBoatTrip"

@@ -5,7 +5,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 
 #Region " FillSort Methods "
 
-	Friend Overloads Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
 		Try
 			
 			Dim asCriteria As New List(Of String)
@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 #End Region
 #Region " FillLike Methods "
 
-	Friend Overloads Shared Sub FillLike( _
+	Friend Shared Sub FillLike( _
 		ByVal dsDataSet As DataSet, _
 			ByVal scConnection As SqlConnection, _
 			ByVal stTransaction As SqlTransaction, _
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 #End Region
 #Region "FillLikeSort Methods "
 
-	Friend Overloads Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
+	Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
 		Try
 			
 			Dim asCriteria As New List(Of String)
@@ -127,7 +127,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 #End Region
 #Region " Fill Methods "
 
-	Friend Overloads Shared Sub Fill( _
+	Friend Shared Sub Fill( _
 		ByVal dsDataSet As DataSet, _
 		ByVal scConnection As SqlConnection, _
 		ByVal stTransaction As SqlTransaction, _

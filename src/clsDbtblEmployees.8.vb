@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="intEmployeeID">Integer, Parameter</param>
 	''' <returns>A clsDrtblEmployees object or Nothing</returns>
-	Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDrtblEmployees
+	Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDrtblEmployees
 	
 		' Stays Nothing unless a row is found. Nothing is the "not found" result, and callers must
 		' test for it.
@@ -75,7 +75,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="scConnection">An open and valid SqlConnection object</param>
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblEmployees
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblEmployees
 	
 		' Assigned only inside the Try. Every failure path throws, so the Return below never sees
 		' an unset value.
@@ -132,7 +132,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="scConnection">An open and valid SqlConnection object</param>
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblEmployees
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDttblEmployees
 	
 		Dim dtReturn As clsDttblEmployees
 	
@@ -189,7 +189,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
 	
 		' Follows the same rules as GetDataRow for failures: the result is assigned only in the
 		' Try, and every error path throws.
@@ -270,7 +270,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
 	
 		Dim dtReturn As clsDttblEmployees
 	
@@ -346,7 +346,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
+	Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
 	
 		' Identical to the GetDataTable overload with parameters, except that String values are
 		' compared with LIKE.
@@ -426,7 +426,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
+	Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDttblEmployees
 	
 		Dim dtReturn As clsDttblEmployees
 	
@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="intEmployeeID">Integer, Parameter</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDttblEmployees
+	Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDttblEmployees
 	
 		' Unlike GetDataRow, no match gives an empty table, not Nothing.
 		Dim dtReturn As clsDttblEmployees
@@ -558,7 +558,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="intEmployeeID">Integer, Parameter</param>
 	''' <returns>A clsDttblEmployees datatable object</returns>
-	Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDttblEmployees
+	Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal intEmployeeID As Integer) As clsDttblEmployees
 	
 		Dim dtReturn As clsDttblEmployees
 	
@@ -610,7 +610,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="scConnection">An open and valid SqlConnection object</param>
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblEmployees
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblEmployees
 	
 		Dim dsReturn As clsDstblEmployees
 	
@@ -659,7 +659,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="scConnection">An open and valid SqlConnection object</param>
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblEmployees
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) As clsDstblEmployees
 	
 		Dim dsReturn As clsDstblEmployees
 	
@@ -711,7 +711,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
+	Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
 	
 		' Same filter rules as the GetDataTable overload with parameters. The result lands in the
 		' data set's tblEmployees table.
@@ -780,7 +780,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
+	Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
 	
 		Dim dsReturn As clsDstblEmployees
 	
@@ -855,7 +855,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
+	Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
 	
 		' Same as GetDataTableLike, but the rows are loaded into the typed data set.
 		Dim dsReturn As clsDstblEmployees
@@ -928,7 +928,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	''' <param name="stTransaction">A valid SqlTransaction object or nothing if not using transactions</param>
 	''' <param name="aspParams">A variable list of parameter pairs. Parameter in pairs should be named identically to their corresponding field name, including the @ prefix (e.g. @CustomerName, field name/type), or supplied to the paramname/paramvalue.</param>
 	''' <returns>A clsDstblEmployees dataset object</returns>
-	Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
+	Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal ParamArray aspParams As SqlClient.SqlParameter()) As clsDstblEmployees
 	
 		Dim dsReturn As clsDstblEmployees
 	

@@ -1,4 +1,4 @@
-Partial Friend Module clsDbtblFishSpecies
+Partial Friend NotInheritable Class clsDbtblFishSpecies
     '''------------------------------------------------------------------------------------------
     ''' <summary>
     ''' Retrieve a <see cref="clsDttblFishSpecies">clsDttblFishSpecies</see> data table from
@@ -36,7 +36,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataTableSort(ByVal strOrderBy As String, _
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
             As clsDttblFishSpecies
@@ -144,7 +144,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
               ByVal scConnection As System.Data.SqlClient.SqlConnection, _
               ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
               As clsDttblFishSpecies
@@ -261,7 +261,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataTableLikeSort _
+    Friend Shared Function GetDataTableLikeSort _
     (ByVal strOrderBy As String, _
             ByVal scConnection As System.Data.SqlClient.SqlConnection, _
             ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -353,7 +353,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
           ByVal scConnection As System.Data.SqlClient.SqlConnection, _
           ByVal intFishSpeciesID As Integer) As clsDttblFishSpecies
 
@@ -431,7 +431,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
           ByVal strOrderBy As String, _
           ByVal scConnection As System.Data.SqlClient.SqlConnection, _
           ByVal intFishSpeciesID As Integer) As clsDttblFishSpecies
@@ -497,7 +497,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     ''' ----------------------------------------------------------------------------------------
-    Friend Function GetDataSet _
+    Friend Shared Function GetDataSet _
         (ByVal scConnection As System.Data.SqlClient.SqlConnection) _
         As clsDstblFishSpecies
 
@@ -570,7 +570,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     ''' ----------------------------------------------------------------------------------------
-    Friend Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
         (ByVal strOrderBy As String, _
          ByVal scConnection As System.Data.SqlClient.SqlConnection) _
         As clsDstblFishSpecies
@@ -640,7 +640,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
               ByVal scConnection As System.Data.SqlClient.SqlConnection, _
               ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
               As clsDstblFishSpecies
@@ -746,7 +746,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
             (ByVal strOrderBy As String, _
              ByVal scConnection As System.Data.SqlClient.SqlConnection, _
              ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -838,7 +838,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSetLike( _
+    Friend Shared Function GetDataSetLike( _
               ByVal scConnection As System.Data.SqlClient.SqlConnection, _
               ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
               As clsDstblFishSpecies
@@ -944,7 +944,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSetLikeSort _
+    Friend Shared Function GetDataSetLikeSort _
     (ByVal strOrderBy As String, _
              ByVal scConnection As System.Data.SqlClient.SqlConnection, _
              ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
@@ -1035,7 +1035,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
           ByVal scConnection As System.Data.SqlClient.SqlConnection, _
           ByVal intFishSpeciesID As Integer) As clsDstblFishSpecies
 
@@ -1114,7 +1114,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     '''------------------------------------------------------------------------------------------
-    Friend Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
           ByVal strOrderBy As String, _
           ByVal scConnection As System.Data.SqlClient.SqlConnection, _
           ByVal intFishSpeciesID As Integer) As clsDstblFishSpecies
@@ -1179,7 +1179,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     ''' ----------------------------------------------------------------------------------------
-    Friend Function GetRecord( _
+    Friend Shared Function GetRecord( _
               ByVal scConnection As System.Data.SqlClient.SqlConnection, _
               ByVal intFishSpeciesID As Integer) As clsDstblFishSpecies
 
@@ -1246,7 +1246,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <exception cref="ApplicationException">When the database query fails.</exception>
     ''' <exception cref="System.Threading.ThreadAbortException">When multi-threading is aborted, e.g. application shutdown.</exception>
     ''' ----------------------------------------------------------------------------------------
-    Friend Function GetRecord( _
+    Friend Shared Function GetRecord( _
               ByVal scConnection As System.Data.SqlClient.SqlConnection, _
               ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) _
               As clsDstblFishSpecies
@@ -1320,7 +1320,7 @@ Partial Friend Module clsDbtblFishSpecies
     ''' <returns>The unchanged ORDER BY list.</returns>
     ''' <exception cref="ApplicationException">When the list contains anything else.</exception>
     '''------------------------------------------------------------------------------------------
-    Private Function CheckedOrderBy(ByVal strOrderBy As String) As String
+    Private Shared Function CheckedOrderBy(ByVal strOrderBy As String) As String
         ' Each item is a name, either plain or in square brackets, made of letters, digits and
         ' underscores. It may be qualified once with a dot and may be followed by ASC or DESC. For
         ' example "[FishSpeciesName] DESC, tblFishSpecies.FishSpeciesKg" passes. "FishSpeciesKg;
@@ -1346,4 +1346,4 @@ Partial Friend Module clsDbtblFishSpecies
         Return strOrderBy
     End Function ' CheckedOrderBy(strOrderBy) As String
 
-End Module
+End Class

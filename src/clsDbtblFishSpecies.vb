@@ -223,7 +223,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     ' Insert Row
     '
     ' ***********************************************************************************************
-    Friend Overloads Shared Sub InsertAutoKeys(drRow As clsDrtblFishSpecies)
+    Friend Shared Sub InsertAutoKeys(drRow As clsDrtblFishSpecies)
 
         ' Inserts the values held in drRow on a connection opened and disposed within this call.
         ' The generated number is stored back into the row's FishSpeciesID column, and any
@@ -291,7 +291,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     ' Insert
     '
     ' ***********************************************************************************************
-    Friend Overloads Shared Sub InsertManualKeys(drRow As clsDrtblFishSpecies)
+    Friend Shared Sub InsertManualKeys(drRow As clsDrtblFishSpecies)
 
         ' Inserts drRow including its own FishSpeciesID, on a connection opened and disposed
         ' within this call. The row is not changed, and no identity is read back.
@@ -531,7 +531,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     ' Insert Row
     '
     ' ***********************************************************************************************
-    Friend Overloads Shared Sub InsertAutoKeys(scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub InsertAutoKeys(scConnection As SqlClient.SqlConnection, _
                                                drRow As clsDrtblFishSpecies)
 
         ' Inserts drRow on the caller's open connection and writes the generated number back into
@@ -590,7 +590,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     ' Insert
     '
     ' ***********************************************************************************************
-    Friend Overloads Shared Sub InsertManualKeys(scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub InsertManualKeys(scConnection As SqlClient.SqlConnection, _
                                                  drRow As clsDrtblFishSpecies)
 
         ' Inserts drRow including its own FishSpeciesID on the caller's open connection, without a

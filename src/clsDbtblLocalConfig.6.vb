@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters. 
     '''</summary>
-    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Each parameter name must be a column name prefixed with "@", because the WHERE clause is
         ' built from that name. An empty parameter list returns every row.
@@ -81,7 +81,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, sorted. 
     '''</summary>
-    Friend Shared Overloads Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Filters the same way as Fill. strOrderBy is inserted verbatim after ORDER BY, so it must
         ' be valid ORDER BY text such as "[LocalConfigKey] ASC". An empty value makes the
@@ -143,7 +143,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, using LIKE for strings. 
     '''</summary>
-    Friend Shared Overloads Sub FillLike(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillLike(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Works like Fill, but string-valued parameters are compared with LIKE. The caller
         ' supplies the wildcards, normally through the LikeParam functions.
@@ -212,7 +212,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, using LIKE for strings, sorted. 
     '''</summary>
-    Friend Shared Overloads Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Combines the FillLike filtering with the verbatim ORDER BY used by FillSort.
         Try
@@ -279,7 +279,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves all rows with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction)
+    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction)
 
         ' Returns every row. stTransaction must be the transaction pending on scConnection, or
         ' Nothing when there is none. SqlClient refuses to run a command without it while the
@@ -324,7 +324,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves all rows sorted, with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction)
+    Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction)
 
         ' With no filter, ORDER BY follows FROM directly. strOrderBy is inserted verbatim, and an
         ' empty value makes the statement fail.
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub Fill(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Same as the parameter Fill, with the command enlisted in stTransaction. An empty
         ' parameter list returns every row.
@@ -425,7 +425,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, sorted, with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Same as the parameter FillSort, run inside stTransaction.
         Try
@@ -485,7 +485,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, using LIKE for strings, with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub FillLike(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillLike(ByVal dsDataSet As DataSet, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Same as the parameter FillLike, run inside stTransaction. Only String values get LIKE.
         Try
@@ -550,7 +550,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     '''<summary>
     '''Retrieves rows matching the given parameters, using LIKE for strings, sorted, with Transaction options. 
     '''</summary>
-    Friend Shared Overloads Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
+    Friend Shared Sub FillLikeSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As System.Data.SqlClient.SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter)
 
         ' Same as the parameter FillLikeSort, run inside stTransaction.
         Try

@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, ByVal ParamArray aspParams() As SqlParameter)
 
         ' Builds an equality filter from the parameter names, runs it on a new connection and
         ' loads the rows into the dsDataSet table tblPalletAuto. With no parameters, no WHERE is
@@ -103,7 +103,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' <summary>
     ''' Same filter as Fill, with strOrderBy appended as an ORDER BY clause.
     ''' </summary>
-    Friend Overloads Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, _
+    Friend Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, _
              ByVal ParamArray aspParams() As SqlParameter)
 
         Try
@@ -255,7 +255,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub FillLikeSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, _
+    Friend Shared Sub FillLikeSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, _
              ByVal ParamArray aspParams() As SqlParameter)
 
         ' Combines the LIKE filter of FillLike with the ORDER BY of FillSort. The WHERE text must
@@ -335,7 +335,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, ByVal scConnection As SqlConnection)
+    Friend Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, ByVal scConnection As SqlConnection)
 
         ' Uses the caller's connection and never opens, closes or disposes it. If the connection
         ' is closed, Fill opens it for this query and closes it again, so its state is the same
@@ -376,7 +376,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' Unfiltered query with strOrderBy appended straight after FROM. The same ORDER BY text rules
     ''' apply as in the other sort overloads.
     ''' </summary>
-    Friend Overloads Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection)
+    Friend Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection)
 
         Try
             Dim strSQL As String
@@ -422,7 +422,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
              ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
 
         ' Caller's connection with the equality filter. A call with no parameters resolves to the
@@ -481,7 +481,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' Caller's connection, equality filter and ORDER BY. The parameters come after scConnection,
     ''' so strOrderBy must be passed before it.
     ''' </summary>
-    Friend Overloads Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
          ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
          ByVal ParamArray aspParams() As SqlParameter)
 
@@ -612,7 +612,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' <summary>
     ''' Caller's connection, LIKE filter and ORDER BY, in that order in the SQL text.
     ''' </summary>
-    Friend Overloads Shared Sub FillLikeSort(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub FillLikeSort(ByVal dsDataSet As System.Data.DataSet, _
          ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
          ByVal ParamArray aspParams() As SqlParameter)
 
@@ -687,7 +687,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
          ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction)
 
         ' For use while scConnection has a local transaction open. SqlClient requires every
@@ -727,7 +727,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' Unfiltered, sorted query run inside the caller's transaction. strOrderBy follows the same
     ''' rules as the other sort overloads.
     ''' </summary>
-    Friend Overloads Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
       ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
       ByVal stTransaction As SqlTransaction)
 
@@ -778,7 +778,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     '!
     '! Returns:         None
     '! -----------------------------------------------------------------------------
-    Friend Overloads Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub Fill(ByVal dsDataSet As System.Data.DataSet, _
         ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
         ByVal ParamArray aspParams() As SqlParameter)
 
@@ -837,7 +837,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
     ''' Equality filter and ORDER BY inside the caller's transaction. An empty parameter list gives
     ''' a sorted read of the whole table.
     ''' </summary>
-    Friend Overloads Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
+    Friend Shared Sub FillSort(ByVal dsDataSet As System.Data.DataSet, _
         ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
         ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
 

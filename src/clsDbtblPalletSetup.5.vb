@@ -20,7 +20,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              returned.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDrtblPalletSetup
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDrtblPalletSetup
 
         ' This stays Nothing when the table has no rows. Failures never return Nothing; they
         ' always leave as an exception, so Nothing means only "no row".
@@ -111,7 +111,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              returned.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtblPalletSetup
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtblPalletSetup
 
         ' This stays Nothing when no row matches, or when the table is empty and no parameters
         ' were given. Failures always throw instead.
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              returned.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtblPalletSetup
+    Friend Shared Function GetDataRowLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDrtblPalletSetup
 
         ' This stays Nothing when no row matches. Only string values are pattern-matched; all
         ' other values must be equal.
@@ -359,7 +359,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              returned.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDrtblPalletSetup
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDrtblPalletSetup
 
         ' Species and destination must both match. If several rows share the same pair, the server
         ' decides which one comes first, because the query has no ORDER BY. The result is Nothing
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              containing all data rows from tblPalletSetup.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDttblPalletSetup
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDttblPalletSetup
 
         ' Unlike GetDataRow, this method does not dispose the table; it hands the table to the
         ' caller, who owns it from then on. An empty result gives an empty table, never Nothing.
@@ -507,7 +507,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              containing all data rows from tblPalletSetup.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDttblPalletSetup
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDttblPalletSetup
 
         ' An invalid strOrderBy throws inside this Try before the command is created. It reaches
         ' the caller wrapped under the GetDataTable prefix.
@@ -584,7 +584,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              on the specified column values.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
 
         ' This returns an empty table, not Nothing, when no row matches. The caller owns the
         ' returned table.
@@ -690,7 +690,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              on the specified column values.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
 
         ' The sort is checked only after the WHERE conditions are built. A bad parameter name
         ' therefore throws before a bad sort expression is noticed.
@@ -792,7 +792,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              on the specified column values.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
 
         ' This returns an empty table, not Nothing, when no row matches. The caller owns the
         ' table, and errors carry the GetDataTable prefix.
@@ -902,7 +902,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              on the specified column values.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDttblPalletSetup
 
         ' This is the same filter as GetDataTableLike, with the sort added. An invalid strOrderBy
         ' throws even when every parameter is valid.
@@ -1007,7 +1007,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              the specified species and destination.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDttblPalletSetup
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDttblPalletSetup
 
         ' Both values must match. A pair with no matching rows gives an empty table, not Nothing.
         ' The caller owns the table.
@@ -1087,7 +1087,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              the specified species and destination.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDttblPalletSetup
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Int32, ByVal intPalletSetupDestination As Int32) As clsDttblPalletSetup
 
         ' The sort text follows the last WHERE condition directly, and OrderByClause supplies the
         ' separating space. An invalid sort throws before the command is created.
@@ -1160,7 +1160,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              containing all data rows from tblPalletSetup.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDstblPalletSetup
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDstblPalletSetup
 
         ' Fill puts the rows into the data set's table named "tblPalletSetup". If the data set has
         ' no table of that name, Fill adds one, so the name passed to Fill and the typed table's
@@ -1228,7 +1228,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              containing all data rows from tblPalletSetup.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDstblPalletSetup
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) As clsDstblPalletSetup
 
         ' An invalid strOrderBy throws inside this Try, and the caller receives it wrapped under
         ' the GetDataSet prefix.
@@ -1312,7 +1312,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     '*              on the specified column values.
     '*
     '*********************************************************************
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstblPalletSetup
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter) As clsDstblPalletSetup
 
         ' This is filled into the same data set table name as in GetDataSet, and an empty result
         ' leaves that table empty. Only equality is used here.

@@ -1,12 +1,12 @@
 Imports System.Data.SqlClient
 
-Partial Module clsDbtblPalletSetup
+Partial Friend NotInheritable Class clsDbtblPalletSetup
 
     ''' <summary>
     ''' With no parameters no WHERE clause is added, so every row in tblPalletSetup is deleted. Each
     ''' parameter adds one equality test and all tests are joined with AND.
     ''' </summary>
-    Friend Sub Delete(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Delete(ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQL As String
             Dim spParam As SqlParameter
@@ -41,7 +41,7 @@ Partial Module clsDbtblPalletSetup
     ''' <summary>
     ''' Deletes every row with this species and destination pair, inside the caller's transaction.
     ''' </summary>
-    Friend Sub Delete(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Integer, ByVal intPalletSetupDestination As Integer)
+    Friend Shared Sub Delete(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intPalletSetupSpecies As Integer, ByVal intPalletSetupDestination As Integer)
         Try
             Dim strSQL As String = "DELETE FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination"
             ' The transaction must be passed to the command. SqlClient refuses to run a command on
@@ -62,7 +62,7 @@ Partial Module clsDbtblPalletSetup
     ''' Same as the first Delete, but runs inside the caller's transaction. Passing no parameters
     ''' still deletes every row.
     ''' </summary>
-    Friend Sub Delete(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
+    Friend Shared Sub Delete(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal ParamArray aspParams() As SqlParameter)
         Try
             Dim strSQL As String
             Dim spParam As SqlParameter
@@ -88,15 +88,15 @@ Partial Module clsDbtblPalletSetup
         End Try
     End Sub
 
-    Friend Function ParamPalletSetupID(ByVal intPalletSetupID As Integer) As SqlParameter
+    Friend Shared Function ParamPalletSetupID(ByVal intPalletSetupID As Integer) As SqlParameter
         Return New SqlParameter() With {.ParameterName = "@PalletSetupID", .SqlDbType = SqlDbType.Int, .Value = intPalletSetupID}
     End Function
 
-    Friend Function ParamPalletSetupSpecies(ByVal intPalletSetupSpecies As Integer) As SqlParameter
+    Friend Shared Function ParamPalletSetupSpecies(ByVal intPalletSetupSpecies As Integer) As SqlParameter
         Return New SqlParameter() With {.ParameterName = "@PalletSetupSpecies", .SqlDbType = SqlDbType.Int, .Value = intPalletSetupSpecies}
     End Function
 
-    Friend Function ParamPalletSetupDestination(ByVal intPalletSetupDestination As Integer) As SqlParameter
+    Friend Shared Function ParamPalletSetupDestination(ByVal intPalletSetupDestination As Integer) As SqlParameter
         Return New SqlParameter() With {.ParameterName = "@PalletSetupDestination", .SqlDbType = SqlDbType.Int, .Value = intPalletSetupDestination}
     End Function
 
@@ -104,7 +104,7 @@ Partial Module clsDbtblPalletSetup
     ''' A missing bin count is sent as DBNull. A parameter whose Value is Nothing is treated by
     ''' SqlClient as not supplied, so it would not be written as NULL.
     ''' </summary>
-    Friend Function ParamPalletSetupBins(ByVal intPalletSetupBins As Nullable(Of Integer)) As SqlParameter
+    Friend Shared Function ParamPalletSetupBins(ByVal intPalletSetupBins As Nullable(Of Integer)) As SqlParameter
         Dim spParam As New SqlParameter()
         spParam.ParameterName = "@PalletSetupBins"
         spParam.SqlDbType = SqlDbType.Int
@@ -120,7 +120,7 @@ Partial Module clsDbtblPalletSetup
     ''' Opens and closes its own connection, so it takes no part in any caller's transaction. No
     ''' value is given for PalletSetupID.
     ''' </summary>
-    Friend Sub InsertPalletSetup(ByVal intPalletSetupSpecies As Integer, ByVal intPalletSetupDestination As Integer, ByVal intPalletSetupBins As Nullable(Of Integer))
+    Friend Shared Sub InsertPalletSetup(ByVal intPalletSetupSpecies As Integer, ByVal intPalletSetupDestination As Integer, ByVal intPalletSetupBins As Nullable(Of Integer))
         Try
             Dim strSQL As String = "INSERT INTO [tblPalletSetup] ([PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins]) VALUES (@PalletSetupSpecies, @PalletSetupDestination, @PalletSetupBins)"
             Using scConnection As New SqlConnection(mdlDeclaration.g_strConnectionString)
@@ -452,4 +452,4 @@ Partial Module clsDbtblPalletSetup
         End Property
 
     End Class
-End Module
+End Class

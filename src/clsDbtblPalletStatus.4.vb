@@ -19,7 +19,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -96,7 +96,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and string parameters must have a leading '%'.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataTableLike( _
+    Friend Shared Function GetDataTableLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDttblPalletStatus
@@ -158,7 +158,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort( _
+    Friend Shared Function GetDataTableLikeSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -221,7 +221,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataTable( _
+    Friend Shared Function GetDataTable( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal intPalletStatus As Integer _
             ) As clsDttblPalletStatus
@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataTableSort( _
+    Friend Shared Function GetDataTableSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal intPalletStatus As Integer _
@@ -312,7 +312,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
             ByVal scConnection As SqlClient.SqlConnection _
             ) As clsDstblPalletStatus
 
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection _
         ) As clsDstblPalletStatus
@@ -396,7 +396,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDstblPalletStatus
@@ -454,7 +454,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' To specify a string parameter use a single leading '%'.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSetLike( _
+    Friend Shared Function GetDataSetLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDstblPalletStatus
@@ -572,7 +572,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' To specify a string parameter use a single leading '%'.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSetLikeSort( _
+    Friend Shared Function GetDataSetLikeSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
@@ -632,7 +632,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSet( _
+    Friend Shared Function GetDataSet( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal intPalletStatus As Integer _
             ) As clsDstblPalletStatus
@@ -679,7 +679,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetDataSetSort( _
+    Friend Shared Function GetDataSetSort( _
         ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal intPalletStatus As Integer _
@@ -725,7 +725,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </returns>
     ''' <remarks>
     ''' </remarks>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal intPalletStatus As Integer _
             ) As clsDstblPalletStatus
@@ -770,7 +770,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' All parameters are related by an AND condition and evaluated for equality.
     ''' </remarks>
-    Friend Overloads Shared Function GetRecord( _
+    Friend Shared Function GetRecord( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDstblPalletStatus
@@ -822,7 +822,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' <remarks>
     ''' To specify a string parameter use a single leading '%'.
     ''' </remarks>
-    Friend Overloads Shared Function GetRecordLike( _
+    Friend Shared Function GetRecordLike( _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal ParamArray aspParams() As SqlClient.SqlParameter _
         ) As clsDstblPalletStatus
@@ -881,7 +881,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' transaction. To avoid deadlocks it always expects that the referencing database
     ''' transaction object will be passed in inclusive Sql Connection object.
     ''' </remarks>
-    Friend Overloads Shared Function GetDataRow( _
+    Friend Shared Function GetDataRow( _
             ByVal scConnection As SqlClient.SqlConnection, _
             ByVal stTransaction As SqlClient.SqlTransaction _
             ) As clsDrtblPalletStatus

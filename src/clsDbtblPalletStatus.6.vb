@@ -16,16 +16,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </summary>
     Private Const ORDER_BY_PATTERN As String = "^\s*" & ORDER_BY_ITEM & "(\s*,\s*" & ORDER_BY_ITEM & ")*\s*$"
 
-    'ALLOWS ONLY COLUMN NAMES WITH OPTIONAL ASC/DESC IN AN ORDER BY CLAUSE
-    Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' THE ORDER BY TEXT CANNOT BE SENT AS A SQLPARAMETER. CALLERS CONCATENATE IT INTO THE SQL,
-        ' SO IT MUST MATCH THE PATTERN FIRST. A NULL VALUE THROWS HERE, BEFORE REGEX.ISMATCH WOULD
-        ' RAISE ARGUMENTNULLEXCEPTION. IGNORECASE LETS "asc" AND "Desc" THROUGH.
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, ORDER_BY_PATTERN, RegexOptions.IgnoreCase) Then
-            Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
-        End If
-        Return strOrderBy
-    End Function
+    ' CheckOrderBy is declared once, in clsDbtblPalletStatus.2.vb.
 
 #Region "SELECT STATEMENTS"
 

@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDrtblPallets
+        Friend Shared Function GetDataRowLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDrtblPallets
 
             Dim drFound As clsDrtblPallets = Nothing
 
@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' The caller is responsible for opening and closing the 
         ''' connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, _
+        Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal intPalletID As Integer) As clsDrtblPallets
 
             ' drFound stays Nothing when no row has this PalletID, and callers must test for
@@ -195,7 +195,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' The caller is responsible for opening and closing the 
         ''' connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDttblPallets
+        Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection) As clsDttblPallets
 
             ' Any failure throws out of the method, so the Return below runs only after Fill has
             ' assigned a table.
@@ -242,7 +242,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' The caller is responsible for opening and closing the
         ''' connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDttblPallets
+        Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
 
@@ -305,7 +305,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
+        Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
 
@@ -385,7 +385,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+        Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
@@ -468,7 +468,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
+        Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
 
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
+        Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
 
@@ -642,7 +642,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' The caller is responsible for opening and closing the 
         ''' connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
+        Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, _
         ByVal intPalletID As Integer) As clsDttblPallets
 
             Dim dtblPallets As clsDttblPallets
@@ -699,7 +699,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' The caller is responsible for opening and closing the 
         ''' connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, _
+        Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection, _
         ByVal intPalletID As Integer) As clsDttblPallets
 
@@ -758,7 +758,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' connection. This method does not return any constraint
         ''' information from the database.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDstblPallets
+        Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDstblPallets
 
             Dim dstblPallets As clsDstblPallets
 
@@ -806,7 +806,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' connection. This method does not return any constraint
         ''' information from the database.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, _
+        Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, _
         ByVal scConnection As SqlClient.SqlConnection) As clsDstblPallets
 
             Dim dstblPallets As clsDstblPallets
@@ -868,7 +868,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
+        Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
 
             Dim dstblPallets As clsDstblPallets
 
@@ -949,7 +949,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
+        Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
 
             Dim dstblPallets As clsDstblPallets
 
@@ -1031,7 +1031,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         ''' Example: intPalletID 
         ''' The caller is responsible for opening and closing the connection.
         ''' </remarks>
-        Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
+        Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As System.Data.SqlClient.SqlParameter) As clsDstblPallets
 
             Dim dstblPallets As clsDstblPallets
 

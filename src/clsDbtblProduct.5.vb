@@ -1012,30 +1012,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
 #Region " Helper Functions "
 
-    ''' <summary>
-    ''' Checks that a sort expression consists only of field names,
-    ''' each with an optional ASC or DESC keyword.
-    ''' </summary>
-    ''' <param name="strOrderBy">Sort expression to check.</param>
-    Private Shared Sub ValidateOrderBy(ByVal strOrderBy As String)
-        ' A sort field is either a bracketed name with no brackets inside or a run of word
-        ' characters. It may be dot-qualified and may be followed by ASC or DESC. For example,
-        ' "ProductDescription DESC, [ProductID]" passes, while "ProductID;" and "ProductID DESC, "
-        ' fail. Because \w also matches digits, "2 DESC" passes, and SQL Server reads it as the
-        ' second selected column.
-        Dim strField As String = "(\[[^\[\]]+\]|\w+)(\.(\[[^\[\]]+\]|\w+))*(\s+(ASC|DESC))?"
-        ' Appending an empty string turns Nothing into "". That fails the pattern, which needs at
-        ' least one field, so a missing sort expression raises the same error as a malformed one.
-        ' The anchors make the whole string match, not just a prefix, and IgnoreCase lets "asc"
-        ' and "Desc" through.
-        If Text.RegularExpressions.Regex.IsMatch(strOrderBy & "", _
-            "^\s*" & strField & "(\s*,\s*" & strField & ")*\s*$", _
-            Text.RegularExpressions.RegexOptions.IgnoreCase) = False Then
-            ' Callers concatenate the expression straight into the command text after this check.
-            ' Any widening of the pattern above widens what can reach the ORDER BY clause.
-            Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
-        End If
-    End Sub
+    ' ValidateOrderBy is declared once, as a Function, in clsDbtblProduct.2.vb.
 
 #End Region
 

@@ -4,7 +4,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' Note: type-specific (e.g. SqlDbType.NVarChar), named SqlParameters are used for
     ''' all values. Values that are Nothing are set to DBNull.
     ''' NOTE: Timestamp column "SSMA_TimeStamp" ignored!
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
                                        ByVal stTransaction As SqlClient.SqlTransaction, _
                                         ByVal strTitle As String, _
                                         ByVal strFirstName As String, _
@@ -222,7 +222,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     End Sub
 
     ''' NOTE: Timestamp column "SSMA_TimeStamp" ignored!
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
                                        ByVal stTransaction As SqlClient.SqlTransaction, _
                                        ByVal drRow As clsDbtblRegistration.clsDrtblRegistration _
                                        )
@@ -301,7 +301,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
 
     End Sub
 
-    Friend Overloads Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
+    Friend Shared Sub Update(ByVal scConnection As SqlClient.SqlConnection, _
                                        ByVal stTransaction As SqlClient.SqlTransaction, _
                                        ByVal ParamArray aspParams() As SqlClient.SqlParameter _
                                        )
@@ -437,7 +437,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
 
     End Function
 
-    Friend Overloads Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDrtblRegistration
+    Friend Shared Function GetDataRow(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDrtblRegistration
 
         Dim drResult As clsDbtblRegistration.clsDrtblRegistration = Nothing
 
@@ -531,7 +531,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
 
     End Function
 
-    Friend Overloads Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDrtblRegistration
+    Friend Shared Function GetDataRowLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDrtblRegistration
 
         Dim drResult As clsDbtblRegistration.clsDrtblRegistration = Nothing
 
@@ -703,7 +703,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' strOrderBy is appended to the SQL as text, because an ORDER BY clause cannot be passed as a
     ''' parameter. That is why it is checked against a pattern first.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDbtblRegistration.clsDttblRegistration
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String) As clsDbtblRegistration.clsDttblRegistration
 
         Dim dtResult As clsDbtblRegistration.clsDttblRegistration
 
@@ -785,7 +785,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' Uses the same filter rules as GetDataRow with parameters but returns all matching rows. With
     ''' no parameters it returns the whole table; with no matching row it returns an empty table.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
+    Friend Shared Function GetDataTable(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
 
         Dim dtResult As clsDbtblRegistration.clsDttblRegistration
 
@@ -872,7 +872,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' Combines the parameter filter with the checked ORDER BY text. The clause is validated before
     ''' any SQL is built, so a rejected clause never reaches the server.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
 
         Dim dtResult As clsDbtblRegistration.clsDttblRegistration
 
@@ -968,7 +968,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' The LIKE version of GetDataTable with parameters. String values act as patterns with '%' and
     ''' '_' wildcards, other values use =, and all matching rows are returned.
     ''' </summary>
-    Friend Overloads Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
+    Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDbtblRegistration.clsDttblRegistration
 
         Dim dtResult As clsDbtblRegistration.clsDttblRegistration
 

@@ -10,7 +10,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="strOrderBy">String containing the column name the records must be sorted by.</param>
     ''' <param name="scConnection">SqlConnection to the database.</param>
     ''' <returns>Filled instance of a clsDttblRegistration class.</returns>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDttblRegistration
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDttblRegistration
 
         ' Every method in this class selects the same eighteen columns in the same order, so a
         ' column change has to be made in each statement. The sort string is checked before use
@@ -72,7 +72,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDttblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command with assumption of the 'AND' operator.</remarks>
-    Friend Overloads Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
+    Friend Shared Function GetDataTable(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
 
         ' Builds an exact-match filter from the parameters. Each parameter name, minus its '@', is
         ' taken as a column name, and all conditions are joined with AND.
@@ -150,7 +150,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDttblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command with assumption of the 'AND' operator.</remarks>
-    Friend Overloads Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
+    Friend Shared Function GetDataTableSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
 
         ' The WHERE clause is built first and the checked sort string is appended after it,
         ' because SQL requires WHERE before ORDER BY. Swapping these two steps produces invalid
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects specifying the search criteria.</param>
     ''' <returns>Filled instance of a clsDttblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with the '=' operator for non-string parameters and the 'LIKE' operator for string parameters.</remarks>
-    Friend Overloads Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
+    Friend Shared Function GetDataTableLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
 
         ' This works like GetDataTable, except that string-valued parameters are compared with
         ' LIKE instead of "=".
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects specifying the search criteria.</param>
     ''' <returns>Filled instance of a clsDttblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with the '=' operator for non-string parameters and the 'LIKE' operator for string parameters.</remarks>
-    Friend Overloads Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
+    Friend Shared Function GetDataTableLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblRegistration
 
         ' This is the LIKE filter of GetDataTableLike followed by the checked sort string, in that
         ' order.
@@ -372,7 +372,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' </summary>
     ''' <param name="scConnection">SqlConnection to the database.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
 
         ' There is no filter and no sort here, so the whole table is returned in whatever order
         ' the server produces.
@@ -416,7 +416,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="strOrderBy">String containing the column name the records must be sorted by.</param>
     ''' <param name="scConnection">SqlConnection to the database.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
 
         ' The sort string is checked before it is joined into the statement, as in
         ' GetDataTableSort.
@@ -465,7 +465,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command with assumption of the 'AND' operator.</remarks>
-    Friend Overloads Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetDataSet(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' This is the exact-match filter of GetDataTable, with the result placed in the dataset's
         ' "tblRegistration" table.
@@ -529,7 +529,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command with assumption of the 'AND' operator.</remarks>
-    Friend Overloads Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetDataSetSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' The WHERE clause is built first and the checked ORDER BY is appended after it, because
         ' SQL requires that order.
@@ -601,7 +601,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects specifying the search criteria.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with the '=' operator for non-string parameters and the 'LIKE' operator for string parameters.</remarks>
-    Friend Overloads Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetDataSetLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' String values are matched with LIKE and all other values with "=", as in
         ' GetDataTableLike.
@@ -666,7 +666,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects specifying the search criteria.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with the '=' operator for non-string parameters and the 'LIKE' operator for string parameters.</remarks>
-    Friend Overloads Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetDataSetLikeSort(ByVal strOrderBy As String, ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' The LIKE filter comes first and the checked sort string is appended after it.
         Try
@@ -740,7 +740,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' </summary>
     ''' <param name="scConnection">SqlConnection to the database.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection) As clsDstblRegistration
 
         ' Nothing in the statement limits the result to one row. The dataset receives every row of
         ' the table, and the caller decides which one to use.
@@ -781,7 +781,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with assumption of the 'AND' operator.</remarks>
-    Friend Overloads Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetRecord(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' The parameters alone decide how many rows come back. Only a filter on columns whose
         ' values are unique makes the result a single row.
@@ -843,7 +843,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="aspParams">List of SqlClient.SqlParameter objects containing the parameters by which the data must be retrieved.</param>
     ''' <returns>Filled instance of a clsDstblRegistration class.</returns>
     ''' <remarks>The parameters will be inserted into the WHERE clause of the SELECT command, with the '=' operator for non-string parameters and the 'LIKE' operator for string parameters.</remarks>
-    Friend Overloads Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
+    Friend Shared Function GetRecordLike(ByVal scConnection As SqlClient.SqlConnection, ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDstblRegistration
 
         ' LIKE patterns can match many rows, and all of them are returned in the dataset.
         Try
@@ -906,7 +906,7 @@ Partial Friend NotInheritable Class clsDbtblRegistration
     ''' <param name="scConnection">SqlConnection to the database.</param>
     ''' <param name="stTransaction">SqlTransaction to the processing transaction.</param>
     ''' <returns>Filled instance of a clsDrtblRegistration class if successful; Nothing if not.</returns>
-    Friend Overloads Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) _
+    Friend Shared Function GetDataRow(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction) _
                                                 As clsDrtblRegistration
 
         ' This stays Nothing when the table is empty. Nothing is the not-found result that callers

@@ -14,7 +14,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams"> One or more name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetDataSet _
+    Friend Shared Function GetDataSet _
     (ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) _
     As clsDstblSheets
 
@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams"> One or more name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
     (ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
     As clsDstblSheets
@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams"> One or more name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetDataSetLike _
+    Friend Shared Function GetDataSetLike _
     (ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) _
     As clsDstblSheets
 
@@ -208,7 +208,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams"> One or more name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetDataSetLikeSort _
+    Friend Shared Function GetDataSetLikeSort _
     (ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
     ByVal ParamArray aspParams() As SqlParameter) _
     As clsDstblSheets
@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="scConnection">A SQL connection object to use in retrieving the records.</param>
     ''' <param name="intSheetID">The value to be matched in the SheetID field.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
-    Friend Shared Overloads Function GetDataSet _
+    Friend Shared Function GetDataSet _
     (ByVal scConnection As SqlConnection, _
     ByVal intSheetID As Integer) _
     As clsDstblSheets
@@ -311,7 +311,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="scConnection">A SQL connection object to use in retrieving the records.</param>
     ''' <param name="intSheetID">The value to be matched in the SheetID field.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
-    Friend Shared Overloads Function GetDataSetSort _
+    Friend Shared Function GetDataSetSort _
     (ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
     ByVal intSheetID As Integer) As clsDstblSheets
 
@@ -354,7 +354,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="scConnection">A SQL connection object to use in retrieving the records.</param>
     ''' <param name="intSheetID">The value to be matched in the SheetID field.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
-    Friend Overloads Shared Function GetRecord _
+    Friend Shared Function GetRecord _
         (ByVal scConnection As SqlConnection, ByVal intSheetID As Integer) As clsDstblSheets
 
         ' Returns a whole dataset, not a single row. An unknown SheetID gives an empty table, and
@@ -394,7 +394,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams">Name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetRecord _
+    Friend Shared Function GetRecord _
         (ByVal scConnection As SqlConnection, ByVal ParamArray aspParams() As SqlParameter) As clsDstblSheets
 
         ' Uses the same WHERE rules as GetDataSet and returns every matching row in a dataset.
@@ -446,7 +446,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <param name="aspParams">Name-value pair SQL parameters to build a WHERE clause.</param>
     ''' <returns>A clsDstblSheets containing one DataTable of data from tblSheets.</returns>
     ''' <remarks>Method allows SQL parameters to be passed by name, for example: GetDataSet(ParamByText("@Name", "VAS"))</remarks>
-    Friend Shared Overloads Function GetRecordLike _
+    Friend Shared Function GetRecordLike _
     (ByVal scConnection As SqlConnection, ParamArray aspParams() As SqlParameter) _
     As clsDstblSheets
 
@@ -509,7 +509,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' which overload is used. For example: GetDataRow(cn, Nothing, ...)
     ''' </param>
     ''' <returns>A clsDrtblSheets.</returns>
-    Friend Shared Overloads Function GetDataRow _
+    Friend Shared Function GetDataRow _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) _
     As clsDbtblSheets.clsDrtblSheets
 
@@ -563,7 +563,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' </param>
     ''' <param name="aspParams">The parameters for the query.</param>
     ''' <returns>A clsDrtblSheets.</returns>
-    Friend Shared Overloads Function GetDataRow _
+    Friend Shared Function GetDataRow _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDbtblSheets.clsDrtblSheets
 
@@ -631,7 +631,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' </param>
     ''' <param name="aspParams">The parameters for the query.</param>
     ''' <returns>A clsDrtblSheets.</returns>
-    Friend Shared Overloads Function GetDataRowLike _
+    Friend Shared Function GetDataRowLike _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDbtblSheets.clsDrtblSheets
 
@@ -703,7 +703,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' </param>
     ''' <param name="intSheetID">The value to be matched in the SheetID field.</param>
     ''' <returns>A clsDrtblSheets.</returns>
-    Friend Shared Overloads Function GetDataRow _
+    Friend Shared Function GetDataRow _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
     ByVal intSheetID As Integer) As clsDbtblSheets.clsDrtblSheets
 
@@ -758,7 +758,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' which overload is used. For example: GetDataTable(cn, Nothing, ...)
     ''' </param>
     ''' <returns>A clsDttblSheets.</returns>
-    Friend Shared Overloads Function GetDataTable _
+    Friend Shared Function GetDataTable _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction) _
     As clsDbtblSheets.clsDttblSheets
 
@@ -800,7 +800,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' which overload is used. For example: GetDataTable(cn, Nothing, ...)
     ''' </param>
     ''' <returns>A clsDttblSheets with data.</returns>
-    Friend Shared Overloads Function GetDataTableSort _
+    Friend Shared Function GetDataTableSort _
     (ByVal strOrderBy As String, ByVal scConnection As SqlConnection, _
     ByVal stTransaction As SqlTransaction) As clsDbtblSheets.clsDttblSheets
 
@@ -841,7 +841,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' </param>
     ''' <param name="aspParams">The parameters for the query.</param>
     ''' <returns>A clsDttblSheets.</returns>
-    Friend Shared Overloads Function GetDataTable _
+    Friend Shared Function GetDataTable _
     (ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, _
     ByVal ParamArray aspParams() As SqlParameter) As clsDbtblSheets.clsDttblSheets
 

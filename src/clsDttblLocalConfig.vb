@@ -12,11 +12,10 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
 
 #Region " Class Member Declarations "
         ''' <summary>
-        ''' One field for each of the four columns that the Fill methods select into the
-        ''' "tblLocalConfig" table.
+        ''' The field of the LocalConfigID column that the Fill methods select into the
+        ''' "tblLocalConfig" table; the other three columns' fields are in clsDbtblLocalConfig.Designer.vb.
         ''' </summary>
-        Private m_dcLocalConfigID, m_dcLocalConfigMachine, m_dcLocalConfigKey, _
-        m_dcLocalConfigValue As DataColumn
+        Private m_dcLocalConfigID As DataColumn
 
 
 #End Region
