@@ -198,7 +198,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
     End Class
 
     Public Class Sections
-        Implements IEnumerable(Of Section)
 
         Private ReadOnly m_lstSections As New List(Of Section)
 
@@ -207,20 +206,6 @@ Namespace CrystalDecisions.CrystalReports.Engine
                 Return m_lstSections(index)
             End Get
         End Property
-
-        Public ReadOnly Property Count() As Integer
-            Get
-                Return m_lstSections.Count
-            End Get
-        End Property
-
-        Public Function GetEnumerator() As IEnumerator(Of Section) Implements IEnumerable(Of Section).GetEnumerator
-            Return m_lstSections.GetEnumerator()
-        End Function
-
-        Private Function GetEnumeratorObject() As IEnumerator Implements IEnumerable.GetEnumerator
-            Return m_lstSections.GetEnumerator()
-        End Function
 
     End Class
 
