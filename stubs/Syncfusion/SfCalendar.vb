@@ -13,6 +13,9 @@ Namespace Syncfusion.WinForms.Input
         Public Sub New()
             MyBase.New()
             Me.MaxSelectionCount = 1
+            ' Mono's month calendar leaves out the day names and numbers at the default 8.25 point
+            ' font; at 8 points it shows them.
+            Me.Font = New Font(Me.Font.FontFamily, 8.0!)
         End Sub
 
         ''' <summary>
