@@ -58,9 +58,8 @@ Namespace Infragistics.Win.UltraWinGrid
                 aBand.Columns.Clear()
                 aBand.DisplayOrder.Clear()
                 If value IsNot Nothing Then
-                    m_List = ListBindingHelper.GetList(value)
-                    If TypeOf m_List Is System.ComponentModel.IListSource Then m_List = CType(m_List, System.ComponentModel.IListSource).GetList()
-                    For Each pdProperty As System.ComponentModel.PropertyDescriptor In ListBindingHelper.GetListItemProperties(value)
+                    m_List = UltraGrid.ResolveList(value)
+                    For Each pdProperty As System.ComponentModel.PropertyDescriptor In UltraGrid.ItemProperties(m_List)
                         Dim aColumn As New UltraGridColumn(aBand, pdProperty.Name, pdProperty.PropertyType)
                         aBand.Columns.Add(aColumn)
                         aBand.DisplayOrder.Add(aColumn)

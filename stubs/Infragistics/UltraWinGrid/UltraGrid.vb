@@ -139,13 +139,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 m_List = Nothing
                 If objSource Is Nothing Then Exit Sub
 
+                ' A DataSet shows its first table.
                 If TypeOf objSource Is DataSet AndAlso CType(objSource, DataSet).Tables.Count > 0 Then
-                    strMember = CType(objSource, DataSet).Tables(0).TableName
+                    objSource = CType(objSource, DataSet).Tables(0)
                 End If
-                m_List = ListBindingHelper.GetList(objSource, strMember)
-                If TypeOf m_List Is System.ComponentModel.IListSource Then m_List = CType(m_List, System.ComponentModel.IListSource).GetList()
+                m_List = ResolveList(objSource)
 
-                For Each pdProperty As System.ComponentModel.PropertyDescriptor In ListBindingHelper.GetListItemProperties(objSource, strMember, Nothing)
+                For Each pdProperty As System.ComponentModel.PropertyDescriptor In ItemProperties(m_List)
                     ' Child relations of a DataSet are not shown (all data here is single-band).
                     If GetType(IList).IsAssignableFrom(pdProperty.PropertyType) Then Continue For
                     Dim aColumn As New UltraGridColumn(aBand, pdProperty.Name, pdProperty.PropertyType)
@@ -173,11 +173,37 @@ Namespace Infragistics.Win.UltraWinGrid
             ApplyLayout()
             RaiseEvent InitializeLayout(Me, New InitializeLayoutEventArgs(m_Layout))
             ApplyLayout()
+            ' The view may have put its current cell in a column the layout has hidden.
+            If m_View.CurrentCell IsNot Nothing AndAlso Not m_View.Columns(m_View.CurrentCell.ColumnIndex).Visible AndAlso FirstVisibleColumnIndex() >= 0 Then
+                m_Binding = True
+                Try
+                    m_View.CurrentCell = m_View.Rows(m_View.CurrentCell.RowIndex).Cells(FirstVisibleColumnIndex())
+                Catch ex As InvalidOperationException
+                Finally
+                    m_Binding = False
+                End Try
+            End If
             For intIndex As Integer = 0 To ListCount - 1
                 RaiseEvent InitializeRow(Me, New InitializeRowEventArgs(GetRow(intIndex)))
             Next
             m_LastActiveObject = CurrentListObject()
         End Sub
+
+        ' The list a source stands for: a DataTable's DefaultView, a BindingSource or list itself.
+        Friend Shared Function ResolveList(objSource As Object) As IList
+            If TypeOf objSource Is System.ComponentModel.IListSource Then Return CType(objSource, System.ComponentModel.IListSource).GetList()
+            Return TryCast(objSource, IList)
+        End Function
+
+        ' The properties (columns) of the list's items.
+        Friend Shared Function ItemProperties(lstItems As IList) As System.ComponentModel.PropertyDescriptorCollection
+            If TypeOf lstItems Is System.ComponentModel.ITypedList Then Return CType(lstItems, System.ComponentModel.ITypedList).GetItemProperties(Nothing)
+            If lstItems Is Nothing Then Return New System.ComponentModel.PropertyDescriptorCollection(Nothing)
+            Dim piItem As Reflection.PropertyInfo = lstItems.GetType().GetProperty("Item", New Type() {GetType(Integer)})
+            If piItem IsNot Nothing AndAlso piItem.PropertyType IsNot GetType(Object) Then Return System.ComponentModel.TypeDescriptor.GetProperties(piItem.PropertyType)
+            If lstItems.Count > 0 Then Return System.ComponentModel.TypeDescriptor.GetProperties(lstItems(0))
+            Return New System.ComponentModel.PropertyDescriptorCollection(Nothing)
+        End Function
 
         Friend ReadOnly Property ListCount As Integer
             Get
@@ -346,9 +372,12 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         Private Function FirstVisibleColumnIndex() As Integer
-            Dim dgvColumn As DataGridViewColumn = m_View.Columns.GetFirstColumn(DataGridViewElementStates.Visible)
-            If dgvColumn Is Nothing Then Return -1
-            Return dgvColumn.Index
+            Dim dgvFirst As DataGridViewColumn = Nothing
+            For Each dgvColumn As DataGridViewColumn In m_View.Columns
+                If dgvColumn.Visible AndAlso (dgvFirst Is Nothing OrElse dgvColumn.DisplayIndex < dgvFirst.DisplayIndex) Then dgvFirst = dgvColumn
+            Next
+            If dgvFirst Is Nothing Then Return -1
+            Return dgvFirst.Index
         End Function
 
         ' Moves the view's current cell; a row the BeforeRowUpdate handler keeps leaves it where it is.
