@@ -31,7 +31,8 @@ Module mdlDeclaration
     Public Function Config(ByVal strKey As String) As String
         Using scConnection As New SqlConnection(g_strConnectionString)
             scConnection.Open()
-            Dim dt As clsDttblLocalConfig = clsDbtblLocalConfig.GetDataTable(scConnection, Nothing, clsDbtblLocalConfig.ParamLocalConfigMachine(Environment.MachineName), clsDbtblLocalConfig.ParamLocalConfigKey(strKey))
+            Dim stTransaction As SqlTransaction = Nothing
+            Dim dt As clsDbtblLocalConfig.clsDttblLocalConfig = clsDbtblLocalConfig.GetDataTable(scConnection, stTransaction, clsDbtblLocalConfig.ParamLocalConfigMachine(Environment.MachineName), clsDbtblLocalConfig.ParamLocalConfigKey(strKey))
             If dt.Rows.Count = 0 Then Return Nothing
             Return dt(0).LocalConfigValue
         End Using
@@ -41,14 +42,14 @@ End Module
 ''' <summary>
 ''' Settings of the application itself, the same on every machine.
 ''' </summary>
-Module AppSettings
-    Public ReadOnly Property Version As String
+Public NotInheritable Class AppSettings
+    Public Shared ReadOnly Property Version As String
         Get
             Return strVersion
         End Get
     End Property
 
-    Public ReadOnly Property FullVersion As System.Version
+    Public Shared ReadOnly Property FullVersion As System.Version
         Get
             Return New System.Version(strVersion)
         End Get
@@ -57,7 +58,7 @@ Module AppSettings
     ''' <summary>
     ''' The key handed to the Syncfusion licence registration. No key is held here.
     ''' </summary>
-    Public ReadOnly Property SyncfusionKey As String
+    Public Shared ReadOnly Property SyncfusionKey As String
         Get
             Return String.Empty
         End Get
@@ -66,9 +67,9 @@ Module AppSettings
     ''' <summary>
     ''' The background colour of the forms (the designers' Teal).
     ''' </summary>
-    Public ReadOnly Property BackgroundColour As Color
+    Public Shared ReadOnly Property BackgroundColour As Color
         Get
             Return Color.Teal
         End Get
     End Property
-End Module
+End Class
