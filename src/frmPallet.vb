@@ -81,9 +81,9 @@ Public Class frmPallet
         End If
     End Sub
     Private Sub SetFilters()
-        m_dtPalletSatusFilter = GetDataTable(qryPalletStatus)
-        m_dtDestinationsFilter = GetDataTable(qryDestinations)
-        m_dtSpeciesFilter = GetDataTable(qrySpecies)
+        m_dtPalletSatusFilter = clsDbGeneral.GetDataTable(qryPalletStatus)
+        m_dtDestinationsFilter = clsDbGeneral.GetDataTable(qryDestinations)
+        m_dtSpeciesFilter = clsDbGeneral.GetDataTable(qrySpecies)
         ucStatus.DataSource = m_dtPalletSatusFilter
         ucStatus.DisplayMember = "PalletStatus"
         ucStatus.ValueMember = "PalletStatus"

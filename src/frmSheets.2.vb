@@ -71,6 +71,13 @@ Partial Public Class frmSheets
         End Try
     End Sub
 
+    ''' <summary>
+    ''' True when the sheet has its boat-trip information in tblBoatTrip.
+    ''' </summary>
+    Private Function CheckTripInfo(ByVal intSheetID As Integer) As Boolean
+        Return clsDbtblBoatTrip.GetDataTable(clsDbtblBoatTrip.ParamfldBoatTripSheetID(intSheetID)).Rows.Count > 0
+    End Function
+
 #End Region
 
 #Region "Methods"
