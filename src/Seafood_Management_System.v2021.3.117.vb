@@ -494,6 +494,51 @@ HandleError:
     End Function
 
     ''' <summary>
+    ''' The destination the bay's bins go to, as CheckBinGraderDestination gives it.
+    ''' </summary>
+    Public Function GetBinDestination(intBinGraderBay As Integer) As Integer
+        GetBinDestination = CheckBinGraderDestination(intBinGraderBay)
+    End Function
+
+    ''' <summary>
+    ''' True when the bay's 2-Sex box is ticked, so its bins go on a pallet kept for one sex. Bays
+    ''' outside 1 to 9 return False.
+    ''' </summary>
+    Public Function GetBinSex(intBinGraderBay As Integer) As Boolean
+
+        On Error GoTo HandleError
+
+        GetBinSex = False
+
+        Select Case intBinGraderBay
+            Case Is = 1
+                GetBinSex = chkSex1.Checked
+            Case Is = 2
+                GetBinSex = chkSex2.Checked
+            Case Is = 3
+                GetBinSex = chkSex3.Checked
+            Case Is = 4
+                GetBinSex = chkSex4.Checked
+            Case Is = 5
+                GetBinSex = chkSex5.Checked
+            Case Is = 6
+                GetBinSex = chkSex6.Checked
+            Case Is = 7
+                GetBinSex = chkSex7.Checked
+            Case Is = 8
+                GetBinSex = chkSex8.Checked
+            Case Is = 9
+                GetBinSex = chkSex9.Checked
+        End Select
+
+        Exit Function
+
+HandleError:
+        MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmGraderInterface.GetBinSex")
+
+    End Function
+
+    ''' <summary>
     ''' Only bays 1 to 8 have a pallet checkbox. Bay 9 and any other value return False.
     ''' </summary>
     Public Function CheckPallating(intBinGraderBay As Integer) As Boolean

@@ -181,6 +181,104 @@ Partial Public Class frmGraderInterface
             MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "Form_frmGraderInterface.DisableSelection")
         End Try
     End Sub
+    ''' <summary>
+    ''' The reverse of DisableSelection: once stopped, the same controls can be changed again.
+    ''' </summary>
+    Private Sub EnableSelection()
+        Try
+
+            cmbBoat.Enabled = True
+            cmbProduct.Enabled = True
+            cmbSpecies.Enabled = True
+            txtOffsetWeight.Enabled = True
+            chkdisableBin5.Enabled = True
+            chkDisableBin9.Enabled = True
+
+            cmbDestination1.Enabled = True
+            cmbDestination2.Enabled = True
+            cmbDestination3.Enabled = True
+            cmbDestination4.Enabled = True
+            cmbDestination5.Enabled = True
+            cmbDestination6.Enabled = True
+            cmbDestination7.Enabled = True
+            cmbDestination8.Enabled = True
+            cmbDestination9.Enabled = True
+
+            chkBin1FixWeight.Enabled = True
+            chkBin2FixWeight.Enabled = True
+            chkBin3FixWeight.Enabled = True
+            chkBin4FixWeight.Enabled = True
+            chkBin5FixWeight.Enabled = True
+            chkBin6FixWeight.Enabled = True
+            chkBin7FixWeight.Enabled = True
+            chkBin8FixWeight.Enabled = True
+            chkBin9FixWeight.Enabled = True
+
+            chkBin1Print.Enabled = True
+            chkBin2Print.Enabled = True
+            chkBin3Print.Enabled = True
+            chkBin4Print.Enabled = True
+            chkBin5Print.Enabled = True
+            chkBin6Print.Enabled = True
+            chkBin7Print.Enabled = True
+            chkBin8Print.Enabled = True
+            chkBin9Print.Enabled = True
+
+            chkBin1Tag.Enabled = True
+            chkBin2Tag.Enabled = True
+            chkBin3Tag.Enabled = True
+            chkBin4Tag.Enabled = True
+            chkBin5Tag.Enabled = True
+            chkBin6Tag.Enabled = True
+            chkBin7Tag.Enabled = True
+            chkBin8Tag.Enabled = True
+            chkBin9Tag.Enabled = True
+
+            chkBin1RndWeight.Enabled = True
+            chkBin2RndWeight.Enabled = True
+            chkBin3RndWeight.Enabled = True
+            chkBin4RndWeight.Enabled = True
+            chkBin5RndWeight.Enabled = True
+            chkBin6RndWeight.Enabled = True
+            chkBin7RndWeight.Enabled = True
+            chkBin8RndWeight.Enabled = True
+            chkBin9RndWeight.Enabled = True
+
+            chkPalletBay1.Enabled = True
+            chkPalletBay2.Enabled = True
+            chkPalletBay3.Enabled = True
+            chkPalletBay4.Enabled = True
+            chkPalletBay5.Enabled = True
+            chkPalletBay6.Enabled = True
+            chkPalletBay7.Enabled = True
+            chkPalletBay8.Enabled = True
+            chkPalletBay9.Enabled = True
+
+            chkSex1.Enabled = True
+            chkSex2.Enabled = True
+            chkSex3.Enabled = True
+            chkSex4.Enabled = True
+            chkSex5.Enabled = True
+            chkSex6.Enabled = True
+            chkSex7.Enabled = True
+            chkSex8.Enabled = True
+            chkSex9.Enabled = True
+
+            chkNote1.Enabled = True
+            chkNote2.Enabled = True
+            chkNote3.Enabled = True
+            chkNote4.Enabled = True
+            chkNote5.Enabled = True
+            chkNote6.Enabled = True
+            chkNote7.Enabled = True
+            chkNote8.Enabled = True
+            chkNote9.Enabled = True
+
+
+        Catch ex As Exception
+            MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "Form_frmGraderInterface.EnableSelection")
+        End Try
+    End Sub
 #End Region
 
 #Region "Form Level Methods"
@@ -248,6 +346,16 @@ Partial Public Class frmGraderInterface
         ' Process SCANVAEGT Message 
         Me.BeginInvoke(New _Bin5_BinProcessMessage_Fields(Sub() Bin5_BinProcessMessage(intSCANVAEGTBay, sngSCANVAEGTWeight, intSCANVAEGTCount, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, lngPalletID, strLabelNote, strNewWeight)))
 
+    End Sub
+    ''' <summary>
+    ''' The UI-thread step queued by Process_SCANVAEGT_RXD_Data: the bin is saved and labelled, then
+    ''' the bay's pallet and bin count are shown.
+    ''' </summary>
+    Private Delegate Sub _Bin5_BinProcessMessage_Fields()
+
+    Private Sub Bin5_BinProcessMessage(ByVal intBinGraderBay As Integer, ByVal sngWeight As Single, ByVal intCount As Integer, ByVal sngBinGradeMinWeight As Single, ByVal sngBinGradeMaxWeight As Single, ByVal lngPalletID As Long, ByVal strNote As String, ByVal strNewWeight As String)
+        ProcessGraderData(intBinGraderBay, sngWeight, intCount, sngBinGradeMinWeight, sngBinGradeMaxWeight, lngPalletID, strNote, strNewWeight)
+        UpdateGraderInterfaceScreen(intBinGraderBay, lngPalletID)
     End Sub
     ''' <summary>
     ''' Only bays 1 to 9 have boxes, so any other bay number changes nothing. DCount counts every

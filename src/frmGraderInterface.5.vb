@@ -8,6 +8,57 @@ Partial Public Class frmGraderInterface
 
 #Region "Buttons (Common)"
 
+    Private Sub btnStart_Click(sender As Object, e As EventArgs) Handles btnStart.Click
+
+        On Error GoTo ERROR_HANDLER
+
+        ' The mirror of Stop: only a stopped interface can be started, and the prompt text then
+        ' becomes the running-state flag that Stop, Exit and Activated test.
+        If lblInterfacePrompt.Text = "Grader Interface Stopped !!!" Then
+
+            '    // Boat, Product And Species Must Be Selected
+            If CheckSelection() = True Then
+                MsgBox("You Must Select A Boat, Product And Species Before Starting !", vbExclamation, "Start Grader Interface Error")
+                cmbBoat.Focus()
+                Exit Sub
+            End If
+
+            '    // Apply The Offset Weight And The Label Sizes Text
+            sngOffsetWeight = txtOffsetWeight.Text
+            strWeightDescriptionDefault = txtLabelSizes.Text
+
+            '    // Open The Serial Port
+            InitializeSerialComm()
+            OpenSerialComm()
+            If SerialComm.IsOpen = True Then ClearInputBuffer()
+
+            '    // Disable Combo Boxes
+            DisableSelection()
+            RefreshSelectionDescription()
+
+            '    // Reset The Pallet Counters
+            ResetPalletCounters()
+
+            '    // Set Labels & Disable Start Button
+            lblInterfacePrompt.Text = "Grader Interface Active"
+            lblInterfacePrompt.ForeColor = Color.FromArgb(255, 0, 0)
+            btnStart.Enabled = False
+
+            '    // Set The Focus To The Stop Button
+            btnStop.Focus()
+
+            '    // Show The Grader Data Form (Stop closes it, so a new one is made after a stop)
+            If m_fGraderDataForm Is Nothing OrElse m_fGraderDataForm.IsDisposed Then m_fGraderDataForm = New frmGraderData
+            m_fGraderDataForm.Show()
+        End If
+
+        Exit Sub
+
+        '    // ERROR_HANDLER
+ERROR_HANDLER:
+        MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmGraderInterface.cmdStart_Click")
+    End Sub
+
     Private Sub btnStop_Click(sender As Object, e As EventArgs) Handles btnStop.Click
 
         On Error GoTo ERROR_HANDLER
@@ -253,6 +304,71 @@ ERROR_HANDLER:
         MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmGraderInterface.Form_KeyDown")
 
     End Sub
+#End Region
+
+#Region "Grader Setup"
+
+    ''' <summary>
+    ''' Clears the boat, product, species and nine destination choices, so a new run starts from an
+    ''' empty setup list.
+    ''' </summary>
+    Private Sub ResetGraderFilters()
+        Try
+            cmbBoat.Value = Nothing
+            cmbProduct.Value = Nothing
+            cmbSpecies.Value = Nothing
+
+            cmbDestination1.Value = Nothing
+            cmbDestination2.Value = Nothing
+            cmbDestination3.Value = Nothing
+            cmbDestination4.Value = Nothing
+            cmbDestination5.Value = Nothing
+            cmbDestination6.Value = Nothing
+            cmbDestination7.Value = Nothing
+            cmbDestination8.Value = Nothing
+            cmbDestination9.Value = Nothing
+
+        Catch ex As Exception
+            MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "Form_frmGraderInterface.ResetGraderFilters")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' The grader options kept for this machine in the registry, beside ArchiveCurrent. A value
+    ''' that is absent leaves its option off.
+    ''' </summary>
+    Private Sub SetupUserSelectionperGrader()
+        Try
+            blnGrader8Setup = (RetrieveRegValue("Valtatia", "Seafood Management System", "Grader8Setup") = "True")
+            blnDisableBin5 = (RetrieveRegValue("Valtatia", "Seafood Management System", "DisableBin5") = "True")
+            blnDisableBin9 = (RetrieveRegValue("Valtatia", "Seafood Management System", "DisableBin9") = "True")
+
+            chkdisableBin5.Checked = blnDisableBin5
+            chkDisableBin9.Checked = blnDisableBin9
+
+            lblMasterUser.Visible = blnMasterUser
+
+        Catch ex As Exception
+            MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "Form_frmGraderInterface.SetupUserSelectionperGrader")
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Clears the note and weight description that this form set for its labels, so labels
+    ''' printed after it closes do not carry them.
+    ''' </summary>
+    Private Sub RestoreLabelFormat()
+        strLabelNote = ""
+        strWeightDescription = ""
+    End Sub
+
+    ''' <summary>
+    ''' Enter handler of the selection combos: the whole entry is selected, so typing replaces it.
+    ''' </summary>
+    Private Sub SelectAllOnEnter(sender As Object, e As EventArgs)
+        CType(sender, Infragistics.Win.UltraWinGrid.UltraCombo).SelectAll()
+    End Sub
+
 #End Region
 
 #Region "Change Combo Behaviour"
