@@ -11,6 +11,7 @@ Namespace Infragistics.Win.Misc
         Public Sub New()
             ' An image is drawn beside the text, not under it.
             Me.TextImageRelation = TextImageRelation.ImageBeforeText
+            Me.BackColor = SystemColors.Control
         End Sub
 
         Public Property Appearance As Infragistics.Win.Appearance
@@ -40,12 +41,8 @@ Namespace Infragistics.Win.Misc
             Dim app As Infragistics.Win.Appearance = m_Appearance
             If app Is Nothing Then app = New Infragistics.Win.Appearance()
             If app.ForeColor.IsEmpty Then Me.ResetForeColor() Else Me.ForeColor = app.ForeColor
-            If app.BackColor.IsEmpty Then
-                Me.ResetBackColor()
-                Me.UseVisualStyleBackColor = True
-            Else
-                Me.BackColor = app.BackColor
-            End If
+            ' Without a colour of its own the button keeps the usual button face, not its parent's colour.
+            If app.BackColor.IsEmpty Then Me.BackColor = SystemColors.Control Else Me.BackColor = app.BackColor
             Me.TextAlign = app.GetTextAlign(ContentAlignment.MiddleCenter)
             Me.Image = TryCast(app.Image, Image)
             Me.ImageAlign = app.GetImageAlign(ContentAlignment.MiddleCenter)
