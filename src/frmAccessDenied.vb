@@ -3,4 +3,8 @@
 ''' </summary>
 Public Class frmAccessDenied
 
+    Private Sub btnOk_Click(sender As Object, e As EventArgs) Handles btnOk.Click
+        Me.Close()
+    End Sub
+
 End Class

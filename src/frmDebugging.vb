@@ -6,4 +6,8 @@ Public Class frmDebugging
         CreateShadowText(g, New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point), "Setup and Debugging Form", Brushes.White, 0, 0)
     End Sub
 
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
+
 End Class

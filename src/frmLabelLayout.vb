@@ -8,4 +8,8 @@ Public Class frmLabelLayout
         ' Runs on every repaint, not only once at load.
         ShadowLabel1.Write("Label Format Form")
     End Sub
+
+    Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
+        Me.Close()
+    End Sub
 End Class

@@ -32,99 +32,94 @@ Public Class frmLogon
 
         Dim RecordSet As clsDbtblEmployees.clsDttblEmployees
         Settings = SettingsStore.LoadSettings()
+        ' If textbox is Nothing or empty, display a message
+        If String.IsNullOrEmpty(txtUserName.Text) Then
+
+            ' Display a Message
+            If MsgBox(" You didn't enter a user" & vbLf & vbLf & vbCr _
+             & "Please enter the user name and pasword", vbCritical, _
+             "Logon Error") Then
+            End If
+            Exit Sub
+
+        ElseIf String.IsNullOrEmpty(txtPassword.Text) Then
+
+            ' Display a Message
+            If MsgBox(" You didn't enter a password" & vbLf & vbLf & vbCr _
+             & "Please enter a pasword", vbCritical, _
+             "Logon Error") Then
+            End If
+            Exit Sub
+
+        End If
+
         'Select the employee with this user name from the SQL server.
         RecordSet = clsDbtblEmployees.GetDataTable(New SqlParameter("@UserName", txtUserName.Text))
 
-        'If the total number of record in the recordset is higher than 0 perform the 
-        'following code.
-        If RecordSet.Rows.Count > 0 Then
+        ' If pasword entered in this form = pasword in the SQL Server database,
+        ' the user is allowed in the database and access level for the current user
+        ' is set in globals
 
-            ' If textbox is Nothing or empty, display a message
-            If String.IsNullOrEmpty(txtUserName.Text) Then
+        ' Verifying Password
+        ' An unknown user name fails the same way as a wrong password.
+        If RecordSet.Rows.Count > 0 AndAlso txtPassword.Text.ToUpper() = RecordSet.Rows(0)("Password").ToUpper() Then
+            Dim LoadMessage = New frmLogonSuccessfull()
+            LoadMessage.Show()
 
-                ' Display a Message
-                If MsgBox(" You didn't enter a user" & vbLf & vbLf & vbCr _
-                 & "Please enter the user name and pasword", vbCritical, _
-                 "Logon Error") Then
-                End If
-                Exit Sub
+            blnAccessGranted = True
+            intUserID = RecordSet.Rows(0)("EmployeeID")
+            blnMasterUser = CBool(RecordSet.Rows(0)("Master"))
+            DelaySeconds(2)
+            LoadMessage.Close()
+            ' Opens The Main Form of the Program
+            Dim frmMain As New frmMain
 
-            ElseIf String.IsNullOrEmpty(txtPassword.Text) Then
-
-                ' Display a Message
-                If MsgBox(" You didn't enter a password" & vbLf & vbLf & vbCr _
-                 & "Please enter a pasword", vbCritical, _
-                 "Logon Error") Then
-                End If
-                Exit Sub
-
+            frmMain.txtCurrentUser.Text = (RecordSet.Rows(0)("FirstName") & " " & RecordSet.Rows(0)("LastName"))
+            If RecordSet.Rows(0)("Master") = True Then
+                frmMain.lblMasterUser.Visible = True
+            Else
+                frmMain.lblMasterUser.Visible = False
             End If
 
+            frmMain.WindowState = FormWindowState.Maximized
+            frmMain.Show()
+            ' Closing This Form
+            Me.Close()
+            Exit Sub
 
-            ' If pasword entered in this form = pasword in the SQL Server database,
-            ' the user is allowed in the database and access level for the current user
-            ' is set in globals
+        Else
+            'If logon fails, persmit 3 atempts then close the application.
 
-            ' Verifying Password
-            If txtPassword.Text.ToUpper() = RecordSet.Rows(0)("Password").ToUpper() Then
-                Dim LoadMessage = New frmLogonSuccessfull()
-                LoadMessage.Show()
-
-                blnAccessGranted = True
-                intUserID = RecordSet.Rows(0)("EmployeeID")
-                blnMasterUser = CBool(RecordSet.Rows(0)("Master"))
+            intLogonTries = intLogonTries - 1
+            If intLogonTries = 0 Then
+                Dim frmLogonNot = New frmLogonUnsuccessfull()
+                frmLogonNot.Show()
+                blnAccessGranted = False
+                intUserID = 0
+                blnMasterUser = False
                 DelaySeconds(2)
-                LoadMessage.Close()
-                ' Opens The Main Form of the Program
-                Dim frmMain As New frmMain
-
-                frmMain.txtCurrentUser.Text = (RecordSet.Rows(0)("FirstName") & " " & RecordSet.Rows(0)("LastName"))
-                If RecordSet.Rows(0)("Master") = True Then
-                    frmMain.lblMasterUser.Visible = True
-                Else
-                    frmMain.lblMasterUser.Visible = False
-                End If
-
-                frmMain.WindowState = FormWindowState.Maximized
-                frmMain.Show()
-                ' Closing This Form
-                Me.Close()
+                frmLogonNot.Close()
+                Application.Exit()
                 Exit Sub
-
             Else
-                'If logon fails, persmit 3 atempts then close the application.
-
-                intLogonTries = intLogonTries - 1
-                If intLogonTries = 0 Then
-                    Dim frmLogonNot = New frmLogonUnsuccessfull()
-                    frmLogonNot.Show()
-                    blnAccessGranted = False
-                    intUserID = 0
-                    blnMasterUser = False
-                    DelaySeconds(2)
-                    frmLogonNot.Close()
-                    Application.Exit()
-                    Exit Sub
-                Else
-                    ' Wrong Password
-                    If MsgBox("Password is Incorrect " & vbLf & vbLf & vbCr _
-                     & "Please Try Again", vbCritical, _
-                     "Logon Unsuccessfull") Then
-                    End If
-                    ' Disable Access
-                    blnAccessGranted = False
-                    intUserID = 0
-                    blnMasterUser = False
-
-                    'Set focus on the password textbox
-                    txtPassword.Focus()
-                    Exit Sub
-
+                ' Wrong Password
+                If MsgBox("Password is Incorrect " & vbLf & vbLf & vbCr _
+                 & "Please Try Again", vbCritical, _
+                 "Logon Unsuccessfull") Then
                 End If
+                ' Disable Access
+                blnAccessGranted = False
+                intUserID = 0
+                blnMasterUser = False
+
+                'Set focus on the password textbox
+                txtPassword.Focus()
+                Exit Sub
 
             End If
 
         End If
+
         Exit Sub
 
         'Checking Good Password
@@ -137,6 +132,8 @@ Err_Form_frmLogon_CheckGoodPassword:
 
     Private Sub frmLogon_Load(sender As Object, e As EventArgs) Handles MyBase.Load
         Try
+            ' Three attempts, counted down by CheckLogon.
+            intLogonTries = 3
             Syncfusion.Licensing.SyncfusionLicenseProvider.RegisterLicense(AppSettings.SyncfusionKey)
             Settings = SettingsStore.LoadSettings()
         Catch

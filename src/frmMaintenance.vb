@@ -1,5 +1,5 @@
 ''' <summary>
-''' Its handlers only create and show other forms.
+''' Its handlers create and show other forms; Memo opens the help document.
 ''' </summary>
 Public Class frmMaintenance
 
@@ -63,6 +63,27 @@ Public Class frmMaintenance
             End If
         End Using
 
+    End Sub
+
+    '============================================================================
+    Private Sub btnLabel_Click(sender As Object, e As EventArgs) Handles btnLabel.Click
+        Dim frmLabelLayout = New frmLabelLayout
+        frmLabelLayout.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnSetupandDebuggging_Click(sender As Object, e As EventArgs) Handles btnSetupandDebuggging.Click
+        Dim frmDebugging = New frmDebugging
+        frmDebugging.Show()
+    End Sub
+
+    '============================================================================
+    Private Sub btnMemo_Click(sender As Object, e As EventArgs) Handles btnMemo.Click
+        Try
+            OpenWordDocumentNoOle("Maintenance.doc")
+        Catch ex As Exception
+            MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmMaintenance.btnMemo_Click")
+        End Try
     End Sub
 
 End Class
