@@ -38,6 +38,12 @@ Namespace Infragistics.Win.UltraWinGrid
                 Const WM_SYSKEYDOWN As Integer = &H104
                 If msg.Msg = WM_KEYDOWN OrElse msg.Msg = WM_SYSKEYDOWN Then
                     If m_Owner.RaiseKeyDown(keyData) Then Return True
+                    ' Down from the last row goes on to a new row where the layout allows an add row.
+                    If keyData = Keys.Down AndAlso m_Owner.AllowsAddRow() AndAlso Me.CurrentCell IsNot Nothing AndAlso Me.CurrentCell.RowIndex = m_Owner.ListCount - 1 Then
+                        Me.EndEdit()
+                        m_Owner.AddNewRow()
+                        Return True
+                    End If
                 End If
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End Function
@@ -244,9 +250,6 @@ Namespace Infragistics.Win.UltraWinGrid
         ' Shows the layout's behaviour settings and cheap appearance settings on the view.
         Private Sub ApplyLayout()
             Dim aOverride As UltraGridOverride = m_Layout.Override
-            Dim blnAddRow As Boolean = aOverride.AllowAddNew = AllowAddNew.FixedAddRowOnTop OrElse aOverride.AllowAddNew = AllowAddNew.TemplateOnBottom OrElse aOverride.AllowAddNew = AllowAddNew.Yes
-
-            If m_View.AllowUserToAddRows <> blnAddRow Then m_View.AllowUserToAddRows = blnAddRow
             m_View.AllowUserToDeleteRows = aOverride.AllowDelete <> Infragistics.Win.DefaultableBoolean.False
             m_View.ReadOnly = aOverride.AllowUpdate = Infragistics.Win.DefaultableBoolean.False
             m_View.RowHeadersVisible = aOverride.RowSelectors <> Infragistics.Win.DefaultableBoolean.False
@@ -272,6 +275,13 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
             ApplyColumnOrder()
         End Sub
+
+        ' The view's own new row does not work with rows added through the list under Mono, so the
+        ' add row is reached by Down from the last row (GridView.ProcessCmdKey) or by AddNew.
+        Friend Function AllowsAddRow() As Boolean
+            Dim aAllow As AllowAddNew = m_Layout.Override.AllowAddNew
+            Return aAllow = AllowAddNew.FixedAddRowOnTop OrElse aAllow = AllowAddNew.TemplateOnBottom OrElse aAllow = AllowAddNew.Yes
+        End Function
 
         Friend Sub ApplyColumn(aColumn As UltraGridColumn)
             Dim dgvColumn As DataGridViewColumn = aColumn.ViewColumn
@@ -573,15 +583,17 @@ Namespace Infragistics.Win.UltraWinGrid
             If Not CommitRow(objItem) Then e.Cancel = True
         End Sub
 
+        ' The view writes an edited value into its item; an item put into edit mode first keeps the
+        ' value pending until the row is committed, as the whole row is committed at once.
+        Private Sub m_View_CellBeginEdit(sender As Object, e As DataGridViewCellCancelEventArgs) Handles m_View.CellBeginEdit
+            If m_Binding OrElse e.RowIndex < 0 OrElse e.RowIndex >= ListCount Then Exit Sub
+            Dim drvRow As DataRowView = TryCast(m_List(e.RowIndex), DataRowView)
+            If drvRow IsNot Nothing AndAlso Not drvRow.IsNew AndAlso Not drvRow.IsEdit Then drvRow.BeginEdit()
+        End Sub
+
         Private Sub m_View_CellValueChanged(sender As Object, e As DataGridViewCellEventArgs) Handles m_View.CellValueChanged
             If m_Binding OrElse e.RowIndex < 0 OrElse e.RowIndex >= ListCount Then Exit Sub
             If Not m_Dirty.Contains(m_List(e.RowIndex)) Then m_Dirty.Add(m_List(e.RowIndex))
-        End Sub
-
-        ' A row the user starts in the add row gets the column defaults and InitializeRow.
-        Private Sub m_View_UserAddedRow(sender As Object, e As DataGridViewRowEventArgs) Handles m_View.UserAddedRow
-            Dim intIndex As Integer = e.Row.Index - 1
-            If intIndex >= 0 AndAlso intIndex < ListCount Then InitializeNewRow(m_List(intIndex))
         End Sub
 
         Private Sub m_View_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles m_View.CurrentCellDirtyStateChanged

@@ -1,0 +1,115 @@
+Imports Infragistics.Win.UltraWinGrid
+
+''' <summary>
+''' The jobs that rest on the grid and combo stand-in: a boats grid bound to its table that follows
+''' the record boxes and saves a name typed into a cell, the absent-boats grid laid out on load with
+''' boat names shown for the stored IDs, and a destination combo whose value and selected row fill
+''' the destination label.
+''' </summary>
+<Collection("Database")>
+Public Class GridTests
+
+    Private ReadOnly m_fixture As DatabaseFixture
+
+    Public Sub New(fixture As DatabaseFixture)
+        m_fixture = fixture
+    End Sub
+
+    Private Function AddBoat(strName As String) As Integer
+        m_fixture.Execute("INSERT INTO tblBoat (BoatName, BoatLicenseNo, BoatReal) VALUES (@Name, @License, 1)",
+                          New SqlParameter("@Name", strName), New SqlParameter("@License", "L-" & strName))
+        Return CInt(m_fixture.Scalar("SELECT BoatID FROM tblBoat WHERE BoatName = @Name", New SqlParameter("@Name", strName)))
+    End Function
+
+    Private Function AddDestination(strName As String) As Integer
+        m_fixture.Execute("INSERT INTO tblDestination (DestinationName, DestinationLocal, DestinationStock, DestinationWeightResolution) VALUES (@Name, 1, 0, 1)",
+                          New SqlParameter("@Name", strName))
+        Return CInt(m_fixture.Scalar("SELECT DestinationID FROM tblDestination WHERE DestinationName = @Name", New SqlParameter("@Name", strName)))
+    End Function
+
+    ''' <summary>Types a text into a cell as a user does: edit mode, the editor's text, leave the editor.</summary>
+    Private Shared Sub TypeIntoCell(ugGrid As UltraGrid, aCell As UltraGridCell, strText As String)
+        ugGrid.ActiveCell = aCell
+        ugGrid.PerformAction(UltraGridAction.EnterEditMode)
+        Application.DoEvents()
+        ugGrid.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = strText
+        ugGrid.PerformAction(UltraGridAction.ExitEditMode)
+    End Sub
+
+    <Fact>
+    Public Sub BoatNameTypedIntoTheGridIsSavedWhenTheRowIsLeft()
+        Dim intBoatA As Integer = AddBoat("Grid Boat A")
+        Dim intBoatB As Integer = AddBoat("Grid Boat B")
+        Using frm As New frmBoat
+            frm.Show()
+            Application.DoEvents()
+            Dim ugBoats As UltraGrid = frm.ugBoats
+            Dim rowA As UltraGridRow = ugBoats.Rows.Single(Function(r) CInt(r.Cells("ID").Value) = intBoatA)
+            Dim rowB As UltraGridRow = ugBoats.Rows.Single(Function(r) CInt(r.Cells("ID").Value) = intBoatB)
+
+            ' Selecting a boat in the grid moves the record boxes bound to the same table.
+            ugBoats.ActiveRow = rowB
+            Assert.Equal("Grid Boat B", frm.txtBoatName.Text)
+
+            TypeIntoCell(ugBoats, rowA.Cells("Name"), "Grid Boat A renamed")
+            ' Not saved while the row is still being edited.
+            Assert.Equal("Grid Boat A", m_fixture.Scalar("SELECT BoatName FROM tblBoat WHERE BoatID = @ID", New SqlParameter("@ID", intBoatA)))
+            ugBoats.ActiveRow = rowB
+            Application.DoEvents()
+
+            Assert.Equal("Grid Boat A renamed", m_fixture.Scalar("SELECT BoatName FROM tblBoat WHERE BoatID = @ID", New SqlParameter("@ID", intBoatA)))
+            Assert.Equal("Grid Boat B", m_fixture.Scalar("SELECT BoatName FROM tblBoat WHERE BoatID = @ID", New SqlParameter("@ID", intBoatB)))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AbsentBoatsGridIsLaidOutOnLoadAndShowsTheBoatNameForAStoredBoatID()
+        Dim intBoat As Integer = AddBoat("Grid Absent Boat")
+        Using frm As New frmBoatAbsent
+            frm.Show()
+            Application.DoEvents()
+            Dim aBand As UltraGridBand = frm.ugBoatAbsent.DisplayLayout.Bands(0)
+
+            Assert.Equal("Boat", aBand.Columns("AbsentBoatID").Header.Caption)
+            Assert.Equal(0, aBand.Columns("AbsentBoatID").Header.VisiblePosition)
+            Assert.Equal(2, aBand.Columns("AbsentNote").Header.VisiblePosition)
+            Assert.True(aBand.Columns("AbsentID").Hidden)
+
+            ' A new row starts with empty (DBNull) cells; the boat cell stores the ID and shows the name.
+            Dim aRow As UltraGridRow = aBand.AddNew()
+            Assert.True(aRow.IsAddRow)
+            Assert.IsType(Of DBNull)(aRow.Cells("AbsentBoatID").Value)
+            aRow.Cells("AbsentBoatID").Value = intBoat
+            Assert.Equal("Grid Absent Boat", aRow.Cells("AbsentBoatID").Text)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DestinationComboValueFillsTheDestinationLabelFromItsSelectedRow()
+        Dim intDestA As Integer = AddDestination("Grid Dest A")
+        Dim intDestB As Integer = AddDestination("Grid Dest B")
+        Using frm As New frmBulkPrintDestination With {.SheetID = 1}
+            frm.Show()
+            Application.DoEvents()
+            ' Load selects the first destination, whose name the label shows.
+            Assert.NotNull(frm.ucDestinations.Value)
+            Assert.Equal(CStr(frm.ucDestinations.SelectedRow.Cells("DestinationName").Value), frm.lblDestination.Text)
+
+            frm.ucDestinations.Value = intDestB
+            Assert.Equal("Grid Dest B", frm.lblDestination.Text)
+
+            ' A pick from the list changes the value and the label too.
+            frm.ucDestinations.SelectedIndex = frm.ucDestinations.Items.IndexOf(CStr(intDestA))
+            Assert.Equal(intDestA, CInt(frm.ucDestinations.Value))
+            Assert.Equal("Grid Dest A", frm.lblDestination.Text)
+
+            frm.ucDestinations.Value = Nothing
+            Assert.Null(frm.ucDestinations.Value)
+            Assert.Equal("", frm.lblDestination.Text)
+            frm.Close()
+        End Using
+    End Sub
+
+End Class
