@@ -56,9 +56,10 @@ Public Class frmBulkPrintDestination
 
             dtLabels = clsDbGeneral.GetDataTable("SELECT tblBin.BinID FROM tblBin WHERE (((tblBin.BinDestinationID)=" & CLng(ucDestinations.Value) & ") AND ((tblBin.BinSheetID)=" & SheetID & "));")
 
+            ' One label for each bin of the sheet and destination, up to the quantity asked.
             For Each dr In dtLabels.Rows
 
-                Do While intPrintQuantity > 0 And Not blnAbort
+                If intPrintQuantity > 0 And Not blnAbort Then
 
                     lblPrompt.Text = "Printing Labels " & intPrintCount & " of " & txtPrintQty.Text & " ..."
 
@@ -72,7 +73,7 @@ Public Class frmBulkPrintDestination
                     ' Leaves both loops at once, so no further bins are read after an abort.
                     If blnAbort = True Then GoTo ExitPrint
 
-                Loop
+                End If
 
             Next
 ExitPrint:
@@ -130,6 +131,10 @@ ExitPrint:
     Private Sub ucDestinations_ValueChanged(sender As Object, e As EventArgs) Handles ucDestinations.ValueChanged
 
         SetComboLabel(ucDestinations, lblDestination, "DestinationName")
+        ' The quantity offered is the number of the sheet's bins for this destination.
+        If IsNumeric(ucDestinations.Value) Then
+            txtPrintQty.Text = GetSheetDestinationBinCount(SheetID, ucDestinations.Value)
+        End If
 
     End Sub
 

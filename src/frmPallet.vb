@@ -256,7 +256,8 @@ Public Class frmPallet
                 End If
 
             End If
-            If Not IsNull(txtSpecies.Text) Then
+            ' An empty species box adds no species condition.
+            If Not String.IsNullOrWhiteSpace(txtSpecies.Text) Then
                 If blnAND = True Then m_strFilter &= " AND "
                 ' The brackets keep the species Or terms together, so they cannot bind with the
                 ' surrounding AND conditions.
@@ -277,13 +278,14 @@ Public Class frmPallet
     End Sub
     ''' <summary>
     ''' Turns a delimited list into Or'ed Like tests on PalletFishSpecies. For example, "3,6"
-    ''' becomes "[PalletFishSpecies] Like '%[,3:]%' Or [PalletFishSpecies] Like '%[,6:]%'". On any
-    ''' error it reports the problem and returns the terms built so far.
+    ''' becomes "[PalletFishSpecies] Like '%,3:%' Or [PalletFishSpecies] Like '%,6:%'", which find
+    ''' the entries ",3:" and ",6:" of the ",species:count," list. On any error it reports the
+    ''' problem and returns the terms built so far.
     ''' </summary>
     Private Function MakeFilterString(ByVal strData As String, ByVal strChar As String) As String
         Dim strPart As String = ""
-        Dim StrFilter As String = "[PalletFishSpecies] Like '%[,"
-        Dim End1 As String = ":]%'"
+        Dim StrFilter As String = "[PalletFishSpecies] Like '%,"
+        Dim End1 As String = ":%'"
         Dim strThis As String
         Dim iPointer As Integer
         Dim boolRunOnce As Boolean
@@ -504,7 +506,7 @@ Public Class frmPallet
     End Sub
     Private Sub ucSpecies_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles ucSpecies.ValueChanged
         Try
-            SetComboLabel(ucSpecies, txtSpecies, "FishSpeciesName")
+            SetComboLabel(ucSpecies, txtSpecies, "FishSpeciesID")
         Catch ex As Exception
             MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmPallet.ucSpecies_ValueChanged")
         End Try

@@ -209,14 +209,17 @@ Public Class frmPalletBins
 
             ' Bins are picked by BinMark, so this must run before the marks are cleared on the
             ' next line. PalletID defaults to 0 if the caller never sets it.
-            RunSql("UPDATE tblBin SET tblBin.BinPalletID = " & Me.PalletID & " WHERE tblBin.BinMark = 1;")
+            ' Only unallocated bins are taken: the stock reports leave BinMark set on the bins of
+            ' the selected pallets, and Select All marks every bin that meets the filter.
+            RunSql("UPDATE tblBin SET tblBin.BinPalletID = " & Me.PalletID & " WHERE tblBin.BinMark = 1 AND (tblBin.BinPalletID = 0 OR tblBin.BinPalletID IS NULL);")
             ' Clears the mark on every bin in tblBin, not only on the rows shown in the grid.
             RunSql("UPDATE tblBin SET tblBin.BinMark = 0;")
 
             ' Runs after the assignment so CheckPalletSpecies sees the newly added bins. CInt
             ' raises an overflow error for a PalletID above 2,147,483,647, and the catch below
-            ' reports it.
-            RunSql(qrySetFishSpecies(CInt(Me.PalletID), CheckPalletSpecies(Me.PalletID)))
+            ' reports it. qrySetFishSpecies puts the value into the SQL as given, so the list is
+            ' quoted here.
+            RunSql(qrySetFishSpecies(CInt(Me.PalletID), "'" & CheckPalletSpecies(Me.PalletID) & "'"))
 
             'Update the pallet form.
             If Not m_frmPalletNew Is Nothing Then
@@ -270,7 +273,7 @@ Public Class frmPalletBins
 
         Try
 
-            SetComboLabel(ucProducts, lblProduct, "ProductDescription")
+            SetComboLabel(ucProducts, lblProduct, "Product")
 
         Catch ex As Exception
 

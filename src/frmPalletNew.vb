@@ -55,7 +55,14 @@ Public Class frmPalletNew
         End If
     End Sub
 
+    ''' <summary>
+    ''' Reloads the listing of the pallet form that opened this one, so it shows the changes made
+    ''' here. The pallet form may have been closed meanwhile.
+    ''' </summary>
     Private Sub RefreshPallets()
+        If PalletForm IsNot Nothing AndAlso Not PalletForm.IsDisposed Then
+            PalletForm.SetPalletListing()
+        End If
     End Sub
 
     Private Sub SetDestinationsCombo()

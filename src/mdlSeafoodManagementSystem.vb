@@ -1466,8 +1466,13 @@ L0:
                         clsDbtblPallets.Update(drPalletRow("PalletID"), New SqlParameter("@PalletSelect", True))
                         lngQTY = lngQTY - 1
                         If lngQTY = 0 Then
-                            ' Close the Auto select entyry.
-                            clsDbtblPallets.Update(drPalletRow("PalletID"), New SqlParameter("@fldPalletAutoCompleted", True))
+                            ' Close the Auto select entyry. tblPalletAuto has no key, so the entry
+                            ' is found by its values.
+                            clsDbGeneral.RunSql("UPDATE [tblPalletAuto] SET [fldPalletAutoCompleted] = 1 WHERE [fldPalletAutoQTY] = @fldPalletAutoQTY AND [fldPalletAutoMinSize] = @fldPalletAutoMinSize AND [fldPalletAutoMaxSize] = @fldPalletAutoMaxSize AND [fldPalletAutoSpeciesID] = @fldPalletAutoSpeciesID",
+                                                New List(Of SqlParameter) From {New SqlParameter("@fldPalletAutoQTY", drAutoRow("fldPalletAutoQTY")),
+                                                                                New SqlParameter("@fldPalletAutoMinSize", drAutoRow("fldPalletAutoMinSize")),
+                                                                                New SqlParameter("@fldPalletAutoMaxSize", drAutoRow("fldPalletAutoMaxSize")),
+                                                                                New SqlParameter("@fldPalletAutoSpeciesID", drAutoRow("fldPalletAutoSpeciesID"))})
                         End If
                     End If
                 Next
