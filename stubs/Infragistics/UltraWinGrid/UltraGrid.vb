@@ -488,7 +488,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' Commits one row: BeforeRowUpdate (which may cancel), the data source update, AfterRowUpdate.
         ' Returns False when the row was kept back.
-        Private Function CommitRow(objItem As Object) As Boolean
+        Private Function CommitRow(objItem As Object, Optional blnFromView As Boolean = False) As Boolean
             If Not IsDirty(objItem) Then
                 m_Dirty.Remove(objItem)
                 Return True
@@ -499,9 +499,41 @@ Namespace Infragistics.Win.UltraWinGrid
             If eBefore.Cancel Then Return False
             m_Dirty.Remove(objItem)
             If TypeOf objItem Is System.ComponentModel.IEditableObject Then CType(objItem, System.ComponentModel.IEditableObject).EndEdit()
+            ' While the view is moving between rows it is rebuilt once it has finished.
+            If Not blnFromView Then
+                SyncView()
+            ElseIf m_View.IsHandleCreated Then
+                m_View.BeginInvoke(New MethodInvoker(AddressOf SyncView))
+            End If
             RaiseEvent AfterRowUpdate(Me, New RowEventArgs(aRow))
             Return True
         End Function
+
+        ' Mono's view shows a committed new row twice; it is rebuilt from the list when its row
+        ' count no longer matches, keeping the current cell.
+        Private Sub SyncView()
+            If m_List Is Nothing OrElse m_View.Rows.Count = ListCount Then Exit Sub
+            Dim intRow As Integer = -1
+            Dim intColumn As Integer = -1
+            If m_View.CurrentCell IsNot Nothing Then
+                intRow = m_View.CurrentCell.RowIndex
+                intColumn = m_View.CurrentCell.ColumnIndex
+            End If
+            Dim blnBinding As Boolean = m_Binding
+            m_Binding = True
+            Try
+                Dim objSource As Object = m_View.DataSource
+                m_View.DataSource = Nothing
+                m_View.DataSource = objSource
+                If intRow >= 0 AndAlso intRow < m_View.Rows.Count AndAlso intColumn >= 0 AndAlso m_View.Columns(intColumn).Visible Then
+                    m_View.CurrentCell = m_View.Rows(intRow).Cells(intColumn)
+                End If
+            Catch ex As InvalidOperationException
+            Finally
+                m_Binding = blnBinding
+            End Try
+            ApplyLayout()
+        End Sub
 
         ' Commits the cell being edited and every changed row to the data source.
         Public Sub UpdateData()
@@ -573,6 +605,7 @@ Namespace Infragistics.Win.UltraWinGrid
                     m_List.Remove(objItem)
                 End If
             Next
+            SyncView()
             RaiseEvent AfterRowsDeleted(Me, EventArgs.Empty)
             CheckActiveRowChanged()
         End Sub
@@ -580,7 +613,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private Sub m_View_RowValidating(sender As Object, e As DataGridViewCellCancelEventArgs) Handles m_View.RowValidating
             If m_Binding OrElse e.RowIndex < 0 OrElse e.RowIndex >= ListCount Then Exit Sub
             Dim objItem As Object = m_List(e.RowIndex)
-            If Not CommitRow(objItem) Then e.Cancel = True
+            If Not CommitRow(objItem, True) Then e.Cancel = True
         End Sub
 
         ' The view writes an edited value into its item; an item put into edit mode first keeps the
