@@ -235,6 +235,22 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        ' The texts of the list, for a grid cell's editor.
+        Friend Function ItemTexts() As String()
+            Dim lstTexts As New List(Of String)
+            If m_List IsNot Nothing Then
+                For intIndex As Integer = 0 To m_List.Count - 1
+                    lstTexts.Add(ItemText(intIndex))
+                Next
+            End If
+            Return lstTexts.ToArray()
+        End Function
+
+        ' Raised for a grid cell that uses this combo as its value list.
+        Friend Sub RaiseItemNotInList(e As Infragistics.Win.UltraWinEditors.ValidationErrorEventArgs)
+            RaiseEvent ItemNotInList(Me, e)
+        End Sub
+
         Private Function GetText(objValue As Object) As String Implements IValueList.GetText
             Dim intIndex As Integer = FindValue(objValue)
             If intIndex < 0 Then Return Nothing

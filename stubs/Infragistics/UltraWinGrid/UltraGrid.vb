@@ -49,6 +49,26 @@ Namespace Infragistics.Win.UltraWinGrid
             End Function
         End Class
 
+        ' A text cell that takes a value-list column's shown text back as the list's value. A text
+        ' not in the list raises the list's ItemNotInList and is refused.
+        Friend Class GridTextCell
+            Inherits DataGridViewTextBoxCell
+
+            Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As System.ComponentModel.TypeConverter, valueTypeConverter As System.ComponentModel.TypeConverter) As Object
+                Dim aColumn As UltraGridColumn = If(Me.OwningColumn Is Nothing, Nothing, TryCast(Me.OwningColumn.Tag, UltraGridColumn))
+                If aColumn Is Nothing OrElse aColumn.ValueList Is Nothing Then
+                    Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
+                End If
+                Dim strText As String = Convert.ToString(formattedValue)
+                If strText = "" Then Return DBNull.Value
+                Dim blnFound As Boolean
+                Dim objValue As Object = aColumn.ValueList.GetValue(strText, blnFound)
+                If blnFound Then Return objValue
+                If aColumn.Band.Layout.Grid IsNot Nothing Then aColumn.Band.Layout.Grid.RaiseItemNotInList(aColumn)
+                Throw New FormatException("'" & strText & "' is not in the list.")
+            End Function
+        End Class
+
         Private WithEvents m_View As GridView
         Private ReadOnly m_Layout As UltraGridLayout
         Private ReadOnly m_Rows As RowsCollection
@@ -160,7 +180,9 @@ Namespace Infragistics.Win.UltraWinGrid
                         dgvColumn = New DataGridViewCheckBoxColumn()
                     Else
                         dgvColumn = New DataGridViewTextBoxColumn()
+                        dgvColumn.CellTemplate = New GridTextCell()
                     End If
+                    dgvColumn.Tag = aColumn
                     dgvColumn.Name = pdProperty.Name
                     dgvColumn.DataPropertyName = pdProperty.Name
                     dgvColumn.HeaderText = pdProperty.Name
@@ -665,26 +687,47 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
-        Private Sub m_View_CellParsing(sender As Object, e As DataGridViewCellParsingEventArgs) Handles m_View.CellParsing
-            If e.ColumnIndex < 0 Then Exit Sub
-            Dim aColumn As UltraGridColumn = ColumnFor(m_View.Columns(e.ColumnIndex))
-            If aColumn Is Nothing OrElse aColumn.ValueList Is Nothing Then Exit Sub
-            Dim blnFound As Boolean
-            Dim objValue As Object = aColumn.ValueList.GetValue(Convert.ToString(e.Value), blnFound)
-            If blnFound Then
-                e.Value = objValue
-                e.ParsingApplied = True
-            End If
-        End Sub
-
         ' A value the view cannot show or parse is left as it is instead of raising a dialog.
         Private Sub m_View_DataError(sender As Object, e As DataGridViewDataErrorEventArgs) Handles m_View.DataError
             e.ThrowException = False
+            ' A value-list text not in the list keeps the cell in edit mode when RetainFocus asked so.
+            If m_RetainFocus Then
+                e.Cancel = True
+                m_RetainFocus = False
+            End If
+        End Sub
+
+        Private m_RetainFocus As Boolean
+
+        ' Raises ItemNotInList of the column's value list for a text not in it.
+        Friend Sub RaiseItemNotInList(aColumn As UltraGridColumn)
+            Dim ucList As UltraCombo = TryCast(aColumn.ValueList, UltraCombo)
+            If ucList Is Nothing Then Exit Sub
+            Dim eNotInList As New Infragistics.Win.UltraWinEditors.ValidationErrorEventArgs()
+            ucList.RaiseItemNotInList(eNotInList)
+            m_RetainFocus = eNotInList.RetainFocus
         End Sub
 
         Private Sub m_View_EditingControlShowing(sender As Object, e As DataGridViewEditingControlShowingEventArgs) Handles m_View.EditingControlShowing
             ' The form's ActiveControl is then the editor; its name carries the grid's name.
             e.Control.Name = Me.Name
+            ' A value-list cell's editor drops down the list's texts as the user types.
+            Dim txtEditor As TextBox = TryCast(e.Control, TextBox)
+            If txtEditor Is Nothing OrElse m_View.CurrentCell Is Nothing Then Exit Sub
+            Dim aColumn As UltraGridColumn = ColumnFor(m_View.Columns(m_View.CurrentCell.ColumnIndex))
+            Dim ucList As UltraCombo = If(aColumn Is Nothing, Nothing, TryCast(aColumn.ValueList, UltraCombo))
+            Try
+                If ucList IsNot Nothing Then
+                    Dim acsTexts As New AutoCompleteStringCollection()
+                    acsTexts.AddRange(ucList.ItemTexts())
+                    txtEditor.AutoCompleteCustomSource = acsTexts
+                    txtEditor.AutoCompleteSource = AutoCompleteSource.CustomSource
+                    txtEditor.AutoCompleteMode = AutoCompleteMode.SuggestAppend
+                Else
+                    txtEditor.AutoCompleteMode = AutoCompleteMode.None
+                End If
+            Catch ex As NotImplementedException
+            End Try
         End Sub
 
 #End Region
