@@ -27,8 +27,10 @@ Public Class GridTests
         Return CInt(m_fixture.Scalar("SELECT DestinationID FROM tblDestination WHERE DestinationName = @Name", New SqlParameter("@Name", strName)))
     End Function
 
-    ''' <summary>Types a text into a cell as a user does: edit mode, the editor's text, leave the editor.</summary>
+    ''' <summary>Types a text into a cell as a user does: focus, edit mode, the editor's text, leave the editor.</summary>
     Private Shared Sub TypeIntoCell(ugGrid As UltraGrid, aCell As UltraGridCell, strText As String)
+        ugGrid.Focus()
+        Application.DoEvents()
         ugGrid.ActiveCell = aCell
         ugGrid.PerformAction(UltraGridAction.EnterEditMode)
         Application.DoEvents()
@@ -83,6 +85,41 @@ Public Class GridTests
             aRow.Cells("AbsentBoatID").Value = intBoat
             Assert.Equal("Grid Absent Boat", aRow.Cells("AbsentBoatID").Text)
             frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SheetBinGridRefusesADestinationNotInTheListAndTakesOneThatIs()
+        Dim intDestA As Integer = AddDestination("Grid Sheet Dest A")
+        Dim intDestB As Integer = AddDestination("Grid Sheet Dest B")
+        Dim intBoat As Integer = AddBoat("Grid Sheet Boat")
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName) VALUES ('Grid', 'Sheets')")
+        Dim intEmployee As Integer = CInt(m_fixture.Scalar("SELECT MAX(EmployeeID) FROM tblEmployees"))
+        m_fixture.Execute("INSERT INTO tblSheets (SheetDate, SheetEmployeeID, SheetSnapshot, SheetDailyStaff) VALUES (@Date, @Employee, 0, 0)",
+                          New SqlParameter("@Date", Date.Today), New SqlParameter("@Employee", intEmployee))
+        Dim intSheet As Integer = CInt(m_fixture.Scalar("SELECT MAX(SheetID) FROM tblSheets"))
+        m_fixture.Execute("INSERT INTO tblBin (BinSheetID, BinDate, BinTime, BinDestinationID, BinBoatID, BinFishSpeciesID, BinProductID, BinTotalWeight, BinTotalCount, BinMix, BinSplit, BoxSerialNo) " &
+                          "VALUES (@Sheet, @Date, @Date, @Dest, @Boat, 1, 1, 0, 0, 0, 0, 'L1')",
+                          New SqlParameter("@Sheet", intSheet), New SqlParameter("@Date", Date.Now), New SqlParameter("@Dest", intDestA), New SqlParameter("@Boat", intBoat))
+        Dim intBin As Integer = CInt(m_fixture.Scalar("SELECT MAX(BinID) FROM tblBin"))
+
+        Using answerer As New DialogAnswerer(DialogResult.OK)
+            Using frm As New frmSheets
+                frm.Show()
+                Application.DoEvents()
+                Dim ugBins As UltraGrid = frm.ugSheetBinSubForm
+                Dim rowBin As UltraGridRow = ugBins.Rows.Single(Function(r) CInt(r.Cells("BinID").Value) = intBin)
+
+                TypeIntoCell(ugBins, rowBin.Cells("BinDestinationID"), "999999")
+                Assert.Contains("Item is not in list!", answerer.Texts)
+                Assert.Equal(intDestA, CInt(rowBin.Cells("BinDestinationID").Value))
+
+                ugBins.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = CStr(intDestB)
+                ugBins.UpdateData()
+                Application.DoEvents()
+                Assert.Equal(intDestB, CInt(m_fixture.Scalar("SELECT BinDestinationID FROM tblBin WHERE BinID = @Bin", New SqlParameter("@Bin", intBin))))
+                frm.Close()
+            End Using
         End Using
     End Sub
 
