@@ -38,8 +38,10 @@ Namespace Infragistics.Win.UltraWinGrid
                 Const WM_SYSKEYDOWN As Integer = &H104
                 If msg.Msg = WM_KEYDOWN OrElse msg.Msg = WM_SYSKEYDOWN Then
                     If m_Owner.RaiseKeyDown(keyData) Then Return True
-                    ' Down from the last row goes on to a new row where the layout allows an add row.
-                    If keyData = Keys.Down AndAlso m_Owner.AllowsAddRow() AndAlso Me.CurrentCell IsNot Nothing AndAlso Me.CurrentCell.RowIndex = m_Owner.ListCount - 1 Then
+                    ' Down from the last row (or in an empty grid) goes on to a new row where the layout
+                    ' allows an add row.
+                    If keyData = Keys.Down AndAlso m_Owner.AllowsAddRow() AndAlso m_Owner.DataSource IsNot Nothing AndAlso
+                       ((Me.CurrentCell Is Nothing AndAlso m_Owner.ListCount = 0) OrElse (Me.CurrentCell IsNot Nothing AndAlso Me.CurrentCell.RowIndex = m_Owner.ListCount - 1)) Then
                         Me.EndEdit()
                         m_Owner.AddNewRow()
                         Return True
@@ -172,8 +174,9 @@ Namespace Infragistics.Win.UltraWinGrid
                 m_List = ResolveList(objSource)
 
                 For Each pdProperty As System.ComponentModel.PropertyDescriptor In ItemProperties(m_List)
-                    ' Child relations of a DataSet are not shown (all data here is single-band).
-                    If GetType(IList).IsAssignableFrom(pdProperty.PropertyType) Then Continue For
+                    ' Child relations of a DataSet are not shown (all data here is single-band); a Byte()
+                    ' value (a rowversion) is a column.
+                    If GetType(IList).IsAssignableFrom(pdProperty.PropertyType) AndAlso pdProperty.PropertyType IsNot GetType(Byte()) Then Continue For
                     Dim aColumn As New UltraGridColumn(aBand, pdProperty.Name, pdProperty.PropertyType)
                     Dim dgvColumn As DataGridViewColumn
                     If pdProperty.PropertyType Is GetType(Boolean) Then
