@@ -3,7 +3,7 @@ Imports System.Reflection
 ''' <summary>
 ''' The forms' resources (.resx beside each form, My/Resources/Resources.resx): every form and user
 ''' control of the program reads its images, icons and strings while it is created, and shows them
-''' when it is shown.
+''' when it is shown; neither may fail, nor may the form's own error handlers report an error.
 ''' </summary>
 <Collection("Database")>
 Public Class ResourcesTests
@@ -28,6 +28,7 @@ Public Class ResourcesTests
                 For Each typControl As Type In typControls
                     Dim ctrControl As Control = Nothing
                     Dim frmHost As Form = Nothing
+                    Dim intMessagesBefore As Integer = daAnswerer.Texts.Count
                     lstThreadExceptions.Clear()
                     Try
                         If typControl Is GetType(frmPalletBins) Then
@@ -63,6 +64,10 @@ Public Class ResourcesTests
                     End Try
                     For Each ex As Exception In lstThreadExceptions
                         lstFailures.Add(typControl.Name & " (shown): " & ex.GetType().Name & ": " & ex.Message)
+                    Next
+                    ' A form's own error handler reports what went wrong in a message box.
+                    For Each strText As String In daAnswerer.Texts.Skip(intMessagesBefore)
+                        lstFailures.Add(typControl.Name & " (message): " & strText)
                     Next
                 Next
             Finally
