@@ -70,9 +70,6 @@ Public Class frmMain
 
                 Dim oLogon As New frmLogon
                 oLogon.ShowDialog()
-                ' A successful logon has opened a new main window, so this one closes with its
-                ' timers; if the logon was closed instead, nothing else keeps the program open.
-                Me.Close()
             Case "Exit"
                 If MsgBox("Are You Sure You Want to Exit ?", MsgBoxStyle.YesNo, "Exit Program") = MsgBoxResult.Yes Then
                     Application.Exit()
