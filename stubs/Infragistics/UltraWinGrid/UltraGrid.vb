@@ -49,6 +49,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 End If
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End Function
+
+            ' Keys typed into the editor go to the form's KeyPreview first, as keys typed into the
+            ' view itself do (Mono's view keeps the editor's keys to itself).
+            Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
+                If Me.EditingControl IsNot Nothing AndAlso m.HWnd <> Me.Handle AndAlso m_Owner.PreviewKeyOnParent(m) Then Return True
+                Return MyBase.ProcessKeyPreview(m)
+            End Function
         End Class
 
         ' A text cell that takes a value-list column's shown text back as the list's value. A text
@@ -816,6 +823,10 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim e As New KeyEventArgs(keyData)
             OnKeyDown(e)
             Return e.Handled
+        End Function
+
+        Friend Function PreviewKeyOnParent(ByRef m As Message) As Boolean
+            Return MyBase.ProcessKeyPreview(m)
         End Function
 
         Protected Overrides Sub OnGotFocus(e As EventArgs)
