@@ -606,8 +606,9 @@ Public Class frmPallet
         Select Case drRow.RowState
             Case DataRowState.Deleted
                 ' A deleted row's current values can no longer be read, so the key has to come
-                ' from the Original version.
-                clsDbtblPallets.Delete(drRow.Item("PalletID", DataRowVersion.Original))
+                ' from the Original version. It is typed here, because a late-bound call does not
+                ' find the Friend Delete.
+                clsDbtblPallets.Delete(CInt(drRow.Item("PalletID", DataRowVersion.Original)))
                 ' On a deleted row, AcceptChanges detaches it from the table, so the grid keeps no
                 ' trace of it once the database delete has run.
                 drRow.AcceptChanges()

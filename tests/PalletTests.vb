@@ -452,4 +452,35 @@ Public Class PalletTests
         Assert.Equal(lstBins.Select(Function(id) "BinID = " & id).ToArray(), astrBinLines)
     End Sub
 
+
+    <Fact>
+    Public Sub PalletEditedInTheGridIsSavedAndADeletedOneIsRemoved()
+        Dim intDest As Integer = AddDestination("Edit Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Edit Warehou")
+        Dim intProduct As Integer = AddProduct("Edit Whole")
+        Dim intStatus As Integer = AddStatus("Edit Open")
+        Dim intEdited As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intStatus)
+        Dim intDeleted As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intStatus)
+
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.Yes)
+            frm.Show()
+            Application.DoEvents()
+            Dim ugGrid As UltraGrid = frm.ugPalletListings
+            ugGrid.ActiveCell = ugGrid.Rows.Single(Function(r) CInt(r.Cells("PalletID").Value) = intEdited).Cells("PalletMaxWeight")
+            ugGrid.PerformAction(UltraGridAction.EnterEditMode)
+            Application.DoEvents()
+            ugGrid.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = "9.5"
+            ugGrid.PerformAction(UltraGridAction.ExitEditMode)
+            ugGrid.ActiveRow = ugGrid.Rows.Single(Function(r) CInt(r.Cells("PalletID").Value) = intDeleted)
+            Application.DoEvents()
+            Assert.Equal(9.5F, CSng(PalletValue(intEdited, "PalletMaxWeight")))
+
+            ugGrid.ActiveRow.Selected = True
+            ugGrid.DeleteSelectedRows()
+            Application.DoEvents()
+            Assert.Null(PalletValue(intDeleted, "PalletID"))
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
 End Class
