@@ -47,12 +47,6 @@ Partial Public Class frmSheets
                 btnSnapshot.Enabled = True
             End If
 
-            If Not CheckTripInfo(SheetID) Then
-                btnBoatTripInfo.ForeColor = Color.Red
-            Else
-                btnBoatTripInfo.ForeColor = Color.Black
-            End If
-
             ' SheetSetup reads only the first row of this table, so the form shows whichever sheet
             ' this query returns first.
             m_dtSheet = clsDbtblSheets.GetLastSheet()
@@ -63,6 +57,13 @@ Partial Public Class frmSheets
 
             ' Runs after SheetSetup so the bin listing is already bound when a row is selected.
             SelectBinRow(0)
+
+            ' Checked after SheetSetup, which sets SheetID to the sheet shown.
+            If Not CheckTripInfo(SheetID) Then
+                btnBoatTripInfo.ForeColor = Color.Red
+            Else
+                btnBoatTripInfo.ForeColor = Color.Black
+            End If
 
         Catch ex As Exception
             ' Any failure during load is shown here, and the form stays open with whatever had

@@ -312,7 +312,7 @@ Partial Public Class frmSheets
             ' If the cancel button is pressed on the input box
             If strSheet = "" Then Exit Sub
 
-            If IsDBNull(DLookup("[SheetID]", "[tblSheets]", "[SheetID]=" & CInt(strSheet))) = True Then
+            If IsNull(DLookup("[SheetID]", "[tblSheets]", "[SheetID]=" & CInt(strSheet))) = True Then
 
                 MsgBox("The Sheet no you tried to find, does not exists !", MsgBoxStyle.Critical + MsgBoxStyle.OkOnly, "Search Error")
 
@@ -555,7 +555,12 @@ Partial Public Class frmSheets
 #Region " Show Boat Trip Info "
     Private Sub btnBoatTripInfo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnBoatTripInfo.Click
 
+        ' The form reads the sheet and the boat (the current bin's) when it loads.
         Dim frm As New frmSheetBoatTripInfo
+        frm.SheetID = SheetID
+        If ugSheetBinSubForm.ActiveRow IsNot Nothing AndAlso Not IsDBNull(ugSheetBinSubForm.ActiveRow.Cells("BinBoatID").Value) Then
+            frm.BoatID = ugSheetBinSubForm.ActiveRow.Cells("BinBoatID").Value
+        End If
         frm.Show()
 
     End Sub

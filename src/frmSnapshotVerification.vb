@@ -10,8 +10,7 @@ Public Class frmSnapshotVerification
 
     Private Sub btnOk_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnOk.Click
         Try
-            blnPrompt = False
-            blnAction = True
+            CheckLogon()
         Catch ex As Exception
             MsgBox("Error " & CStr(Err.Number) & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmLogon.cmdCancel_Click")
         End Try
@@ -45,6 +44,8 @@ Public Class frmSnapshotVerification
                     ' message and the third ends the prompt, leaving the count at -1.
                     If intLogonTries > 0 Then
                         MsgBox("Invalid Password Entered !, Please try again.", MsgBoxStyle.Critical, "Password Error")
+                        ' The dialog stays open for the next try (btnOk closes it otherwise).
+                        Me.DialogResult = System.Windows.Forms.DialogResult.None
                     Else
                         blnPrompt = False
                         blnAction = True
