@@ -321,6 +321,9 @@ Namespace Infragistics.Win.UltraWinGrid
             Try
                 dgvColumn.HeaderText = aColumn.Header.Caption
                 dgvColumn.Visible = Not aColumn.Hidden
+                ' Each column is told as well: Mono does not fill columns it has once sized to
+                ' their contents.
+                dgvColumn.AutoSizeMode = If(m_Layout.AutoFitStyle = AutoFitStyle.ResizeAllColumns, DataGridViewAutoSizeColumnMode.Fill, DataGridViewAutoSizeColumnMode.NotSet)
                 dgvColumn.ReadOnly = aColumn.CellActivation <> Activation.AllowEdit
                 If Not String.IsNullOrEmpty(aColumn.Format) Then
                     dgvColumn.DefaultCellStyle.Format = aColumn.Format
