@@ -92,6 +92,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private m_LastActiveObject As Object
         Private m_Binding As Boolean
         Private m_RaisingLostFocus As Boolean
+        Private m_FocusInside As Boolean
 
         Public Sub New()
             m_Layout = New UltraGridLayout(Me)
@@ -843,7 +844,16 @@ Namespace Infragistics.Win.UltraWinGrid
             If m_RaisingLostFocus Then MyBase.OnLostFocus(e)
         End Sub
 
+        ' Enter is raised once when the focus comes into the grid; Mono raises it again each time
+        ' the focus moves between the view and its editor.
+        Protected Overrides Sub OnEnter(e As EventArgs)
+            If m_FocusInside Then Exit Sub
+            m_FocusInside = True
+            MyBase.OnEnter(e)
+        End Sub
+
         Protected Overrides Sub OnLeave(e As EventArgs)
+            m_FocusInside = False
             MyBase.OnLeave(e)
             m_RaisingLostFocus = True
             Try
