@@ -126,7 +126,8 @@ Public Class frmPalletBins
             '----- Add the filter details into the WHERE statment
             '-------------------------------------------------------------
 
-            If Not IsDBNull(ucSpecies.Value) Then
+            ' A cleared combo holds no value (Nothing), which adds no condition either.
+            If Not IsDBNull(ucSpecies.Value) And Not IsNull(ucSpecies.Value) Then
 
                 If Add = True Then strFilter = strFilter & " AND "
 
@@ -136,7 +137,7 @@ Public Class frmPalletBins
             End If
 
 
-            If Not IsDBNull(ucProducts.Value) Then
+            If Not IsDBNull(ucProducts.Value) And Not IsNull(ucProducts.Value) Then
 
                 If Add = True Then strFilter = strFilter & " AND "
 
@@ -145,7 +146,7 @@ Public Class frmPalletBins
                 Add = True
             End If
 
-            If Not IsDBNull(ucDestinations.Value) Then
+            If Not IsDBNull(ucDestinations.Value) And Not IsNull(ucDestinations.Value) Then
 
                 If Add = True Then strFilter = strFilter & " AND "
 
@@ -292,7 +293,9 @@ Public Class frmPalletBins
 
             ' Builds the condition from the current control values, which may differ from
             ' m_strFilter if Filter was not pressed since the last change.
-            RunSql("UPDATE tblBin SET tblBin.BinMark = 1 WHERE (" & Filter & ");")
+            ' With no condition at all every bin is marked; Add Selected takes only the
+            ' unallocated ones.
+            RunSql("UPDATE tblBin SET tblBin.BinMark = 1" & IIf(Filter = "", "", " WHERE (" & Filter & ")") & ";")
 
             SetForm()
 

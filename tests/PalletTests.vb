@@ -483,4 +483,26 @@ Public Class PalletTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub SelectAllAfterClearFilterMarksTheBinsShownAndClearAllUnmarksThem()
+        Dim intDest As Integer = AddDestination("Clear Filter Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Clear Filter Hake")
+        Dim intProduct As Integer = AddProduct("Clear Filter Whole")
+        Dim intBoat As Integer = AddBoat("Clear Filter Boat")
+        Dim aintBins() As Integer = {AddBin(0, intDest, intSpecies, intProduct, intBoat, 1, 2), AddBin(0, intDest, intSpecies, intProduct, intBoat, 1, 2)}
+
+        Using frm As New frmPalletBins(Nothing), answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            frm.btnClearFilter.PerformClick()
+            Assert.Contains(frm.ugBins.Rows, Function(r) CInt(r.Cells("BinFishSpeciesID").Value) = intSpecies)
+            frm.btnSelectAll.PerformClick()
+            Assert.All(aintBins, Sub(id) Assert.True(CBool(BinValue(id, "BinMark"))))
+            frm.btnClearAll.PerformClick()
+            Assert.All(aintBins, Sub(id) Assert.False(CBool(BinValue(id, "BinMark"))))
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
 End Class
