@@ -77,8 +77,12 @@ Public Class LabelsAndReportsTests
         m_dbFixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master, Logged) VALUES (@f, @l, @u, 0, 0)", New SqlParameter("@f", "Report"), New SqlParameter("@l", "Tester"), New SqlParameter("@u", "reporttester"))
         Dim intEmployees As Integer = CInt(m_dbFixture.Scalar("SELECT COUNT(*) FROM tblEmployees"))
 
-        ' As frmEmployees' Print Employees Listing button does
-        Dim rdReport As ReportDocument = ShowReport(Sub() GenerateReport("rptEmployees.rpt", GetEmployeeReport(clsDbtblEmployees.GetDataTable), Nothing, Nothing, False))
+        Dim rdReport As ReportDocument
+        Using daMessages As New DialogAnswerer(DialogResult.OK), frmList As New frmEmployees
+            frmList.Show()
+            rdReport = ShowReport(Sub() frmList.btnPrintEmployeesListing.PerformClick())
+            frmList.Close()
+        End Using
 
         Assert.Equal(Path.Combine(Settings.ReportPath, "rptEmployees.rpt"), rdReport.FileName)
         Dim dvRows As DataView = Assert.IsType(Of DataView)(rdReport.DataSource)
