@@ -77,6 +77,7 @@ Public Class LabelsAndReportsTests
         m_dbFixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master, Logged) VALUES (@f, @l, @u, 0, 0)", New SqlParameter("@f", "Report"), New SqlParameter("@l", "Tester"), New SqlParameter("@u", "reporttester"))
         Dim intEmployees As Integer = CInt(m_dbFixture.Scalar("SELECT COUNT(*) FROM tblEmployees"))
 
+        ' Through frmEmployees' Print Employees Listing button; a message box the form shows is answered
         Dim rdReport As ReportDocument
         Using daMessages As New DialogAnswerer(DialogResult.OK), frmList As New frmEmployees
             frmList.Show()
