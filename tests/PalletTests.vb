@@ -505,4 +505,37 @@ Public Class PalletTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub CurrentPalletBinsReportShowsTheBinsOfTheCurrentPallet()
+        Dim intDest As Integer = AddDestination("Report Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Report Bluenose")
+        Dim intProduct As Integer = AddProduct("Report Whole")
+        Dim intBoat As Integer = AddBoat("Report Boat")
+        Dim intPallet As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, AddStatus("Report Open"))
+        Dim aintBins() As Integer = {AddBin(intPallet, intDest, intSpecies, intProduct, intBoat, 1, 2), AddBin(intPallet, intDest, intSpecies, intProduct, intBoat, 1, 2)}
+        AddBin(0, intDest, intSpecies, intProduct, intBoat, 1, 2)
+
+        Dim rdShown As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.Yes)
+            frm.Show()
+            Application.DoEvents()
+            frm.PalletID = intPallet
+            Using tmrViewer As Timer = OnDialog("frmReportViewer",
+                Sub(f)
+                    rdShown = DirectCast(CType(f, frmReportViewer).crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                    f.Close()
+                End Sub)
+                frm.btnPrintCurrentPalletBins.PerformClick()
+            End Using
+            ' Yes to "full details" chooses the full report
+            Assert.StartsWith("Would you like the report to show full details?", answers.Texts.Single())
+        End Using
+
+        Assert.Equal(Path.Combine(Settings.ReportPath, "rptPalletBins.rpt"), rdShown.FileName)
+        Dim dvRows As DataView = Assert.IsType(Of DataView)(rdShown.DataSource)
+        Assert.Equal(aintBins, dvRows.Cast(Of DataRowView)().Select(Function(r) CInt(r("BinID"))).ToArray())
+        Assert.Equal("PalletID=" & intPallet, rdShown.ParameterFields.Cast(Of CrystalDecisions.Shared.ParameterField)().Select(Function(p) p.Name & "=" & CStr(p.CurrentValue)).Single())
+    End Sub
+
 End Class
