@@ -18,8 +18,6 @@ Partial Public Class frmSheets
         m_dtBoats = clsDbtblBoat.GetComboBoxList
         m_dtFishSpecies = clsDbtblFishSpecies.GetComboBoxList
 
-        SetBinTotals()
-
         ' Setup the combo box
 
         ' Boat ID
@@ -48,6 +46,9 @@ Partial Public Class frmSheets
             grsRecordSelectorBinDetails.ShowCount = False
             grsRecordSelectorBinDetails.SetGrid(ugSheetBinDetailsSubForm)
         End With
+
+        ' The totals are summed from the grid's rows, so only once it shows this bin's lines.
+        SetBinTotals()
     End Sub
 
     Private Sub SetBinTotals()

@@ -220,6 +220,318 @@ Public Class SheetTests
         End Using
     End Sub
 
+
+    <Fact>
+    Public Sub BrowsingMovesBetweenSheetsAndShowsEachSheetsBins()
+        Dim intSheet1 As Integer = ArrangeSheet()
+        Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
+        Dim intSheet2 As Integer = AddSheet()
+        Dim intBin2 As Integer = AddBin(intSheet2, 20.0F, 8)
+        ' Sheets that other tests stored without an employee get one (the program always gives one).
+        m_fixture.Execute("UPDATE tblSheets SET SheetEmployeeID = @e WHERE SheetEmployeeID IS NULL", New SqlParameter("@e", m_intEmployeeID))
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Assert.Equal(CStr(intSheet2), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(intBin2, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
+
+            m_frmSheets.btnPrevious.PerformClick()
+            Assert.Equal(CStr(intSheet1), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
+            ' The first bin is selected, with its detail lines and totals
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
+            Assert.Equal("10", m_frmSheets.txtTotalBinWeight.Text)
+            Assert.Equal(10.0, CDbl(m_frmSheets.ugSheetsTotalAll.Rows(0).Cells("SumOfBinTotalWeight").Value), 3)
+
+            m_frmSheets.btnNext.PerformClick()
+            Assert.Equal(CStr(intSheet2), m_frmSheets.txtSheetNo.Text)
+            ' Next on the last sheet stays there
+            m_frmSheets.btnNext.PerformClick()
+            Assert.Equal(CStr(intSheet2), m_frmSheets.txtSheetNo.Text)
+
+            m_frmSheets.btnFirst.PerformClick()
+            Assert.Equal(CStr(m_fixture.Scalar("SELECT MIN(SheetID) FROM tblSheets")), m_frmSheets.txtSheetNo.Text)
+            m_frmSheets.btnLast.PerformClick()
+            Assert.Equal(CStr(intSheet2), m_frmSheets.txtSheetNo.Text)
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FindSheetJumpsToItAndRefusesANumberThatIsNoSheet()
+        Dim intSheet1 As Integer = ArrangeSheet()
+        Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
+        AddBin(AddSheet(), 20.0F, 8)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            AnswerInputBox("Please enter the sheet number you want to find.", CStr(intSheet1), Sub() m_frmSheets.btnFindSheets.PerformClick())
+            Assert.Equal(CStr(intSheet1), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
+            Assert.Empty(answers.Texts)
+
+            Dim intNoSheet As Integer = CInt(m_fixture.Scalar("SELECT MAX(SheetID) FROM tblSheets")) + 100
+            AnswerInputBox("Please enter the sheet number you want to find.", CStr(intNoSheet), Sub() m_frmSheets.btnFindSheets.PerformClick())
+            Assert.Equal({"The Sheet no you tried to find, does not exists !"}, answers.Texts)
+            ' Still on the sheet found before: its next sheet is the one after it
+            m_frmSheets.btnNext.PerformClick()
+            Assert.Equal(CStr(intSheet1 + 1), m_frmSheets.txtSheetNo.Text)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FindBinOpensItsSheetWithTheBinSelected()
+        Dim intSheet1 As Integer = ArrangeSheet()
+        AddBin(intSheet1, 10.0F, 5)
+        Dim intBin2 As Integer = AddBin(intSheet1, 4.5F, 3)
+        AddBin(AddSheet(), 20.0F, 8)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            AnswerInputBox("Please enter the bin number you want to find.", CStr(intBin2), Sub() m_frmSheets.btnFindBin.PerformClick())
+            Assert.Equal(CStr(intSheet1), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(2, m_frmSheets.ugSheetBinSubForm.Rows.Count)
+            Assert.Equal(intBin2, CInt(m_frmSheets.ugSheetBinSubForm.ActiveRow.Cells("BinID").Value))
+            Assert.Equal(intBin2, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
+            Assert.Equal("4.5", m_frmSheets.txtTotalBinWeight.Text)
+            Assert.Empty(answers.Texts)
+
+            Dim intNoBin As Integer = CInt(m_fixture.Scalar("SELECT MAX(BinID) FROM tblBin")) + 100
+            AnswerInputBox("Please enter the bin number you want to find.", CStr(intNoBin), Sub() m_frmSheets.btnFindBin.PerformClick())
+            Assert.Equal({"The Bin no you tried to find, does not exists !"}, answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DeleteCurrentBinTakesItOffTheSheet()
+        Dim intSheet As Integer = ArrangeSheet()
+        Dim intBin1 As Integer = AddBin(intSheet, 10.0F, 5)
+        Dim intBin2 As Integer = AddBin(intSheet, 4.5F, 3)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            m_frmSheets.ugSheetBinSubForm.ActiveRow = BinRow(intBin2)
+            Application.DoEvents()
+            m_frmSheets.btnDeleteCurrentBin.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"Are you sure you want to delete bin no : " & intBin2 & " ?"}, answers.Texts)
+            Assert.Equal(0, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intBin2))))
+            Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intBin1))))
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
+            Assert.Equal(10.0, CDbl(m_frmSheets.ugSheetsTotalAll.Rows(0).Cells("SumOfBinTotalWeight").Value), 3)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PrintLabelAndTagPrintTheCurrentBin()
+        Dim intSheet As Integer = ArrangeSheet()
+        AddBin(intSheet, 10.0F, 5)
+        Dim intBin2 As Integer = AddBin(intSheet, 4.5F, 3)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            m_frmSheets.ugSheetBinSubForm.ActiveRow = BinRow(intBin2)
+            Application.DoEvents()
+            m_frmSheets.btnPrintLabel.PerformClick()
+            Dim astrLabel() As String = File.ReadAllLines(Directory.GetFiles(m_strLabelFolder).Single())
+            Assert.Contains("Template: " & Path.Combine(Settings.ExLabelPath, Settings.MultiLabel), astrLabel)
+            Assert.Contains("BinID = " & intBin2, astrLabel)
+            Assert.Contains("BoxSerialNo = L" & intBin2, astrLabel)
+            Assert.Contains("FishSpeciesCommonName = " & m_strName, astrLabel)
+            Assert.Contains("SumOfBinDetailsBoatCount = 3", astrLabel)
+            Assert.Contains("SumOfBinDetailsBoatWeight = 4.5", astrLabel)
+
+            m_frmSheets.btnPrintTag.PerformClick()
+            Dim strTag As String = Directory.GetFiles(m_strLabelFolder).Single(Function(f) Not File.ReadAllLines(f).SequenceEqual(astrLabel))
+            Dim astrTag() As String = File.ReadAllLines(strTag)
+            Assert.Contains("Template: " & Path.Combine(Settings.ExLabelPath, Settings.MultiLabelSmall), astrTag)
+            Assert.Contains("BinID = " & intBin2, astrTag)
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SheetReportShowsTheSheetsBins()
+        Dim intSheet As Integer = ArrangeSheet()
+        Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Dim rdShown As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+            WhileModal(Function(frm) TypeOf frm Is frmReportViewer,
+                       Sub(frm)
+                           rdShown = DirectCast(CType(frm, frmReportViewer).crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                           frm.Close()
+                       End Sub,
+                       Sub() m_frmSheets.btnPrintSheetReport.PerformClick())
+            Assert.NotNull(rdShown)
+            Assert.Equal(Path.Combine(Settings.ReportPath, "rptSheets.rpt"), rdShown.FileName)
+            Dim dvSheets As DataView = CType(rdShown.DataSource, DataView)
+            Assert.Equal("Sheets", dvSheets.Table.TableName)
+            Dim drRow As DataRow = Assert.Single(dvSheets.Table.Rows.Cast(Of DataRow)())
+            Assert.Equal(intSheet, CInt(drRow("SheetID")))
+            Assert.Equal(intBin, CInt(drRow("BinID")))
+            Assert.Equal(m_strName, CStr(drRow("FirstName")))
+            Assert.Contains("Sheets=" & intSheet, rdShown.ParameterFields.Cast(Of Object)().Select(Function(p) CStr(CallByName(p, "Name", CallType.Get)) & "=" & CStr(CallByName(p, "CurrentValue", CallType.Get))))
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SnapshotCopiesTheSheetsBinsOnceTheSnapshotPasswordIsGiven()
+        Dim intSheet As Integer = ArrangeSheet()
+        Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
+        If CInt(m_fixture.Scalar("SELECT COUNT(*) FROM [tblRegistration]")) = 0 Then
+            m_fixture.Execute("INSERT INTO [tblRegistration] ([Company]) VALUES (@Company)", New SqlParameter("@Company", "Test"))
+        End If
+        m_fixture.Execute("UPDATE [tblRegistration] SET [SnapshotPassword] = @Password", New SqlParameter("@Password", "Snap1"))
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Dim blnStillOpen As Boolean
+            WhileModal(Function(frm) TypeOf frm Is frmSnapshotVerification,
+                       Sub(frm)
+                           Dim frmPassword As frmSnapshotVerification = CType(frm, frmSnapshotVerification)
+                           ' A wrong password first: the dialog says so and stays open for another try
+                           frmPassword.txtPassword.Text = "wrong"
+                           frmPassword.btnOk.PerformClick()
+                           blnStillOpen = frmPassword.Visible AndAlso frmPassword.DialogResult = DialogResult.None
+                           frmPassword.txtPassword.Text = "Snap1"
+                           frmPassword.btnOk.PerformClick()
+                       End Sub,
+                       Sub() m_frmSheets.btnSnapshot.PerformClick())
+            Assert.True(blnStillOpen)
+            Assert.Equal({"Invalid Password Entered !, Please try again.", "Snapshot Operation Completed Successfully"}, answers.Texts)
+            Assert.True(m_frmSheets.chkSnapshot.Checked)
+            Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinSnapshot WHERE BinID = @b AND BinSheetID = @s", New SqlParameter("@b", intBin), New SqlParameter("@s", intSheet))))
+            Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinDetailsSnapshot WHERE BinDetailsID = @b", New SqlParameter("@b", intBin))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BoatTripInfoShowsTheSheetsTripsAndTheLinesOfTheBinsBoat()
+        Dim intSheet As Integer = ArrangeSheet()
+        AddBin(intSheet, 10.0F, 5)
+        m_fixture.Execute("INSERT INTO tblBoatTrip (fldBoatTripSheetID, fldBoatTripBoatID, fldBoatTripNoPots, fldBoatTripMoonPhase, fldBoatTripTemp) VALUES (@s, @b, 40, 0.5, 14)",
+                          New SqlParameter("@s", intSheet), New SqlParameter("@b", m_intBoatA))
+        For intLine As Integer = 1 To 2
+            m_fixture.Execute("INSERT INTO tblBoatTripLine (fldBoatTripSheetID, fldBoatTripBoatID, fldBoatTripLineNo, fldBoatTripLinePots, fldBoatTripLineLAT, fldBoatTripLineLON, fldBoatTripLineDepth, fldBoatTripLineBaskets) VALUES (@s, @b, @n, 20, -41.2, 174.8, 30, 2)",
+                              New SqlParameter("@s", intSheet), New SqlParameter("@b", m_intBoatA), New SqlParameter("@n", intLine))
+        Next
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            ' The sheet has its trip information
+            Assert.Equal(Color.Black, m_frmSheets.btnBoatTripInfo.ForeColor)
+            m_frmSheets.btnBoatTripInfo.PerformClick()
+            Application.DoEvents()
+            Dim frmTrip As frmSheetBoatTripInfo = Application.OpenForms.OfType(Of frmSheetBoatTripInfo)().Single()
+            Dim rowTrip As UltraGridRow = Assert.Single(frmTrip.ugSheetBoatTripSubform.Rows.Cast(Of UltraGridRow)())
+            Assert.Equal(m_strName & " Boat A", CStr(rowTrip.Cells("BoatName").Value))
+            Assert.Equal(40, CInt(rowTrip.Cells("fldBoatTripNoPots").Value))
+            Assert.Equal({1, 2}, frmTrip.ugSheetBoatTripLine.Rows.Cast(Of UltraGridRow)().Select(Function(r) CInt(r.Cells("fldBoatTripLineNo").Value)).ToArray())
+            frmTrip.btnClose.PerformClick()
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub F4StartsABinLikeTheLastOneAfterPrintingTheCurrentBinsLabel()
+        Dim intSheet As Integer = ArrangeSheet()
+        Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            PressKey(Keys.F4)
+            Dim astrLabel() As String = File.ReadAllLines(Directory.GetFiles(m_strLabelFolder).Single())
+            Assert.Contains("BinID = " & intBin, astrLabel)
+
+            Dim ugBins As UltraGrid = m_frmSheets.ugSheetBinSubForm
+            Assert.Equal("BinProductID", ugBins.ActiveCell.Column.Key)
+            ' The product is typed into the cell F4 left in edit mode
+            ugBins.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = CStr(m_intProductID)
+            ugBins.UpdateData()
+            Application.DoEvents()
+            Dim dtNew As DataTable = clsDbGeneral.GetDataTable("SELECT * FROM tblBin WHERE BinSheetID = " & intSheet & " AND BinID <> " & intBin)
+            Dim drNew As DataRow = Assert.Single(dtNew.Rows.Cast(Of DataRow)())
+            Assert.Equal(m_intDestinationID, CInt(drNew("BinDestinationID")))
+            Assert.Equal(m_intBoatA, CInt(drNew("BinBoatID")))
+            Assert.Equal(m_intSpeciesID, CInt(drNew("BinFishSpeciesID")))
+            Assert.Equal(m_intProductID, CInt(drNew("BinProductID")))
+            Assert.Equal(2, ugBins.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PalletsBulkPrintAndDestinationLabelsOpenForTheSheet()
+        Dim intSheet As Integer = ArrangeSheet()
+        AddBin(intSheet, 10.0F, 5)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Dim lngBulkSheet As Long
+            Dim lngDestinationSheet As Long
+            WhileModal(Function(frm) TypeOf frm Is frmBulkPrint,
+                       Sub(frm)
+                           lngBulkSheet = CType(frm, frmBulkPrint).SheetID
+                           frm.DialogResult = DialogResult.Cancel
+                       End Sub, Sub() m_frmSheets.btnBulkPrint.PerformClick())
+            WhileModal(Function(frm) TypeOf frm Is frmBulkPrintDestination,
+                       Sub(frm)
+                           lngDestinationSheet = CType(frm, frmBulkPrintDestination).SheetID
+                           frm.DialogResult = DialogResult.Cancel
+                       End Sub, Sub() m_frmSheets.btnDestinationLabels.PerformClick())
+            Assert.Equal(CLng(intSheet), lngBulkSheet)
+            Assert.Equal(CLng(intSheet), lngDestinationSheet)
+
+            m_frmSheets.brnOpenPallets.PerformClick()
+            Application.DoEvents()
+            Dim frmPallets As frmPallet = Application.OpenForms.OfType(Of frmPallet)().Single()
+            Assert.True(frmPallets.Visible)
+            frmPallets.Dispose()
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+#End Region
+
+#Region "Rules"
+
+    <Fact>
+    Public Sub BinDetailsRefuseASecondLineForTheSameBoat()
+        Dim intSheet As Integer = ArrangeSheet()
+        Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            m_frmSheets.ugSheetBinSubForm.ActiveRow = BinRow(intBin)
+            Application.DoEvents()
+            ' The bin's line is boat A's; another line for boat A is kept back, one for boat B is saved
+            AddDetailLine(m_intBoatA, 3.0F, 2)
+            Assert.Equal({"Sorry, that boat is already in the list."}, answers.Texts)
+            Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinDetails WHERE BinDetailsID = @b", New SqlParameter("@b", intBin))))
+            m_frmSheets.ugSheetBinDetailsSubForm.ActiveRow.Cells("BinDetailsBoatID").Value = m_intBoatB
+            m_frmSheets.ugSheetBinDetailsSubForm.UpdateData()
+            Application.DoEvents()
+            Assert.Equal(2, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinDetails WHERE BinDetailsID = @b", New SqlParameter("@b", intBin))))
+            Assert.Equal(13.0F, CSng(m_fixture.Scalar("SELECT BinTotalWeight FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intBin))))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub SerialNumberOfAKeyedBinIsItsNumberAfterLForALocalAndEForAnExportDestination()
+        Dim intSheet As Integer = ArrangeSheet()
+        AddBin(intSheet, 10.0F, 5)
+        Dim intExport As Integer = AddRow("tblDestination", "DestinationID", "DestinationName", m_strName & " Export", "DestinationLocal, DestinationStock, DestinationWeightResolution", "0, 1, 1")
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            ' F6 starts a bin with the last bin's destination: the local one, then the export one.
+            PressKey(Keys.F6)
+            m_frmSheets.ugSheetBinSubForm.UpdateData()
+            Application.DoEvents()
+            Dim intLocalBin As Integer = CInt(m_fixture.Scalar("SELECT MAX(BinID) FROM tblBin WHERE BinSheetID = @s", New SqlParameter("@s", intSheet)))
+            Assert.Equal("L" & intLocalBin, CStr(m_fixture.Scalar("SELECT BoxSerialNo FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intLocalBin))))
+
+            m_fixture.Execute("UPDATE tblBin SET BinDestinationID = @d WHERE BinID = @b", New SqlParameter("@d", intExport), New SqlParameter("@b", intLocalBin))
+            m_frmSheets.btnRefreshTotals.PerformClick()
+            PressKey(Keys.F6)
+            m_frmSheets.ugSheetBinSubForm.UpdateData()
+            Application.DoEvents()
+            Dim intExportBin As Integer = CInt(m_fixture.Scalar("SELECT MAX(BinID) FROM tblBin WHERE BinSheetID = @s", New SqlParameter("@s", intSheet)))
+            Assert.NotEqual(intLocalBin, intExportBin)
+            Assert.Equal("E" & intExportBin, CStr(m_fixture.Scalar("SELECT BoxSerialNo FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intExportBin))))
+        End Using
+    End Sub
+
 #End Region
 
 End Class
