@@ -138,11 +138,14 @@ Err_Trap:
         MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "mdlSerialCommunication.InitializeSerialComm")
     End Sub
 
-    Private Sub RXDChar()
+    ''' <summary>
+    ''' Takes the text read from the port (strtemp), buffers it and handles any ENQ and the first
+    ''' complete frame in the buffer.
+    ''' </summary>
+    Friend Sub RXDChar(strtemp As String)
         Try
             ' This runs on the serial port's worker thread, so every UI access below goes through
             ' BeginInvoke.
-            Dim strtemp As String = SerialComm.ReadExisting()
             strRXDString &= strtemp
 
             ' ENQ is tested on the new chunk only, and one ACK is sent per chunk however many ENQs
@@ -236,8 +239,15 @@ Err_Trap:
 #End Region
 
     Private Sub SerialComm_DataReceived(sender As Object, e As IO.Ports.SerialDataReceivedEventArgs) Handles SerialComm.DataReceived
-        ' DataReceived is raised on a worker thread, not the UI thread.
-        Call RXDChar()
+        ' DataReceived is raised on a worker thread, not the UI thread. The text read from the port
+        ' goes to RXDChar; a failed read is reported as RXDChar reports its own errors.
+        Try
+            Call RXDChar(SerialComm.ReadExisting())
+        Catch ex As Exception
+            Me.BeginInvoke(Sub()
+                               txtEventWindow.AppendText(Environment.NewLine & ex.Message)
+                           End Sub)
+        End Try
     End Sub
 
     Private Sub SetCombos()

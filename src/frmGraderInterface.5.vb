@@ -343,9 +343,6 @@ ERROR_HANDLER:
             blnDisableBin5 = (RetrieveRegValue("Valtatia", "Seafood Management System", "DisableBin5") = "True")
             blnDisableBin9 = (RetrieveRegValue("Valtatia", "Seafood Management System", "DisableBin9") = "True")
 
-            chkdisableBin5.Checked = blnDisableBin5
-            chkDisableBin9.Checked = blnDisableBin9
-
             lblMasterUser.Visible = blnMasterUser
 
         Catch ex As Exception
