@@ -103,6 +103,9 @@ Partial Public Class frmSheets
             ' separator is different.
             txtSheetDate.Text = SheetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
             txtDailyStaff.Text = SheetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+            ' A sheet's snapshot is taken only once: the stored flag ticks the box and locks the button.
+            chkSnapshot.Checked = Not IsDBNull(m_dtSheet.Rows(0).Item("SheetSnapshot")) AndAlso CBool(m_dtSheet.Rows(0).Item("SheetSnapshot"))
+            btnSnapshot.Enabled = Not chkSnapshot.Checked
 
             ucEmployees.DataSource = m_dtEmployees
             ucEmployees.DisplayMember = "FirstName"

@@ -584,6 +584,8 @@ Partial Public Class frmSheets
 
                         ' Flag the check box
                         chkSnapshot.Checked = True
+                        clsDbtblSheets.Update(SheetID, clsDbtblSheets.ParamSheetSnapshot(True))
+                        btnSnapshot.Enabled = False
                         ' Move the focus away from the textbox
                         txtSheetNo.Focus()
 

@@ -373,7 +373,8 @@ Public Class SheetTests
 
     <Fact>
     Public Sub SnapshotCopiesTheSheetsBinsOnceTheSnapshotPasswordIsGiven()
-        Dim intSheet As Integer = ArrangeSheet()
+        Dim intOtherSheet As Integer = ArrangeSheet()
+        Dim intSheet As Integer = AddSheet()
         Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
         If CInt(m_fixture.Scalar("SELECT COUNT(*) FROM [tblRegistration]")) = 0 Then
             m_fixture.Execute("INSERT INTO [tblRegistration] ([Company]) VALUES (@Company)", New SqlParameter("@Company", "Test"))
@@ -398,6 +399,17 @@ Public Class SheetTests
             Assert.True(m_frmSheets.chkSnapshot.Checked)
             Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinSnapshot WHERE BinID = @b AND BinSheetID = @s", New SqlParameter("@b", intBin), New SqlParameter("@s", intSheet))))
             Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBinDetailsSnapshot WHERE BinDetailsID = @b", New SqlParameter("@b", intBin))))
+
+            ' Taken once: the sheet keeps its flag and the button stays locked on it, not on another sheet
+            Assert.True(CBool(m_fixture.Scalar("SELECT SheetSnapshot FROM tblSheets WHERE SheetID = @s", New SqlParameter("@s", intSheet))))
+            Assert.False(m_frmSheets.btnSnapshot.Enabled)
+            m_frmSheets.btnPrevious.PerformClick()
+            Assert.Equal(CStr(intOtherSheet), m_frmSheets.txtSheetNo.Text)
+            Assert.False(m_frmSheets.chkSnapshot.Checked)
+            Assert.True(m_frmSheets.btnSnapshot.Enabled)
+            m_frmSheets.btnNext.PerformClick()
+            Assert.True(m_frmSheets.chkSnapshot.Checked)
+            Assert.False(m_frmSheets.btnSnapshot.Enabled)
         End Using
     End Sub
 

@@ -766,6 +766,8 @@ Namespace Infragistics.Win.UltraWinGrid
                     If intRow <= 0 Then Return False
                     Return MoveTo(intRow - 1, intColumn)
                 Case UltraGridAction.BelowRow, UltraGridAction.BelowCell
+                    ' Below the last row is the add row, where the layout allows one (as Down does).
+                    If intRow + 1 = ListCount AndAlso AllowsAddRow() Then Return AddNewRow() IsNot Nothing
                     If intRow < 0 OrElse intRow + 1 >= ListCount Then Return False
                     Return MoveTo(intRow + 1, intColumn)
                 Case UltraGridAction.NextCellByTabAcrossBands
