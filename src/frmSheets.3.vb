@@ -369,10 +369,11 @@ Partial Public Class frmSheets
                 ' Re-fill the recordset with the new data as the ID has changed
                 m_dtSheet = clsDbtblSheets.GetDataTable(SheetID)
 
+                ' Set before SheetSetup, which loads the bin details of BinNo.
+                BinNo = intBin
+
                 ' Reflect changes to controls
                 SheetSetup()
-
-                BinNo = intBin
 
                 ' Find the row
                 intRowIndex = SelectSheetBinRowIndex("BinID", BinNo)

@@ -280,7 +280,7 @@ Public Class SheetTests
     <Fact>
     Public Sub FindBinOpensItsSheetWithTheBinSelected()
         Dim intSheet1 As Integer = ArrangeSheet()
-        AddBin(intSheet1, 10.0F, 5)
+        Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
         Dim intBin2 As Integer = AddBin(intSheet1, 4.5F, 3)
         AddBin(AddSheet(), 20.0F, 8)
         Using answers As New DialogAnswerer(DialogResult.OK)
@@ -291,6 +291,11 @@ Public Class SheetTests
             Assert.Equal(intBin2, CInt(m_frmSheets.ugSheetBinSubForm.ActiveRow.Cells("BinID").Value))
             Assert.Equal(intBin2, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
             Assert.Equal("4.5", m_frmSheets.txtTotalBinWeight.Text)
+            ' The sheet's first bin, whose row is the one active once the sheet is shown
+            AnswerInputBox("Please enter the bin number you want to find.", CStr(intBin1), Sub() m_frmSheets.btnFindBin.PerformClick())
+            Assert.Equal(intBin1, CInt(m_frmSheets.ugSheetBinSubForm.ActiveRow.Cells("BinID").Value))
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
+            Assert.Equal("10", m_frmSheets.txtTotalBinWeight.Text)
             Assert.Empty(answers.Texts)
 
             Dim intNoBin As Integer = CInt(m_fixture.Scalar("SELECT MAX(BinID) FROM tblBin")) + 100
