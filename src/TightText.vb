@@ -29,8 +29,12 @@ Public Class TightText
     End Sub
 
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
+        ' The designer's offsets take off the blank space that the default text layout leaves before
+        ' the first glyph (about a sixth of the em). That space is laid out here as such, so the
+        ' offsets trim the same amount whatever padding the platform's own text layout adds.
+        Dim sngPadding As Single = Me.Font.SizeInPoints * e.Graphics.DpiX / 72 / 6
         Using bBrush As New SolidBrush(Me.ForeColor)
-            e.Graphics.DrawString(Me.Text, Me.Font, bBrush, m_ptOffset.X, m_ptOffset.Y)
+            e.Graphics.DrawString(Me.Text, Me.Font, bBrush, m_ptOffset.X + sngPadding, m_ptOffset.Y, StringFormat.GenericTypographic)
         End Using
     End Sub
 End Class
