@@ -623,6 +623,9 @@ Partial Public Class frmSheets
                 SheetSetup()
 
                 SelectNextOrPreviousRow(ugSheetBinSubForm, BinVisibleRowIndex)
+                ' The details follow the bin now selected (none when the sheet has no bin left); the
+                ' reloaded grid may raise no AfterRowActivate for it.
+                SelectBinRow(ugSheetBinSubForm.ActiveRow)
 
             End If
 

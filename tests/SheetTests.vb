@@ -320,6 +320,14 @@ Public Class SheetTests
             Assert.Equal(1, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinID = @b", New SqlParameter("@b", intBin1))))
             Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
             Assert.Equal(10.0, CDbl(m_frmSheets.ugSheetsTotalAll.Rows(0).Cells("SumOfBinTotalWeight").Value), 3)
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
+
+            ' The sheet's last bin: no bin and no detail line is left on show
+            m_frmSheets.btnDeleteCurrentBin.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(0, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinSheetID = @s", New SqlParameter("@s", intSheet))))
+            Assert.Equal(0, m_frmSheets.ugSheetBinSubForm.Rows.Count)
+            Assert.Equal(0, m_frmSheets.ugSheetBinDetailsSubForm.Rows.Count)
         End Using
     End Sub
 
