@@ -180,6 +180,13 @@ Public Class GraderTests
         Assert.False(m_frmGrader.btnStart.Enabled)
         Assert.True(Application.OpenForms.OfType(Of frmGraderData)().Single().Visible)
 
+        ' Exit is refused while the grader runs
+        Using answers As New DialogAnswerer(DialogResult.Yes)
+            m_frmGrader.btnExit.PerformClick()
+            Assert.Equal({"You Must Stop the Grader Interface Before Exit !"}, answers.Texts)
+        End Using
+        Assert.True(m_frmGrader.Visible)
+
         m_frmGrader.btnStop.PerformClick()
         Application.DoEvents()
         Assert.Equal("Grader Interface Stopped !!!", m_frmGrader.lblInterfacePrompt.Text)
@@ -192,6 +199,33 @@ Public Class GraderTests
         StartGrader()
         Assert.Equal("Grader Interface Active", m_frmGrader.lblInterfacePrompt.Text)
         Assert.True(Application.OpenForms.OfType(Of frmGraderData)().Single().Visible)
+
+        ' Once stopped, Exit asks and closes the grader
+        m_frmGrader.btnStop.PerformClick()
+        Using answers As New DialogAnswerer(DialogResult.Yes)
+            m_frmGrader.btnExit.PerformClick()
+            Assert.Equal({"Are You Sure You Want To Exit ?"}, answers.Texts)
+        End Using
+        Assert.True(m_frmGrader.IsDisposed)
+    End Sub
+
+    <Fact>
+    Public Sub OffsetGivenAtStartIsTakenOffABayWithoutFixedWeight()
+        ArrangeRun()
+        OpenGrader()
+        m_frmGrader.txtOffsetWeight.Text = "300"
+        m_frmGrader.chkBin4FixWeight.Checked = False
+        SelectAndStart()
+
+        ReceiveFrame(4, 40, 12540, 500, 1000)
+
+        Dim dtBin As DataTable = clsDbGeneral.GetDataTable("SELECT * FROM tblBin WHERE BinSheetID = " & m_intSheetID)
+        Dim drBin As DataRow = Assert.Single(dtBin.Rows.Cast(Of DataRow)())
+        ' 12.5 kg less 300 g, to one decimal and not cut to whole kg
+        Assert.Equal(12.5F, CSng(drBin("BinAccurateWeight")))
+        Assert.Equal(12.2F, CSng(drBin("BinTotalWeight")))
+        Dim astrLines() As String = File.ReadAllLines(Directory.GetFiles(m_strLabelFolder).First())
+        Assert.Contains("SumOfBinDetailsBoatWeight = 12.2", astrLines)
     End Sub
 
     ''' <summary>
