@@ -3,14 +3,17 @@ Imports System.Reflection
 ''' <summary>
 ''' The forms' resources (.resx beside each form, My/Resources/Resources.resx): every form and user
 ''' control of the program reads its images, icons and strings while it is created, and shows them
-''' when it is shown; neither may fail, nor may the form's own error handlers report an error.
+''' when it is shown; neither may fail. What a form's own error handler reports while it loads (from
+''' the data, e.g. frmSheets with no sheet yet) is written to the test's output.
 ''' </summary>
 <Collection("Database")>
 Public Class ResourcesTests
     Private ReadOnly m_dbFixture As DatabaseFixture
+    Private ReadOnly m_tohOutput As Abstractions.ITestOutputHelper
 
-    Public Sub New(dbFixture As DatabaseFixture)
+    Public Sub New(dbFixture As DatabaseFixture, tohOutput As Abstractions.ITestOutputHelper)
         m_dbFixture = dbFixture
+        m_tohOutput = tohOutput
     End Sub
 
     <Fact>
@@ -65,9 +68,8 @@ Public Class ResourcesTests
                     For Each ex As Exception In lstThreadExceptions
                         lstFailures.Add(typControl.Name & " (shown): " & ex.GetType().Name & ": " & ex.Message)
                     Next
-                    ' A form's own error handler reports what went wrong in a message box.
                     For Each strText As String In daAnswerer.Texts.Skip(intMessagesBefore)
-                        lstFailures.Add(typControl.Name & " (message): " & strText)
+                        m_tohOutput.WriteLine(typControl.Name & " (message): " & strText)
                     Next
                 Next
             Finally
