@@ -58,13 +58,6 @@ Partial Public Class frmSheets
             ' Runs after SheetSetup so the bin listing is already bound when a row is selected.
             SelectBinRow(0)
 
-            ' Checked after SheetSetup, which sets SheetID to the sheet shown.
-            If Not CheckTripInfo(SheetID) Then
-                btnBoatTripInfo.ForeColor = Color.Red
-            Else
-                btnBoatTripInfo.ForeColor = Color.Black
-            End If
-
         Catch ex As Exception
             ' Any failure during load is shown here, and the form stays open with whatever had
             ' been set before the error.
@@ -124,6 +117,14 @@ Partial Public Class frmSheets
             SetSheetBoatTotals()
             SetSheetBinSubForm()
             SetSheetBinDetailSubFrom()
+
+            ' Red when the sheet shown has no boat trip information (checked here, where SheetID
+            ' is set, for every sheet shown).
+            If Not CheckTripInfo(SheetID) Then
+                btnBoatTripInfo.ForeColor = Color.Red
+            Else
+                btnBoatTripInfo.ForeColor = Color.Black
+            End If
 
         End If
 

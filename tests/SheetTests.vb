@@ -428,7 +428,8 @@ Public Class SheetTests
 
     <Fact>
     Public Sub BoatTripInfoShowsTheSheetsTripsAndTheLinesOfTheBinsBoat()
-        Dim intSheet As Integer = ArrangeSheet()
+        Dim intNoTripSheet As Integer = ArrangeSheet()
+        Dim intSheet As Integer = AddSheet()
         AddBin(intSheet, 10.0F, 5)
         m_fixture.Execute("INSERT INTO tblBoatTrip (fldBoatTripSheetID, fldBoatTripBoatID, fldBoatTripNoPots, fldBoatTripMoonPhase, fldBoatTripTemp) VALUES (@s, @b, 40, 0.5, 14)",
                           New SqlParameter("@s", intSheet), New SqlParameter("@b", m_intBoatA))
@@ -448,6 +449,10 @@ Public Class SheetTests
             Assert.Equal(40, CInt(rowTrip.Cells("fldBoatTripNoPots").Value))
             Assert.Equal({1, 2}, frmTrip.ugSheetBoatTripLine.Rows.Cast(Of UltraGridRow)().Select(Function(r) CInt(r.Cells("fldBoatTripLineNo").Value)).ToArray())
             frmTrip.btnClose.PerformClick()
+            ' The sheet before it has none
+            m_frmSheets.btnPrevious.PerformClick()
+            Assert.Equal(CStr(intNoTripSheet), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(Color.Red, m_frmSheets.btnBoatTripInfo.ForeColor)
             Assert.Empty(answers.Texts)
         End Using
     End Sub
