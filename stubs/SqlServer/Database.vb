@@ -19,7 +19,7 @@ Friend Class Database
         m_strPath = strPath
         Using cn = Open()
             Using cmd = cn.CreateCommand()
-                cmd.CommandText = "PRAGMA journal_mode=WAL; CREATE TABLE IF NOT EXISTS __rowversion (v integer NOT NULL); INSERT INTO __rowversion (v) SELECT 0 WHERE NOT EXISTS (SELECT 1 FROM __rowversion);"
+                cmd.CommandText = "CREATE TABLE IF NOT EXISTS __rowversion (v integer NOT NULL); INSERT INTO __rowversion (v) SELECT 0 WHERE NOT EXISTS (SELECT 1 FROM __rowversion);"
                 cmd.ExecuteNonQuery()
             End Using
         End Using
