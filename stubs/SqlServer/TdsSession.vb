@@ -39,22 +39,25 @@ Friend Class TdsSession
                 Dim bytType, bytStatus As Byte
                 Dim abytMessage As Byte() = ReadMessage(bytType, bytStatus)
                 If abytMessage Is Nothing Then Exit Do
+                ' The reply is made under the lock and sent after it, so that a client slow to read
+                ' one connection's results does not hold up its other connections.
+                Dim twReply As TdsWriter = Nothing
                 SyncLock m_db.Lock
                     Dim blnReset As Boolean = (bytStatus And &H18) <> 0
                     If blnReset AndAlso m_ssSession IsNot Nothing Then m_ssSession.Reset()
                     Select Case bytType
                         Case PacketPrelogin
-                            Send(Prelogin())
+                            twReply = Prelogin()
                         Case PacketLogin
-                            Send(Login(abytMessage))
+                            twReply = Login(abytMessage)
                         Case PacketSql, PacketRpc, PacketBulk, PacketTransaction
-                            Send(Request(bytType, abytMessage, blnReset))
+                            twReply = Request(bytType, abytMessage, blnReset)
                         Case PacketAttention
-                            Dim twReply As New TdsWriter
+                            twReply = New TdsWriter
                             twReply.Done(&HFD, &H20, 0, 0)
-                            Send(twReply)
                     End Select
                 End SyncLock
+                If twReply IsNot Nothing Then Send(twReply)
             Loop
         Catch ex As IOException
         Catch ex As SocketException
