@@ -17,8 +17,8 @@ Public Class frmBoatAbsent
             If sfCalender.SelectedDate.HasValue Then
                 Return sfCalender.SelectedDate.Value
             Else
-                ' Date.Now keeps the current time of day, so this is not midnight.
-                Return Date.Now
+                ' Midnight, as the calendar's picked dates are, so today's absences match.
+                Return Date.Today
             End If
         End Get
     End Property
@@ -75,6 +75,8 @@ Public Class frmBoatAbsent
         'Hidden Columns
         ugBoatAbsent.DisplayLayout.Bands(0).Columns("AbsentID").Hidden = True
         ugBoatAbsent.DisplayLayout.Bands(0).Columns("AbsentDate").Hidden = True
+        ' The date column is hidden, so a new absence takes the date shown in the calendar.
+        ugBoatAbsent.DisplayLayout.Bands(0).Columns("AbsentDate").DefaultCellValue = SelectedDate
 
         'Add DropDown
         ugBoatAbsent.DisplayLayout.Bands(0).Columns("AbsentBoatID").ValueList = ucBoats

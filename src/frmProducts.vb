@@ -1,6 +1,9 @@
 Public Class frmProducts
 
-    Private m_dtProducts As DataTable
+    ''' <summary>
+    ''' WithEvents, so each table LoadGrid assigns gets the RowChanged handler that saves edits.
+    ''' </summary>
+    Private WithEvents m_dtProducts As DataTable
 
     Private Sub frmProducts_Load(sender As Object, e As EventArgs) Handles MyBase.Load
 
@@ -132,6 +135,15 @@ Public Class frmProducts
 
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error - btnDeleteRecord_Click")
         End Try
+    End Sub
+
+    Private Sub m_dtProducts_RowChanged(sender As Object, e As DataRowChangeEventArgs) Handles m_dtProducts.RowChanged
+        ' AcceptChanges below raises RowChanged again with Commit; skipping that action keeps the
+        ' handler from re-entering itself.
+        If e.Action <> DataRowAction.Commit Then
+            clsDbtblProduct.Update(CInt(e.Row("ProductID")), CStr(e.Row("ProductDescription")), If(e.Row.IsNull("ProductFrozen"), CType(Nothing, Boolean?), CBool(e.Row("ProductFrozen"))))
+            e.Row.AcceptChanges()
+        End If
     End Sub
 
 End Class

@@ -31,12 +31,16 @@ Module mdlDataTableExtensions
                 Select Case drRow.RowState
                     Case DataRowState.Added
                         For Each dcColumn As DataColumn In drRow.Table.Columns
-                            If dcColumn.ColumnName <> "SSMA_TimeStamp" Then
+                            ' An identity key (AutoIncrement, e.g. AbsentID) is given by the server.
+                            If dcColumn.ColumnName <> "SSMA_TimeStamp" AndAlso Not dcColumn.AutoIncrement Then
                                 lstNames.Add(dcColumn.ColumnName)
                                 scCommand.Parameters.AddWithValue("@" & dcColumn.ColumnName, drRow(dcColumn))
                             End If
                         Next
                         strSQL = "INSERT INTO [" & drRow.Table.TableName & "] ([" & String.Join("], [", lstNames) & "]) VALUES (@" & String.Join(", @", lstNames) & ")"
+                        If dcKey.AutoIncrement Then
+                            strSQL &= "; SELECT CAST(SCOPE_IDENTITY() AS int)"
+                        End If
                     Case DataRowState.Modified
                         For Each dcColumn As DataColumn In drRow.Table.Columns
                             If dcColumn IsNot dcKey AndAlso dcColumn.ColumnName <> "SSMA_TimeStamp" Then
@@ -56,7 +60,12 @@ Module mdlDataTableExtensions
                 scConnection.Open()
                 scCommand.Connection = scConnection
                 scCommand.CommandText = strSQL
-                scCommand.ExecuteNonQuery()
+                If drRow.RowState = DataRowState.Added AndAlso dcKey.AutoIncrement Then
+                    ' The new row takes the key the server gave it, so later edits find it.
+                    drRow(dcKey) = scCommand.ExecuteScalar()
+                Else
+                    scCommand.ExecuteNonQuery()
+                End If
             End Using
         End Using
     End Sub

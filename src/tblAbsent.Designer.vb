@@ -15,6 +15,9 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         
         Private Sub InitClass()
             Me.m_dcAbsentID = New Global.System.Data.DataColumn("AbsentID", GetType(Integer), Nothing, Global.System.Data.MappingType.Element)
+            Me.m_dcAbsentID.AutoIncrement = true
+            Me.m_dcAbsentID.AutoIncrementSeed = -1
+            Me.m_dcAbsentID.AutoIncrementStep = -1
             Me.m_dcAbsentID.AllowDBNull = false
             MyBase.Columns.Add(Me.m_dcAbsentID)
             Me.m_dcAbsentDate = New Global.System.Data.DataColumn("AbsentDate", GetType(Date), Nothing, Global.System.Data.MappingType.Element)
