@@ -15,6 +15,15 @@ Public Class MasterDataTests
 
     Public Sub New(fixture As DatabaseFixture)
         m_fixture = fixture
+        ' The windows bind check boxes to the yes/no columns, and a binding cannot show NULL there
+        ' (it throws, as on .NET). The program itself always writes these columns; rows that other
+        ' tests of the shared database arranged without them get No, as the program would write.
+        m_fixture.Execute("UPDATE tblEmployees SET Master = 0 WHERE Master IS NULL")
+        m_fixture.Execute("UPDATE tblFishSpecies SET FishSpeciesKg = 0 WHERE FishSpeciesKg IS NULL")
+        m_fixture.Execute("UPDATE tblFishSpecies SET FishSpeciesReject = 0 WHERE FishSpeciesReject IS NULL")
+        m_fixture.Execute("UPDATE tblDestination SET DestinationLocal = 0 WHERE DestinationLocal IS NULL")
+        m_fixture.Execute("UPDATE tblDestination SET DestinationStock = 0 WHERE DestinationStock IS NULL")
+        m_fixture.Execute("UPDATE tblProduct SET ProductFrozen = 0 WHERE ProductFrozen IS NULL")
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -276,6 +285,199 @@ Public Class MasterDataTests
             Assert.Empty(answers.Texts)
             Assert.Equal(1, Count("SELECT COUNT(*) FROM tblEmployees WHERE EmployeeID = @ID AND LastName = 'After' AND Suburb = 'Nelson' AND FirstName = @Name",
                                   New SqlParameter("@ID", intID), New SqlParameter("@Name", m_strName)))
+        End Using
+    End Sub
+
+#End Region
+
+#Region "Rules"
+
+    <Fact>
+    Public Sub BoatAbsence_EditedRightAfterItIsAdded_AndDeleted_ReachTheDatabase()
+        Dim intBoatID As Integer = AddBoat(m_strName & " Absent2")
+        Dim dtDate As Date = New Date(2041, 1, 1).AddDays(New Random().Next(0, 3000))
+
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frm As frmBoatAbsent = Open(Of frmBoatAbsent)()
+            frm.sfCalender.SelectedDate = dtDate
+            Application.DoEvents()
+            Dim rowNew As UltraGridRow = frm.ugBoatAbsent.DisplayLayout.Bands(0).AddNew()
+            rowNew.Cells("AbsentBoatID").Value = intBoatID
+            rowNew.Cells("AbsentNote").Value = "first"
+            frm.ugBoatAbsent.UpdateData()
+            Application.DoEvents()
+
+            ' The row keeps the key the server gave it, so the edit updates that record.
+            rowNew.Cells("AbsentNote").Value = "second"
+            frm.ugBoatAbsent.UpdateData()
+            Application.DoEvents()
+            Assert.Equal("second", CStr(m_fixture.Scalar("SELECT AbsentNote FROM tblAbsent WHERE AbsentBoatID = @Boat AND AbsentDate = @Date", New SqlParameter("@Boat", intBoatID), New SqlParameter("@Date", dtDate))))
+
+            Activate(frm.ugBoatAbsent, rowNew)
+            rowNew.Selected = True
+            frm.ugBoatAbsent.DeleteSelectedRows()
+            Application.DoEvents()
+            Assert.Empty(answers.Texts)
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM tblAbsent WHERE AbsentBoatID = @Boat", New SqlParameter("@Boat", intBoatID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BoatAbsence_WithNoDatePicked_IsRecordedForToday_AndShownOnOpening()
+        Dim intBoatID As Integer = AddBoat(m_strName & " Today")
+
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frm As frmBoatAbsent = Open(Of frmBoatAbsent)()
+            Dim rowNew As UltraGridRow = frm.ugBoatAbsent.DisplayLayout.Bands(0).AddNew()
+            rowNew.Cells("AbsentBoatID").Value = intBoatID
+            rowNew.Cells("AbsentNote").Value = m_strName
+            frm.ugBoatAbsent.UpdateData()
+            frm.btnClose.PerformClick()
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM tblAbsent WHERE AbsentBoatID = @Boat AND AbsentDate = @Date", New SqlParameter("@Boat", intBoatID), New SqlParameter("@Date", Date.Today)))
+
+            Dim frmAgain As frmBoatAbsent = Open(Of frmBoatAbsent)()
+            Assert.NotNull(FindRow(frmAgain.ugBoatAbsent, "AbsentNote", m_strName))
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub BoatSplits_DeleteAll_EmptiesTheTableAndTheGrid()
+        Dim intBoatID As Integer = AddBoat(m_strName & " SplitAll")
+        For intBay As Integer = 1 To 2
+            m_fixture.Execute("INSERT INTO tblBoatSplits (fldBoatSplitID, fldBoatID, fldGraderBin, fldWeight, fldCount) VALUES (@ID, @Boat, @Bay, 5, 1)",
+                              New SqlParameter("@ID", Guid.NewGuid()), New SqlParameter("@Boat", intBoatID), New SqlParameter("@Bay", intBay))
+        Next
+
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frm As frmBoatSplits = Open(Of frmBoatSplits)()
+            Assert.Equal(2, frm.ugBoatSplits.Rows.Cast(Of UltraGridRow)().Count(Function(r) CInt(r.Cells("fldBoatID").Value) = intBoatID))
+            frm.btnDeleteAll.PerformClick()
+            Application.DoEvents()
+            Assert.Empty(answers.Texts)
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM tblBoatSplits"))
+            Assert.Equal(0, frm.ugBoatSplits.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Add_WithoutTheName_InsertsNothing_AndSaysSoWhereTheFormDoes()
+        Dim intBoats As Integer = Count("SELECT COUNT(*) FROM tblBoat")
+        Dim intDestinations As Integer = Count("SELECT COUNT(*) FROM tblDestination")
+        Dim intSpecies As Integer = Count("SELECT COUNT(*) FROM tblFishSpecies")
+        Dim intProducts As Integer = Count("SELECT COUNT(*) FROM tblProduct")
+
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frmB As frmBoat = Open(Of frmBoat)()
+            frmB.btnAddRecord.PerformClick()
+            frmB.txtLicense.Text = "no name"
+            frmB.btnAddRecord.PerformClick()
+            Application.DoEvents()
+            Assert.Empty(answers.Texts)
+
+            Dim frmD As frmDestination = Open(Of frmDestination)()
+            frmD.btnAddRecord.PerformClick()
+            frmD.txtWeightResolution.Text = "1"
+            frmD.btnAddRecord.PerformClick()
+            Application.DoEvents()
+
+            Dim frmS As frmFishSpecie = Open(Of frmFishSpecie)()
+            frmS.btnAddRecord.PerformClick()
+            frmS.txtFishSpeciesName.Text = "no common name"
+            frmS.btnAddRecord.PerformClick()
+            Application.DoEvents()
+
+            Dim frmP As frmProducts = Open(Of frmProducts)()
+            frmP.btnAddRecord.PerformClick()
+            frmP.chkFrozen.Checked = True
+            frmP.btnAddRecord.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal({"Invalid Fields", "Invalid Fields", "Invalid feilds!"}, answers.Texts.ToArray())
+        End Using
+        Assert.Equal(intBoats, Count("SELECT COUNT(*) FROM tblBoat"))
+        Assert.Equal(intDestinations, Count("SELECT COUNT(*) FROM tblDestination"))
+        Assert.Equal(intSpecies, Count("SELECT COUNT(*) FROM tblFishSpecies"))
+        Assert.Equal(intProducts, Count("SELECT COUNT(*) FROM tblProduct"))
+    End Sub
+
+    <Fact>
+    Public Sub Add_WithTextForANumber_IsReported_AndInsertsNothing()
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frmD As frmDestination = Open(Of frmDestination)()
+            frmD.btnAddRecord.PerformClick()
+            frmD.txtDestinationName.Text = m_strName & " Dest"
+            frmD.txtWeightResolution.Text = "fine"
+            frmD.btnAddRecord.PerformClick()
+            Application.DoEvents()
+
+            Dim frmS As frmFishSpecie = Open(Of frmFishSpecie)()
+            frmS.btnAddRecord.PerformClick()
+            frmS.txtFishSpeciesCommonName.Text = m_strName & " Species"
+            frmS.txtFemaleMatch.Text = "female"
+            frmS.btnAddRecord.PerformClick()
+            Application.DoEvents()
+
+            Assert.Equal(2, answers.Texts.Count)
+        End Using
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM tblDestination WHERE DestinationName = @Name", New SqlParameter("@Name", m_strName & " Dest")))
+        Assert.Equal(0, Count("SELECT COUNT(*) FROM tblFishSpecies WHERE FishSpeciesCommonName = @Name", New SqlParameter("@Name", m_strName & " Species")))
+    End Sub
+
+    <Fact>
+    Public Sub Delete_AnsweredNo_KeepsTheRecord()
+        m_fixture.Execute("INSERT INTO tblDestination (DestinationName, DestinationLocal, DestinationStock, DestinationWeightResolution) VALUES (@Name, 0, 0, 1)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblFishSpecies (FishSpeciesCommonName, FishSpeciesKg, FishSpeciesReject) VALUES (@Name, 1, 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblProduct (ProductDescription, ProductFrozen) VALUES (@Name, 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'Kept', 0)", New SqlParameter("@Name", m_strName))
+
+        Using answers As New DialogAnswerer(DialogResult.No)
+            Dim frmD As frmDestination = Open(Of frmDestination)()
+            Activate(frmD.ugDestinations, FindRow(frmD.ugDestinations, "Destination", m_strName))
+            frmD.btnDeleteRecord.PerformClick()
+            Dim frmS As frmFishSpecie = Open(Of frmFishSpecie)()
+            Activate(frmS.ugFishSpecies, FindRow(frmS.ugFishSpecies, "FishSpeciesCommonName", m_strName))
+            frmS.btnDeleteRecord.PerformClick()
+            Dim frmP As frmProducts = Open(Of frmProducts)()
+            Activate(frmP.ugProducts, FindRow(frmP.ugProducts, "ProductDescription", m_strName))
+            frmP.btnDeleteRecord.PerformClick()
+            Dim frmE As frmEmployees = Open(Of frmEmployees)()
+            Activate(frmE.ugEmployees, FindRow(frmE.ugEmployees, "FirstName", m_strName))
+            frmE.btnDeleteEmployee.PerformClick()
+            Application.DoEvents()
+            Assert.Equal(4, answers.Texts.Count)
+        End Using
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblDestination WHERE DestinationName = @Name", New SqlParameter("@Name", m_strName)))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblFishSpecies WHERE FishSpeciesCommonName = @Name", New SqlParameter("@Name", m_strName)))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblProduct WHERE ProductDescription = @Name", New SqlParameter("@Name", m_strName)))
+        Assert.Equal(1, Count("SELECT COUNT(*) FROM tblEmployees WHERE FirstName = @Name", New SqlParameter("@Name", m_strName)))
+    End Sub
+
+    <Fact>
+    Public Sub Employee_EditedInTheBoxes_IsSavedWhenAnotherRowIsChosen_AndDeleted()
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'One', 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'Two', 0)", New SqlParameter("@Name", m_strName))
+        Dim intID As Integer = CInt(m_fixture.Scalar("SELECT MIN(EmployeeID) FROM tblEmployees WHERE FirstName = @Name", New SqlParameter("@Name", m_strName)))
+
+        Using answers As New DialogAnswerer(DialogResult.Yes)
+            Dim frm As frmEmployees = Open(Of frmEmployees)()
+            Dim rowOne As UltraGridRow = FindRow(frm.ugEmployees, "EmployeeID", intID)
+            Activate(frm.ugEmployees, rowOne)
+            Assert.Equal(CStr(intID), frm.txtEmployeeID.Text)
+            ' E-mail is shown only in its box (the grid hides it).
+            frm.txtEmail.Focus()
+            frm.txtEmail.Text = "one@example.org"
+            frm.txtMobilePhone.Focus()
+            Application.DoEvents()
+            Activate(frm.ugEmployees, FindRow(frm.ugEmployees, "EmployeeID", intID + 1))
+            Assert.Empty(answers.Texts)
+            Assert.Equal("one@example.org", CStr(m_fixture.Scalar("SELECT Email FROM tblEmployees WHERE EmployeeID = @ID", New SqlParameter("@ID", intID))))
+
+            frm.btnDeleteEmployee.PerformClick()
+            Application.DoEvents()
+            Assert.Equal({"Are you sure you want to delete?"}, answers.Texts.ToArray())
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM tblEmployees WHERE EmployeeID = @ID", New SqlParameter("@ID", intID + 1)))
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM tblEmployees WHERE EmployeeID = @ID", New SqlParameter("@ID", intID)))
         End Using
     End Sub
 
