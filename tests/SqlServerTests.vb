@@ -6,7 +6,12 @@
 ''' </summary>
 <Collection("Database")>
 Public Class SqlServerTests
+    Implements IDisposable
+
     Private ReadOnly m_fixture As DatabaseFixture
+    ' The rows a test adds, removed again afterwards so that other tests do not see them.
+    Private ReadOnly m_lstPallets As New List(Of Integer)
+    Private ReadOnly m_lstBins As New List(Of Integer)
 
     Public Sub New(fixture As DatabaseFixture)
         m_fixture = fixture
@@ -42,6 +47,7 @@ Public Class SqlServerTests
         clsDbtblBin.InsertAutoKeys(drBin)
 
         Dim intBinID As Integer = CInt(drBin("BinID"))
+        m_lstBins.Add(intBinID)
         Assert.True(intBinID > 0)
         Dim drRead As clsDbtblBin.clsDrtblBin = clsDbtblBin.GetDataRow(New SqlParameter("@BinID", intBinID))
         Assert.Equal(New Date(2024, 3, 5, 14, 25, 36), drRead("BinTime"))
@@ -114,7 +120,10 @@ Public Class SqlServerTests
                           New SqlParameter("@PalletID", 9501), New SqlParameter("@PalletDestinationID", intDestination),
                           New SqlParameter("@PalletMinWeight", SqlDbType.Real) With {.Value = 12.3F}, New SqlParameter("@PalletMaxWeight", SqlDbType.Real) With {.Value = 14.7F})
 
+        m_lstPallets.Add(9501)
+
         Assert.Equal(9501L, FindPalletNo(intDestination, 7, 1, 12.3F, 14.7F, False))
+        m_fixture.Execute("DELETE FROM [tblDestination] WHERE [DestinationID] = @DestinationID", New SqlParameter("@DestinationID", intDestination))
     End Sub
 
     <Fact>
@@ -130,10 +139,23 @@ Public Class SqlServerTests
     Private Sub AddPallet(intPalletID As Integer, blnSelect As Boolean)
         m_fixture.Execute("INSERT INTO [tblPallets] ([PalletID], [PalletDestinationID], [PalletFishSpeciesID], [PalletProductID], [PalletFinished], [PalletStatus], [PalletSelect]) VALUES (@PalletID, 1, 1, 1, 0, 1, @PalletSelect)",
                           New SqlParameter("@PalletID", intPalletID), New SqlParameter("@PalletSelect", blnSelect))
+        m_lstPallets.Add(intPalletID)
     End Sub
 
     Private Function AddBin(intPalletID As Integer, intSpecies As Integer) As Integer
-        Return CInt(m_fixture.Scalar("INSERT INTO [tblBin] ([BinDestinationID], [BinFishSpeciesID], [BinPalletID], [BinMark]) VALUES (1, @BinFishSpeciesID, @BinPalletID, 0); SELECT SCOPE_IDENTITY()",
+        Dim intBinID As Integer = CInt(m_fixture.Scalar("INSERT INTO [tblBin] ([BinDestinationID], [BinFishSpeciesID], [BinPalletID], [BinMark]) VALUES (1, @BinFishSpeciesID, @BinPalletID, 0); SELECT SCOPE_IDENTITY()",
                                      New SqlParameter("@BinFishSpeciesID", intSpecies), New SqlParameter("@BinPalletID", intPalletID)))
+        m_lstBins.Add(intBinID)
+        Return intBinID
     End Function
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        For Each intBinID In m_lstBins
+            m_fixture.Execute("DELETE FROM [tblBin] WHERE [BinID] = @BinID", New SqlParameter("@BinID", intBinID))
+        Next
+        For Each intPalletID In m_lstPallets
+            m_fixture.Execute("DELETE FROM [tblPallets] WHERE [PalletID] = @PalletID", New SqlParameter("@PalletID", intPalletID))
+        Next
+        m_fixture.Execute("DELETE FROM [tblEmployees] WHERE [UserName] = @UserName", New SqlParameter("@UserName", "Sql.Tester"))
+    End Sub
 End Class
