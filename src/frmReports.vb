@@ -900,7 +900,7 @@ cmdrptBoatCatchAll_Click_Error:
 
         Dim varFilename As String
         Dim objWorkbook As Workbook
-        varFilename = "Boats Way Points " & Format(Convert.ToDateTime(txtStartDate.Text), "dd-MM-yyyy") & " Till " & Format(Convert.ToDateTime(txtEndDate.Text), "dd-MM-yyyy") & ".xls"
+        varFilename = "Boats Way Points " & Format(Date.ParseExact(txtStartDate.Text, "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy") & " Till " & Format(Date.ParseExact(txtEndDate.Text, "dd/MM/yyyy", System.Globalization.DateTimeFormatInfo.InvariantInfo), "dd-MM-yyyy") & ".xls"
 
         'if forlder doen not exist create new folder
         If FolderExists("C:\SMS Map Data\") = False Then

@@ -180,9 +180,6 @@ Module mdlReports
                 dRow("BinDestinationID") = row("BinDestinationID")
                 dRow("BinMix") = row("BinMix")
                 dRow("DestinationName") = row("DestinationName")
-                dRow("BinGradeMinWeight") = row("BinGradeMinWeight")
-                dRow("BinGradeMaxWeight") = row("BinGradeMaxWeight")
-                dRow("FishSpeciesKg") = row("FishSpeciesKg")
                 rptData.DestinationPercentageMix.AddDestinationPercentageMixRow(dRow)
             Next
         End If

@@ -193,9 +193,7 @@ Module mdlSeafoodManagementSystem
         If Not (strStartDate = "" Or strStartDate Is Nothing) Then
 
             ' If sheets were entered, then connect the date range with an "And".
-            If Not (strSheets = "" Or strSheets Is Nothing) Then
-                ' strSheets here holds only the single numbers left after ranges were cut out, so
-                ' whether " AND " is written depends on those alone.
+            If strSheetsFilter <> "" Then
                 strSheetDateFilter = " AND "
             End If
 
