@@ -50,6 +50,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End Function
 
+            ' A row is committed (BeforeRowUpdate may keep it) before the view leaves it: Mono's view
+            ' validates no row and its list commits the row as soon as the position moves.
+            Protected Overrides Function SetCurrentCellAddressCore(columnIndex As Integer, rowIndex As Integer, setAnchorCellAddress As Boolean, validateCurrentCell As Boolean, throughMouseClick As Boolean) As Boolean
+                If rowIndex <> Me.CurrentCellAddress.Y AndAlso Not m_Owner.LeaveRow(Me.CurrentCellAddress.Y) Then Return False
+                Return MyBase.SetCurrentCellAddressCore(columnIndex, rowIndex, setAnchorCellAddress, validateCurrentCell, throughMouseClick)
+            End Function
+
             ' Keys typed into the editor go to the form's KeyPreview first, as keys typed into the
             ' view itself do (Mono's view keeps the editor's keys to itself).
             Protected Overrides Function ProcessKeyPreview(ByRef m As Message) As Boolean
@@ -428,6 +435,15 @@ Namespace Infragistics.Win.UltraWinGrid
 
         ' Moves the view's current cell; a row the BeforeRowUpdate handler keeps leaves it where it is.
         Private Sub SetCurrentCell(dgvCell As DataGridViewCell)
+            ' Leaving a row commits it first (Mono's view does not validate a row left from code).
+            Dim objItem As Object = CurrentListObject()
+            If objItem IsNot Nothing AndAlso (dgvCell Is Nothing OrElse dgvCell.RowIndex <> m_View.CurrentCell.RowIndex) Then
+                Try
+                    If m_View.IsCurrentCellInEditMode Then m_View.EndEdit()
+                Catch ex As Exception
+                End Try
+                If Not CommitRow(objItem) Then Exit Sub
+            End If
             Try
                 m_View.CurrentCell = dgvCell
             Catch ex As InvalidOperationException
@@ -587,6 +603,29 @@ Namespace Infragistics.Win.UltraWinGrid
             Next
         End Sub
 
+        ' Commits the row the view is leaving; False when BeforeRowUpdate keeps it.
+        Friend Function LeaveRow(intRow As Integer) As Boolean
+            ' Nothing is committed while the grid is being closed.
+            If Me.Disposing OrElse Me.IsDisposed OrElse m_View.Disposing Then Return True
+            If m_Binding OrElse m_ListChanging OrElse m_LeavingRow OrElse intRow < 0 OrElse intRow >= ListCount Then Return True
+            m_LeavingRow = True
+            Try
+                Try
+                    If m_View.IsCurrentCellInEditMode Then m_View.EndEdit()
+                Catch ex As Exception
+                End Try
+                Return CommitRow(m_List(intRow))
+            Catch ex As Exception
+                ' A row its table refuses (a constraint) stays the current row with its edits.
+                Return False
+            Finally
+                m_LeavingRow = False
+            End Try
+        End Function
+
+        Private m_ListChanging As Boolean
+        Private m_LeavingRow As Boolean
+
         ' Adds a row (see UltraGridBand.AddNew).
         Friend Function AddNewRow() As UltraGridRow
             If m_List Is Nothing Then Return Nothing
@@ -596,12 +635,17 @@ Namespace Infragistics.Win.UltraWinGrid
             If m_View.BindingContext IsNot Nothing AndAlso m_View.DataSource IsNot Nothing Then
                 cmManager = TryCast(m_View.BindingContext(m_View.DataSource, m_View.DataMember), CurrencyManager)
             End If
-            If cmManager IsNot Nothing AndAlso cmManager.List Is m_List Then
-                cmManager.AddNew()
-                objItem = m_List(m_List.Count - 1)
-            Else
-                objItem = CType(m_List, System.ComponentModel.IBindingList).AddNew()
-            End If
+            m_ListChanging = True
+            Try
+                If cmManager IsNot Nothing AndAlso cmManager.List Is m_List Then
+                    cmManager.AddNew()
+                    objItem = m_List(m_List.Count - 1)
+                Else
+                    objItem = CType(m_List, System.ComponentModel.IBindingList).AddNew()
+                End If
+            Finally
+                m_ListChanging = False
+            End Try
             Dim aRow As UltraGridRow = InitializeNewRow(objItem)
             Me.ActiveRow = aRow
             Return aRow
@@ -632,15 +676,20 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim eBefore As New BeforeRowsDeletedEventArgs(aRows.ToArray())
             RaiseEvent BeforeRowsDeleted(Me, eBefore)
             If eBefore.Cancel Then Exit Sub
-            For Each objItem As Object In lstItems
-                m_Dirty.Remove(objItem)
-                m_SelectedObjects.Remove(objItem)
-                If TypeOf objItem Is DataRowView Then
-                    CType(objItem, DataRowView).Delete()
-                ElseIf m_List.Contains(objItem) Then
-                    m_List.Remove(objItem)
-                End If
-            Next
+            m_ListChanging = True
+            Try
+                For Each objItem As Object In lstItems
+                    m_Dirty.Remove(objItem)
+                    m_SelectedObjects.Remove(objItem)
+                    If TypeOf objItem Is DataRowView Then
+                        CType(objItem, DataRowView).Delete()
+                    ElseIf m_List.Contains(objItem) Then
+                        m_List.Remove(objItem)
+                    End If
+                Next
+            Finally
+                m_ListChanging = False
+            End Try
             SyncView()
             RaiseEvent AfterRowsDeleted(Me, EventArgs.Empty)
             CheckActiveRowChanged()
