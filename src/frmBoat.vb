@@ -33,6 +33,9 @@ Public Class frmBoat
             BindTextBox(txtBoatID, m_dtBoats, "ID", True)
             BindTextBox(txtBoatName, m_dtBoats, "Name", False)
             BindTextBox(txtLicense, m_dtBoats, "License", False)
+        Else
+            ' Unbinds the boxes from the previous table, which still showed the boat just deleted.
+            Reset()
         End If
     End Sub
 

@@ -179,6 +179,8 @@ Public Class MasterDataTests
             Assert.Empty(answers.Texts)
             Assert.Equal(0, Count("SELECT COUNT(*) FROM tblBoat WHERE BoatID = @ID", New SqlParameter("@ID", intBoatID)))
             Assert.Null(FindRow(frm.ugBoats, "ID", intBoatID))
+            ' The boxes no longer show the deleted boat (also when it was the last one).
+            Assert.NotEqual(CStr(intBoatID), frm.txtBoatID.Text)
         End Using
     End Sub
 
