@@ -69,8 +69,10 @@ Public Class frmStockValueReport
 
                         ' AcceptChanges is only reached after a successful database call. If the
                         ' call throws, the row keeps its Added or Modified state and is saved
-                        ' again on its next change.
-                        clsDbtblPalletReport.Insert(drRow) : drRow.AcceptChanges()
+                        ' again on its next change. The new row's key is made here and stored
+                        ' with it, so a later change or delete of the row in this grid finds it.
+                        drRow("PalletReportID") = Guid.NewGuid()
+                        clsDbtblPalletReport.Insert(drRow("PalletReportID"), drRow("fldPalletReportDestinationID"), drRow("fldPalletReportSpeciesID"), drRow("fldPalletReportProductID"), drRow("fldPalletReportMinSize"), drRow("fldPalletReportMaxSize"), drRow("fldPalletReportBinCount"), drRow("fldPalletReportBinKG"), drRow("fldPalletReportCostPriceKG"), drRow("fldPalletReportSellPriceKG")) : drRow.AcceptChanges()
 
                     Case DataRowState.Deleted
 

@@ -23,15 +23,25 @@ Module mdlGeneralFunctions
     End Function
 
     Public Function FolderExists(ByVal strFolder As String) As Boolean
-        Return System.IO.Directory.Exists(strFolder)
+        Return System.IO.Directory.Exists(LocalPath(strFolder))
     End Function
 
     Public Sub CreateFolder(ByVal strFolder As String)
-        System.IO.Directory.CreateDirectory(strFolder)
+        System.IO.Directory.CreateDirectory(LocalPath(strFolder))
     End Sub
 
     Public Function FileExists2(ByVal strFile As String) As Boolean
-        Return System.IO.File.Exists(strFile)
+        Return System.IO.File.Exists(LocalPath(strFile))
+    End Function
+
+    ''' <summary>
+    ''' The callers' paths are written with backslashes. Where the directory separator is another
+    ''' character (Mono on Linux, whose MONO_IOMAP maps backslashes for file streams but not for
+    ''' these folder and file checks), they are turned into it, so the folder made here is the one
+    ''' the file is then written to. On Windows the path is unchanged.
+    ''' </summary>
+    Private Function LocalPath(ByVal strPath As String) As String
+        Return strPath.Replace("\"c, System.IO.Path.DirectorySeparatorChar)
     End Function
 
 End Module

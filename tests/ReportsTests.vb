@@ -1,4 +1,5 @@
 Imports CrystalDecisions.CrystalReports.Engine
+Imports Infragistics.Win.UltraWinGrid
 
 ''' <summary>
 ''' frmReports' destination, sheet and boat reports and its way-points export, and
@@ -245,6 +246,130 @@ Public Class ReportsTests
                 Assert.Equal({"StartDate=" & SHEET_DATE, "EndDate=" & SHEET_DATE, "FishingDays=1"}, Parameters(rdReport))
             Next
             frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub WayPointsExportWritesTheTripLinesOfTheDateRangeToAnXlsFile()
+        ArrangeSheet()
+        Dim strFile As String = "C:\SMS Map Data\Boats Way Points 17-03-2031 Till 17-03-2031.xls"
+        Using frm As frmReports = OpenReports("", "", SHEET_DATE, SHEET_DATE), answers As New DialogAnswerer(DialogResult.OK)
+
+            frm.btnrptExportMapping.PerformClick()
+
+            Assert.Equal({"Boat Catch Map Data Exported To The Following File: " & vbCrLf & vbCrLf & strFile}, answers.Texts)
+            frm.Close()
+        End Using
+        Using fs As New FileStream(strFile, FileMode.Open, FileAccess.Read)
+            Dim wsRead As NPOI.SS.UserModel.ISheet = New NPOI.HSSF.UserModel.HSSFWorkbook(fs).GetSheet("WayPoints")
+            Dim rowRead As NPOI.SS.UserModel.IRow = Enumerable.Range(1, wsRead.LastRowNum).Select(Function(i) wsRead.GetRow(i)).Single(Function(r) r.GetCell(1).StringCellValue = "Ocean Star " & m_strTag)
+            Assert.Equal(m_intSheetID & "" & m_intBoat1 & "1", rowRead.GetCell(0).StringCellValue)
+            Assert.Equal("45.50000", rowRead.GetCell(2).StringCellValue)
+            Assert.Equal("153.08330", rowRead.GetCell(3).StringCellValue)
+            Assert.Equal(SHEET_DATE, rowRead.GetCell(4).StringCellValue)
+            Assert.Equal(150.0, rowRead.GetCell(5).NumericCellValue)
+            Assert.Equal(7.0, rowRead.GetCell(6).NumericCellValue)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub FilterOfNothingEnteredReportsEverySheetAndASheetRangeWithDatesOnlyTheRange()
+        ArrangeSheet()
+        ' Nothing entered: no filter, so every sheet's bins are reported
+        Using frm As frmReports = OpenReports("", "", "", "")
+            Dim rdAll As ReportDocument = ShowReport(frm.btnrptSheetsDestination)
+            Assert.Equal(2, Rows(rdAll).Count(Function(r) CStr(r("DestinationName")) = "Export " & m_strTag))
+            Assert.Equal({"Sheets=", "StartDate=", "EndDate="}, Parameters(rdAll))
+            frm.Close()
+        End Using
+
+        ' A sheet range and a date range both apply: the range's sheet on another day is left out
+        Using frm As frmReports = OpenReports(m_intSheetID & "-" & m_intSheetID, "", SHEET_DATE, SHEET_DATE)
+            Dim rdRange As ReportDocument = ShowReport(frm.btnrptSheetsSum)
+            Assert.Equal(3, Rows(rdRange).Length)
+            Assert.All(Rows(rdRange), Sub(r) Assert.Equal(m_intSheetID, CInt(r("SheetID"))))
+            frm.txtStartDate.Text = "18/03/2031"
+            frm.txtEndDate.Text = "19/03/2031"
+            Assert.Empty(Rows(ShowReport(frm.btnrptSheetsSum)))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StockValueReportsPriceThePalletsFromThePriceListEditedInTheGrid()
+        Dim intDestination As Integer = AddRow("tblDestination", "DestinationID", "DestinationName", "Stock " & m_strTag, "DestinationLocal, DestinationStock, DestinationWeightResolution", "0, 1, 1")
+        Dim intSpecies As Integer = AddRow("tblFishSpecies", "FishSpeciesID", "FishSpeciesCommonName", "Trevally " & m_strTag, "FishSpeciesName, FishSpeciesKg, FishSpeciesReject", "'Caranx', 1, 0")
+        Dim intProduct As Integer = AddRow("tblProduct", "ProductID", "ProductDescription", "Fillet " & m_strTag, "ProductFrozen", "1")
+        If CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblPalletStatus WHERE PalletStatus = 1")) = 0 Then
+            m_fixture.Execute("SET IDENTITY_INSERT tblPalletStatus ON; INSERT INTO tblPalletStatus (PalletStatus, PalletstatusDescription) VALUES (1, 'In stock'); SET IDENTITY_INSERT tblPalletStatus OFF;")
+        End If
+        Dim intPalletID As Integer = CInt(m_fixture.Scalar("SELECT MAX(PalletID) + 1 FROM tblPallets"))
+        m_fixture.Execute("INSERT INTO tblPallets (PalletID, PalletDestinationID, PalletFishSpeciesID, PalletFishSpecies, PalletProductID, PalletMinWeight, PalletMaxWeight, PalletDate, PalletTime, PalletFinished, PalletStatus, PalletSelect) " &
+                          "VALUES (@ID, @Destination, @Species, @List, @Product, 3, 5, @Now, @Now, 1, 1, 0)",
+                          New SqlParameter("@ID", intPalletID), New SqlParameter("@Destination", intDestination), New SqlParameter("@Species", intSpecies),
+                          New SqlParameter("@List", "," & intSpecies & ":3,"), New SqlParameter("@Product", intProduct), New SqlParameter("@Now", Date.Now))
+        For intBin As Integer = 1 To 3
+            m_fixture.Execute("INSERT INTO tblBin (BinSheetID, BinDate, BinDestinationID, BinFishSpeciesID, BinProductID, BinTotalWeight, BinTotalCount, BinPalletID, BinNote) VALUES (0, @Now, @Destination, @Species, @Product, 20, 5, @Pallet, '')",
+                              New SqlParameter("@Now", Date.Now), New SqlParameter("@Destination", intDestination), New SqlParameter("@Species", intSpecies),
+                              New SqlParameter("@Product", intProduct), New SqlParameter("@Pallet", intPalletID))
+        Next
+        Dim spSpecies As New Func(Of SqlParameter)(Function() New SqlParameter("@Species", intSpecies))
+
+        ' The price of the pallet's species, product and size range, added in the grid
+        Using frm As New frmStockValueReport, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim rowNew As UltraGridRow = frm.ugPalletReportSubForm.DisplayLayout.Bands(0).AddNew()
+            rowNew.Cells("fldPalletReportDestinationID").Value = intDestination
+            rowNew.Cells("fldPalletReportProductID").Value = intProduct
+            rowNew.Cells("fldPalletReportSpeciesID").Value = intSpecies
+            rowNew.Cells("fldPalletReportMinSize").Value = 3
+            rowNew.Cells("fldPalletReportMaxSize").Value = 5
+            rowNew.Cells("fldPalletReportBinCount").Value = 3
+            rowNew.Cells("fldPalletReportBinKG").Value = 25
+            rowNew.Cells("fldPalletReportCostPriceKG").Value = 8.5D
+            rowNew.Cells("fldPalletReportSellPriceKG").Value = 11D
+            frm.ugPalletReportSubForm.UpdateData()
+            Application.DoEvents()
+            Assert.Equal(8.5D, CDec(m_fixture.Scalar("SELECT fldPalletReportCostPriceKG FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", spSpecies())))
+
+            ' A change to the row just added is saved to it
+            rowNew.Cells("fldPalletReportSellPriceKG").Value = 12D
+            frm.ugPalletReportSubForm.UpdateData()
+            Application.DoEvents()
+            Assert.Equal(12D, CDec(m_fixture.Scalar("SELECT fldPalletReportSellPriceKG FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", spSpecies())))
+
+            ' At cost: 3 bins x 25 kg x 8.50 a kg
+            Dim rdCost As ReportDocument = ShowReport(frm.btnrptPalletStockValue)
+            Assert.Equal("rptPalletStockValue.rpt", rdCost.Name)
+            Dim drvPallet As DataRowView = Rows(rdCost).Single(Function(r) CInt(r("PalletID")) = intPalletID)
+            Assert.Equal(3, CInt(drvPallet("BinCount")))
+            Assert.Equal(637.5D, CDec(drvPallet("Value")))
+            Assert.Equal(8.5D, CDec(drvPallet("PalletWeightRate")))
+            Assert.Equal(60.0, CDbl(drvPallet("PalletWeight")), 3)
+            Assert.Equal("Trevally " & m_strTag, drvPallet("FishSpeciesCommonName"))
+            Assert.Equal(0, rdCost.ParameterFields.Count)
+            Assert.Empty(answers.Texts)
+        End Using
+
+        ' At sell price, from the form opened again; then the price is deleted
+        Using frm As New frmStockValueReport, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim rdSell As ReportDocument = ShowReport(frm.btnrptPlletStockValueSell)
+            Assert.Equal("rptPalletStockValueSell.rpt", rdSell.Name)
+            Assert.Equal(900D, CDec(Rows(rdSell).Single(Function(r) CInt(r("PalletID")) = intPalletID)("Value")))
+        End Using
+        Using frm As New frmStockValueReport, answers As New DialogAnswerer(DialogResult.Yes)
+            frm.Show()
+            Application.DoEvents()
+            Dim ugGrid As UltraGrid = frm.ugPalletReportSubForm
+            ugGrid.ActiveRow = ugGrid.Rows.Single(Function(r) CInt(r.Cells("fldPalletReportSpeciesID").Value) = intSpecies)
+            ugGrid.ActiveRow.Selected = True
+            ugGrid.DeleteSelectedRows()
+            Application.DoEvents()
+            Assert.Equal(0, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", spSpecies())))
+            Assert.Empty(answers.Texts)
         End Using
     End Sub
 
