@@ -52,7 +52,7 @@ Public Class MasterDataTests
     End Function
 
     Private Shared Function FindRow(ugGrid As UltraGrid, strColumn As String, objValue As Object) As UltraGridRow
-        Return ugGrid.Rows.Cast(Of UltraGridRow)().SingleOrDefault(Function(r) Equals(CStr(r.Cells(strColumn).Value.ToString()), objValue.ToString()))
+        Return ugGrid.Rows.Cast(Of UltraGridRow)().SingleOrDefault(Function(r) r.Cells(strColumn).Value.ToString() = objValue.ToString())
     End Function
 
     ''' <summary>Activates the row as a click on it does, so the bound boxes show it.</summary>
@@ -431,7 +431,7 @@ Public Class MasterDataTests
         m_fixture.Execute("INSERT INTO tblDestination (DestinationName, DestinationLocal, DestinationStock, DestinationWeightResolution) VALUES (@Name, 0, 0, 1)", New SqlParameter("@Name", m_strName))
         m_fixture.Execute("INSERT INTO tblFishSpecies (FishSpeciesCommonName, FishSpeciesKg, FishSpeciesReject) VALUES (@Name, 1, 0)", New SqlParameter("@Name", m_strName))
         m_fixture.Execute("INSERT INTO tblProduct (ProductDescription, ProductFrozen) VALUES (@Name, 0)", New SqlParameter("@Name", m_strName))
-        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'Kept', 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master) VALUES (@Name, 'Kept', @Name, 0)", New SqlParameter("@Name", m_strName))
 
         Using answers As New DialogAnswerer(DialogResult.No)
             Dim frmD As frmDestination = Open(Of frmDestination)()
@@ -457,8 +457,8 @@ Public Class MasterDataTests
 
     <Fact>
     Public Sub Employee_EditedInTheBoxes_IsSavedWhenAnotherRowIsChosen_AndDeleted()
-        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'One', 0)", New SqlParameter("@Name", m_strName))
-        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, Master) VALUES (@Name, 'Two', 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master) VALUES (@Name, 'One', @Name, 0)", New SqlParameter("@Name", m_strName))
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master) VALUES (@Name, 'Two', @Name, 0)", New SqlParameter("@Name", m_strName))
         Dim intID As Integer = CInt(m_fixture.Scalar("SELECT MIN(EmployeeID) FROM tblEmployees WHERE FirstName = @Name", New SqlParameter("@Name", m_strName)))
 
         Using answers As New DialogAnswerer(DialogResult.Yes)
