@@ -141,7 +141,8 @@ Public Class frmProducts
         ' AcceptChanges below raises RowChanged again with Commit; skipping that action keeps the
         ' handler from re-entering itself.
         If e.Action <> DataRowAction.Commit Then
-            clsDbtblProduct.Update(CInt(e.Row("ProductID")), CStr(e.Row("ProductDescription")), If(e.Row.IsNull("ProductFrozen"), CType(Nothing, Boolean?), CBool(e.Row("ProductFrozen"))))
+            ' The ID box is editable, so the record is found by the ID it was loaded with.
+            clsDbtblProduct.Update(CInt(e.Row("ProductID", DataRowVersion.Original)), CStr(e.Row("ProductDescription")), If(e.Row.IsNull("ProductFrozen"), CType(Nothing, Boolean?), CBool(e.Row("ProductFrozen"))))
             e.Row.AcceptChanges()
         End If
     End Sub
