@@ -13,6 +13,13 @@ Namespace Infragistics.Win.Misc
             Me.Controls.Add(m_ClientArea)
         End Sub
 
+        ' Sizes the client area at once, also while the designer has layout suspended, so that the
+        ' controls anchored in it keep the places the designer gave them.
+        Protected Overrides Sub OnResize(e As EventArgs)
+            m_ClientArea.Size = Me.ClientSize
+            MyBase.OnResize(e)
+        End Sub
+
         Public ReadOnly Property ClientArea As Panel
             Get
                 Return m_ClientArea
