@@ -67,16 +67,35 @@ Public Class frmAutomaticSelection
 
     Private Sub btnSelectPallets_Click(sender As Object, e As EventArgs) Handles btnAutoSelectPallets.Click
         Try
+            ' AutoMarkPallets reads the criteria from tblPalletAuto, so those entered in the grid
+            ' are stored first.
+            SaveCriteria()
             ' False means at least one criterion could not be filled from stock.
             If Not AutoMarkPallets() Then
                 MsgBox("Not all selection was completed, not enough stock was available." & vbCrLf & "Please see which criteria was completed.")
             End If
+            ' Reloads the criteria, so the grid shows which were completed.
+            SetData()
             btnMinimize.Focus()
             ' Nothing in this form enables the button again, so each instance runs one selection.
             btnAutoSelectPallets.Enabled = False
         Catch ex As Exception
             MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmAutomaticSelection.cmdAutoSelectPallets_Click")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Writes the criteria grid back to tblPalletAuto. The table has no key, so its rows are
+    ''' replaced by the grid's rows.
+    ''' </summary>
+    Private Sub SaveCriteria()
+        ugPalletCriteria.UpdateData()
+        clsDbtblPalletAuto.Delete()
+        For Each drRow As DataRow In dtPalletAuto.Rows
+            If drRow.RowState <> DataRowState.Deleted Then
+                clsDbtblPalletAuto.Insert(CLng(drRow("fldPalletAutoQTY")), CLng(drRow("fldPalletAutoMinSize")), CLng(drRow("fldPalletAutoMaxSize")), CLng(drRow("fldPalletAutoSpeciesID")), CBool(drRow("fldPalletAutoCompleted")))
+            End If
+        Next
     End Sub
 
     Private Sub btnClearSelected_Click(sender As Object, e As EventArgs) Handles btnClearSelected.Click

@@ -132,7 +132,7 @@ Public Class PalletTests
         Dim intBin1 As Integer = AddBin(intPallet1, intDestA, intSpecies, intProduct, intBoat, 1, 2)
         Dim intBin3 As Integer = AddBin(intPallet3, intDestA, intSpecies, intProduct, intBoat, 1, 2)
 
-        Using frm As New frmPallet
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.Yes)
             frm.Show()
             Application.DoEvents()
             Dim ugGrid As UltraGrid = frm.ugPalletListings
@@ -146,10 +146,9 @@ Public Class PalletTests
 
             frm.ucStatusUpdate.Value = intShipped
             frm.ucDestinationUpdate.Value = intDestB
-            Using answers As New DialogAnswerer(DialogResult.Yes)
-                frm.btnUpdateSelected.PerformClick()
-                Assert.Contains("Pallet Update Completed Successfully !", answers.Texts)
-            End Using
+            frm.btnUpdateSelected.PerformClick()
+            Assert.Equal({"You are about to perform a bulk update of pallet and bin information." & vbNewLine & vbNewLine & "Are you sure you want to continue with the current settings ?",
+                          "Pallet Update Completed Successfully !"}, answers.Texts)
         End Using
 
         Assert.Equal(intShipped, CInt(PalletValue(intPallet1, "PalletStatus")))
@@ -247,7 +246,7 @@ Public Class PalletTests
                                      AddPallet(intDest, intSpecies, intProduct, 701, 702, intStatus)}
         Dim intOtherSize As Integer = AddPallet(intDest, intSpecies, intProduct, 701, 703, intStatus)
         Dim intShort As Integer = AddPallet(intDest, intSpecies, intProduct, 801, 802, intStatus)
-        m_fixture.Execute("INSERT INTO tblPalletAuto (fldPalletAutoQTY, fldPalletAutoMinSize, fldPalletAutoMaxSize, fldPalletAutoSpeciesID, fldPalletAutoCompleted) VALUES (2, 701, 702, @Species, 0)",
+        m_fixture.Execute("INSERT INTO tblPalletAuto (fldPalletAutoQTY, fldPalletAutoMinSize, fldPalletAutoMaxSize, fldPalletAutoSpeciesID, fldPalletAutoCompleted) VALUES (1, 701, 702, @Species, 0)",
                           New SqlParameter("@Species", intSpecies))
         m_fixture.Execute("INSERT INTO tblPalletAuto (fldPalletAutoQTY, fldPalletAutoMinSize, fldPalletAutoMaxSize, fldPalletAutoSpeciesID, fldPalletAutoCompleted) VALUES (3, 801, 802, @Species, 0)",
                           New SqlParameter("@Species", intSpecies))
@@ -258,7 +257,14 @@ Public Class PalletTests
             frm.btnAutomaticSelection.PerformClick()
             Application.DoEvents()
             Dim frmAuto As frmAutomaticSelection = Application.OpenForms.OfType(Of frmAutomaticSelection)().Single()
-            Assert.Equal(2, frmAuto.ugPalletCriteria.Rows.Count)
+            Dim ugCriteria As UltraGrid = frmAuto.ugPalletCriteria
+            Assert.Equal(2, ugCriteria.Rows.Count)
+            ' The quantity of the first criterion is raised to 2 in the grid
+            ugCriteria.ActiveCell = ugCriteria.Rows.Single(Function(r) CInt(r.Cells("fldPalletAutoMinSize").Value) = 701).Cells("fldPalletAutoQTY")
+            ugCriteria.PerformAction(UltraGridAction.EnterEditMode)
+            Application.DoEvents()
+            ugCriteria.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = "2"
+            ugCriteria.PerformAction(UltraGridAction.ExitEditMode)
 
             frmAuto.btnAutoSelectPallets.PerformClick()
             ' Two of the three pallets of 701-702 are ticked, and the one of 801-802 though three were asked
@@ -268,6 +274,8 @@ Public Class PalletTests
             Assert.True(CBool(m_fixture.Scalar("SELECT fldPalletAutoCompleted FROM tblPalletAuto WHERE fldPalletAutoMinSize = 701")))
             Assert.False(CBool(m_fixture.Scalar("SELECT fldPalletAutoCompleted FROM tblPalletAuto WHERE fldPalletAutoMinSize = 801")))
             Assert.StartsWith("Not all selection was completed", answers.Texts.Single())
+            ' The grid shows which criterion was completed
+            Assert.True(CBool(frmAuto.ugPalletCriteria.Rows.Single(Function(r) CInt(r.Cells("fldPalletAutoMinSize").Value) = 701).Cells("fldPalletAutoCompleted").Value))
             frmAuto.Close()
         End Using
         m_fixture.Execute("DELETE FROM tblPalletAuto WHERE fldPalletAutoSpeciesID = @Species", New SqlParameter("@Species", intSpecies))
