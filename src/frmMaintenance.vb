@@ -80,7 +80,7 @@ Public Class frmMaintenance
     '============================================================================
     Private Sub btnMemo_Click(sender As Object, e As EventArgs) Handles btnMemo.Click
         Try
-            OpenWordDocumentNoOle("Maintenance.doc")
+            OpenWordDocumentNoOle("Pallet.doc")
         Catch ex As Exception
             MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmMaintenance.btnMemo_Click")
         End Try

@@ -276,6 +276,14 @@ Partial Public Class frmSheets
             MessageBox.Show(ex.Message)
         End Try
     End Sub
+    Private Sub btnMemo_Click(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles btnMemo.Click
+        Try
+            OpenWordDocumentNoOle("Pallet.doc")
+        Catch ex As Exception
+            MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmSheets.btnMemo_Click")
+        End Try
+    End Sub
+
 #End Region
 
 #Region " Open Pallets "
