@@ -4,7 +4,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' The jobs that rest on the grid and combo stand-in: a boats grid bound to its table that follows
 ''' the record boxes and saves a name typed into a cell, the absent-boats grid laid out on load with
 ''' boat names shown for the stored IDs, and a destination combo whose value and selected row fill
-''' the destination label.
+''' the destination label, a destination edited in the grid that the bound boxes show and keep when
+''' tabbed through, and the last-five grader grid headed with its columns' display names.
 ''' </summary>
 <Collection("Database")>
 Public Class GridTests
@@ -93,7 +94,7 @@ Public Class GridTests
         Dim intDestA As Integer = AddDestination("Grid Sheet Dest A")
         Dim intDestB As Integer = AddDestination("Grid Sheet Dest B")
         Dim intBoat As Integer = AddBoat("Grid Sheet Boat")
-        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName) VALUES ('Grid', 'Sheets')")
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Master) VALUES ('Grid', 'Sheets', 'gridsheets', 0)")
         Dim intEmployee As Integer = CInt(m_fixture.Scalar("SELECT MAX(EmployeeID) FROM tblEmployees"))
         m_fixture.Execute("INSERT INTO tblSheets (SheetDate, SheetEmployeeID, SheetSnapshot, SheetDailyStaff) VALUES (@Date, @Employee, 0, 0)",
                           New SqlParameter("@Date", Date.Today), New SqlParameter("@Employee", intEmployee))
@@ -147,6 +148,63 @@ Public Class GridTests
             Assert.Equal("", frm.lblDestination.Text)
             frm.Close()
         End Using
+    End Sub
+
+    <Fact>
+    Public Sub DestinationEditedInTheGridIsShownInTheBoxesAndKeptWhenTheyAreTabbedThrough()
+        AddDestination("Grid Edit Dest A")
+        Dim intDest As Integer = AddDestination("Grid Edit Dest B")
+        AddDestination("Grid Edit Dest C")
+        Using frm As New frmDestination
+            frm.Show()
+            Application.DoEvents()
+            Dim ugDestinations As UltraGrid = frm.ugDestinations
+            Dim rowDest As UltraGridRow = ugDestinations.Rows.Single(Function(r) CInt(r.Cells("ID").Value) = intDest)
+            Assert.NotEqual(0, rowDest.Index)
+
+            ugDestinations.ActiveRow = rowDest
+            TypeIntoCell(ugDestinations, rowDest.Cells("Destination"), "Grid Edit Dest B renamed")
+            ' Leaving the grid for the boxes commits the row, and the boxes show it.
+            frm.txtDestinationName.Focus()
+            Application.DoEvents()
+            Assert.Equal("Grid Edit Dest B renamed", frm.txtDestinationName.Text)
+            Assert.Equal("Grid Edit Dest B renamed", m_fixture.Scalar("SELECT DestinationName FROM tblDestination WHERE DestinationID = @ID", New SqlParameter("@ID", intDest)))
+
+            ' Tabbing through the boxes writes back what they show.
+            For intTab As Integer = 1 To 4
+                frm.SelectNextControl(frm.ActiveControl, True, True, True, True)
+                Application.DoEvents()
+            Next
+            Assert.Equal("Grid Edit Dest B renamed", m_fixture.Scalar("SELECT DestinationName FROM tblDestination WHERE DestinationID = @ID", New SqlParameter("@ID", intDest)))
+            Assert.Equal("Grid Edit Dest B renamed", CStr(rowDest.Cells("Destination").Value))
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub LastFiveGraderGridIsHeadedWithTheDisplayNamesOfItsColumns()
+        ' The five newest bins, graded and on a pallet (the window reads no NULLs); removed after.
+        Dim intFirstBin As Integer = CInt(m_fixture.Scalar("SELECT COALESCE(MAX(BinID), 0) FROM tblBin")) + 1
+        For intBay As Integer = 1 To 5
+            m_fixture.Execute("INSERT INTO tblBin (BinGraderBay, BinTotalCount, BinPalletID, BoxSerialNo) VALUES (@Bay, 10, 1, 'GridLastFive')", New SqlParameter("@Bay", intBay))
+        Next
+        Try
+            Using answerer As New DialogAnswerer(DialogResult.OK)
+                Using frm As New frmGraderData
+                    frm.Show()
+                    Application.DoEvents()
+                    Assert.Empty(answerer.Texts)
+                    Assert.Equal(5, frm.ugGraderData.Rows.Count)
+                    Assert.Equal("Bay", frm.ugGraderData.DisplayLayout.Bands(0).Columns("BinGraderBay").Header.Caption)
+                    Dim astrHeaders() As String = frm.ugGraderData.Controls.OfType(Of DataGridView)().Single().Columns.Cast(Of DataGridViewColumn)().
+                        Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText).ToArray()
+                    Assert.Equal({"Bay", "Bin", "Cnt", "Pallet"}, astrHeaders)
+                    frm.Close()
+                End Using
+            End Using
+        Finally
+            m_fixture.Execute("DELETE FROM tblBin WHERE BinID >= @First AND BoxSerialNo = 'GridLastFive'", New SqlParameter("@First", intFirstBin))
+        End Try
     End Sub
 
 End Class

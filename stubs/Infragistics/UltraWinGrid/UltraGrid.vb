@@ -2,9 +2,9 @@
 ' DataGridView. Binding DataSource builds one band of columns from the list and raises
 ' InitializeLayout; the columns' settings (Hidden, Caption, VisiblePosition, Format, CellActivation,
 ' ValueList) are shown on the view; rows and cells read and write the bound items; a changed row is
-' committed to its DataTable when it is left, by UpdateData or before AddNew, between BeforeRowUpdate
-' and AfterRowUpdate. KeyDown, Enter and LostFocus come from the grid itself, also while a cell is
-' being edited.
+' committed to its DataTable when it is left, when the focus leaves the grid, by UpdateData or before
+' AddNew, between BeforeRowUpdate and AfterRowUpdate, and boxes bound to the same list show it again.
+' KeyDown, Enter and LostFocus come from the grid itself, also while a cell is being edited.
 Namespace Infragistics.Win.UltraWinGrid
 
     Public Class UltraGrid
@@ -203,7 +203,9 @@ Namespace Infragistics.Win.UltraWinGrid
                     dgvColumn.Tag = aColumn
                     dgvColumn.Name = pdProperty.Name
                     dgvColumn.DataPropertyName = pdProperty.Name
-                    dgvColumn.HeaderText = pdProperty.Name
+                    ' The header shows the property's DisplayName (its name unless an attribute gives one).
+                    aColumn.Header.Caption = pdProperty.DisplayName
+                    dgvColumn.HeaderText = pdProperty.DisplayName
                     aColumn.ViewColumn = dgvColumn
                     aBand.Columns.Add(aColumn)
                     aBand.DisplayOrder.Add(aColumn)
@@ -551,6 +553,7 @@ Namespace Infragistics.Win.UltraWinGrid
             If eBefore.Cancel Then Return False
             m_Dirty.Remove(objItem)
             If TypeOf objItem Is System.ComponentModel.IEditableObject Then CType(objItem, System.ComponentModel.IEditableObject).EndEdit()
+            RefreshBindings(objItem)
             ' While the view is moving between rows it is rebuilt once it has finished.
             If Not blnFromView Then
                 SyncView()
@@ -560,6 +563,18 @@ Namespace Infragistics.Win.UltraWinGrid
             RaiseEvent AfterRowUpdate(Me, New RowEventArgs(aRow))
             Return True
         End Function
+
+        ' Boxes bound to the same list (the form's CurrencyManager) show the committed row again:
+        ' Mono's CurrencyManager hands a row's change on to its bindings only while it holds the row
+        ' in edit itself, so they kept the old values and wrote them back over the edit when left.
+        Private Sub RefreshBindings(objItem As Object)
+            If m_View.BindingContext Is Nothing OrElse m_View.DataSource Is Nothing Then Exit Sub
+            Dim cmManager As CurrencyManager = TryCast(m_View.BindingContext(m_View.DataSource, m_View.DataMember), CurrencyManager)
+            If cmManager Is Nothing OrElse cmManager.Position < 0 OrElse cmManager.Position >= cmManager.Count OrElse cmManager.Current IsNot objItem Then Exit Sub
+            For Each bdBinding As Binding In cmManager.Bindings
+                bdBinding.ReadValue()
+            Next
+        End Sub
 
         ' Mono's view shows a committed new row twice; it is rebuilt from the list when its row
         ' count no longer matches, keeping the current cell.
@@ -903,8 +918,11 @@ Namespace Infragistics.Win.UltraWinGrid
             MyBase.OnEnter(e)
         End Sub
 
+        ' The active row is committed as the focus leaves the grid (the grid's default update
+        ' mode, on row change or lost focus).
         Protected Overrides Sub OnLeave(e As EventArgs)
             m_FocusInside = False
+            If m_View.CurrentCell IsNot Nothing Then LeaveRow(m_View.CurrentCell.RowIndex)
             MyBase.OnLeave(e)
             m_RaisingLostFocus = True
             Try
