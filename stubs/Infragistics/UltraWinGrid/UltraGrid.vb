@@ -565,8 +565,8 @@ Namespace Infragistics.Win.UltraWinGrid
         End Function
 
         ' Boxes bound to the same list (the form's CurrencyManager) show the committed row again:
-        ' Mono's CurrencyManager hands a row's change on to its bindings only while it holds the row
-        ' in edit itself, so they kept the old values and wrote them back over the edit when left.
+        ' Mono's CurrencyManager did not hand the change on to its bindings (on any row but the
+        ' first), so they kept the old values and wrote them back over the edit when left.
         Private Sub RefreshBindings(objItem As Object)
             If m_View.BindingContext Is Nothing OrElse m_View.DataSource Is Nothing Then Exit Sub
             Dim cmManager As CurrencyManager = TryCast(m_View.BindingContext(m_View.DataSource, m_View.DataMember), CurrencyManager)
