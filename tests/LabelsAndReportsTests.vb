@@ -89,7 +89,7 @@ Public Class LabelsAndReportsTests
         Dim dvRows As DataView = Assert.IsType(Of DataView)(rdReport.DataSource)
         Assert.Equal("Employees", dvRows.Table.TableName)
         Assert.Equal(intEmployees, dvRows.Count)
-        Assert.Contains(dvRows.Cast(Of DataRowView)(), Function(r) CStr(r("UserName")) = "reporttester" AndAlso CStr(r("LastName")) = "Tester")
+        Assert.Contains(dvRows.Cast(Of DataRowView)(), Function(r) "reporttester".Equals(r("UserName")) AndAlso "Tester".Equals(r("LastName")))
         Assert.Equal(0, rdReport.ParameterFields.Count)
         Assert.Equal(0, rdReport.Subreports.Count)
     End Sub
