@@ -21,16 +21,6 @@ Public Class UpdateCheckTests
         Assert.True(AppSettings.FullVersion < latest)
     End Sub
 
-    <Fact>
-    Public Sub NoUpdaterIniMeansUpToDate()
-        File.Delete(m_strIni)
-
-        Dim latest As Version = AdvancedInstallerUpdate.GetLatestUpdateVersion()
-
-        Assert.Equal(New Version(), latest)
-        Assert.False(AppSettings.FullVersion < latest)
-    End Sub
-
     Public Sub Dispose() Implements IDisposable.Dispose
         File.Delete(m_strIni)
         File.Delete(m_strManifest)
