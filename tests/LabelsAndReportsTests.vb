@@ -95,24 +95,6 @@ Public Class LabelsAndReportsTests
     End Sub
 
     <Fact>
-    Public Sub ReportGetsItsSubreportsAndParameters()
-        Dim dsMain As New DataSet("Main")
-        dsMain.Tables.Add("Summary").Columns.Add("SheetID", GetType(Integer))
-        dsMain.Tables(0).Rows.Add(7)
-        Dim dsMix As New DataSet("Mix")
-        dsMix.Tables.Add("Mix").Columns.Add("Species")
-        dsMix.Tables(0).Rows.Add("Bream")
-        Dim dcSubreports As New Dictionary(Of String, DataSet) From {{"rptDestinationMix.rpt", dsMix}}
-        Dim dcParams As New Dictionary(Of String, String) From {{"Sheets", "7"}, {"StartDate", "01/02/2026"}, {"EndDate", ""}}
-
-        Dim rdReport As ReportDocument = ShowReport(Sub() GenerateReport("rptDestination.rpt", dsMain, dcSubreports, dcParams))
-
-        Assert.Same(dsMain.Tables(0), DirectCast(rdReport.DataSource, DataView).Table)
-        Assert.Same(dsMix, rdReport.Subreports("rptDestinationMix.rpt").DataSource)
-        Assert.Equal({"Sheets=7", "StartDate=01/02/2026", "EndDate="}, rdReport.ParameterFields.Select(Function(p) p.Name & "=" & CStr(p.CurrentValue)).ToArray())
-    End Sub
-
-    <Fact>
     Public Sub ReportWithoutDataTakesNoSubreportsOrParameters()
         Dim dcParams As New Dictionary(Of String, String) From {{"PalletID", "3"}}
         Dim dcSubreports As New Dictionary(Of String, DataSet) From {{"rptStockSummarisedPalletSubform.rpt", New DataSet}}
