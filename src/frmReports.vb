@@ -36,11 +36,11 @@ Public Class frmReports
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strNewBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strNewBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objDestinationMix = clsDbtblDestination.GetDestinationMix(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING (((tblBin.BinMix)=1)) AND " & strReportFilter))
@@ -96,11 +96,11 @@ cmdrptSheetsDestination_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strNewBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strNewBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objDestinationMix = clsDbtblDestination.GetDestinationMix(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING (((tblBin.BinMix)=1)) AND " & strReportFilter))
@@ -156,11 +156,11 @@ cmdrptSheetsDestinationSummerise_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strNewBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strNewBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objDestinationMix = clsDbtblDestination.GetDestinationPercentageMix(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING (((tblBin.BinMix)=1)) AND " & strReportFilter))
@@ -222,10 +222,10 @@ cmdrptSheetsDestinationPercentage_Click_Error:
 
         strReportFilter = strSheetsFilter
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationFilter
         End If
 
         Using InputForm As frmReportViewer = New frmReportViewer("rptSheets.rpt", mdlReports.GetSheets(clsDbtblSheets.GetSheets(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "WHERE " & strReportFilter))), dicDataSets, dicUserDetails, "")
@@ -262,11 +262,11 @@ cmdrptSheetsDetailed_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSummary = clsDbtblSheets.GetSummary(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "AND " & strReportFilter & " "))
@@ -312,11 +312,11 @@ cmdrptSheetsSum_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSummary = clsDbtblSheets.GetSummary(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "AND " & strReportFilter & " "))
@@ -399,11 +399,11 @@ cmdrptDPISheets_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoat = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -449,11 +449,11 @@ cmdrptSheetsBoat_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoat = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -498,11 +498,11 @@ cmdrptSheetsBoatSpecies_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoatDetailed = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -549,11 +549,11 @@ cmdrptSheetsBoatDtl_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoatDetailed = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -600,11 +600,11 @@ cmdrptSheetsBoatDtlSpecies_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objBoatDayByDay = clsDbtblBoat.GetBoatDayByDay(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "WHERE " & strReportFilter))
@@ -656,11 +656,11 @@ cmdrptBoatDayByDay_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoat = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -706,11 +706,11 @@ cmdrptSheetsBoatTotal_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoat = clsDbtblBoat.GetBoat(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "HAVING " & strReportFilter))
@@ -756,11 +756,11 @@ cmdrptSheetsBoatSpeciesTotal_Click_Error:
         strDestinationsFilter = CreateReportDestinationsFilter(txtDestinations.Text)
 
         If Not (txtBoats.Text Is Nothing Or txtBoats.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strBoatFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strBoatFilter
         End If
 
         If Not (txtDestinations.Text Is Nothing Or txtDestinations.Text = "") Then
-            strReportFilter = strReportFilter & " And " & strDestinationsFilter
+            strReportFilter = IIf(String.IsNullOrWhiteSpace(strReportFilter), "", strReportFilter & " And ") & strDestinationsFilter
         End If
 
         objSheetsBoatDayByDay = clsDbtblBoat.GetBoatDayByDay(IIf(String.IsNullOrWhiteSpace(strReportFilter), "", "WHERE " & strReportFilter))

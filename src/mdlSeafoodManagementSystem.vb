@@ -35,10 +35,11 @@ Module mdlSeafoodManagementSystem
 
     ''' <summary>
     ''' Turns text such as "1-5,7,10-12" into a filter on [SheetID]: ranges become BETWEEN terms,
-    ''' single numbers become equality terms, all joined with OR. That input gives "(([SheetID]
-    ''' BETWEEN 1 AND 5) OR ([SheetID] BETWEEN 10 AND 12) OR ([SheetID]=7))". Ranges come before
-    ''' single numbers whatever the input order. With ranges only there is no outer bracket pair, so
-    ''' "1-5" gives "([SheetID] BETWEEN 1 AND 5)". Empty or Nothing input gives no sheet filter. On
+    ''' single numbers become equality terms, all joined with OR. That input gives "((([SheetID]
+    ''' BETWEEN 1 AND 5) OR ([SheetID] BETWEEN 10 AND 12)) OR ([SheetID]=7))". Ranges come before
+    ''' single numbers whatever the input order. The ranges are bracketed together, so "1-5,7-9" gives
+    ''' "(([SheetID] BETWEEN 1 AND 5) OR ([SheetID] BETWEEN 7 AND 9))" and a date range or boat filter
+    ''' joined after it with AND applies to every range. Empty or Nothing input gives no sheet filter. On
     ''' any error a message is shown and Nothing is returned.
     ''' </summary>
     Public Function CreateReportSheetsFilter(ByVal strSheets As String, ByVal strStartDate As String, ByVal strEndDate As String) As String
@@ -144,7 +145,7 @@ Module mdlSeafoodManagementSystem
                 End If
             End If
             ' Copy in the ranges to the filter string.
-            strSheetsFilter = strBetween
+            strSheetsFilter = "(" & strBetween & ")"
         End If
 
         ' - 09/2003 ----------------------------------------------------------------------
@@ -216,7 +217,7 @@ L2:     ' An error has occured.
 
     ''' <summary>
     ''' Same parsing as CreateReportSheetsFilter, producing terms on [BoatID]: "3-4,9" gives
-    ''' "(([BoatID] BETWEEN 3 AND 4) OR ([BoatID]=9))". Empty or Nothing input gives "".
+    ''' "((([BoatID] BETWEEN 3 AND 4)) OR ([BoatID]=9))". Empty or Nothing input gives "".
     ''' </summary>
     Public Function CreateReportBoatsFilter(ByVal strBoats As String) As String
         On Error GoTo L2
@@ -309,7 +310,7 @@ L2:     ' An error has occured.
                 End If
             End If
             ' Copy in the ranges to the filter string.
-            strBoatsFilter = strBetween
+            strBoatsFilter = "(" & strBetween & ")"
         End If
 
         ' - 09/2003 ----------------------------------------------------------------------
@@ -450,7 +451,7 @@ L2:     ' An error has occured.
                 End If
             End If
             ' Copy in the ranges to the filter string.
-            strDestinationsFilter = strBetween
+            strDestinationsFilter = "(" & strBetween & ")"
         End If
 
         ' - 09/2003 ----------------------------------------------------------------------
@@ -524,15 +525,15 @@ L2:     ' An error has occured.
         strDestinationsSQL = CreateReportDestinationsFilter(strDestinations)
 
 
-        ' The sheet/date filter opens the HAVING clause. Boat and destination parts are prefixed
-        ' with " And ", so this first part must not be empty.
+        ' The sheet/date filter opens the HAVING clause. Boat and destination parts are joined to
+        ' it with " And ", or open it themselves when it is empty.
         strQueryOutput = strSheetsSQL
         ' Nothing and "" both mean no boat filter. The boat filter text is "" in that case too.
         If Not (strBoats Is Nothing Or strBoats = "") Then
-            strQueryOutput = strQueryOutput & " And " & strBoatSQL
+            strQueryOutput = IIf(String.IsNullOrWhiteSpace(strQueryOutput), "", strQueryOutput & " And ") & strBoatSQL
         End If
         If Not (strDestinations Is Nothing Or strDestinations = "") Then
-            strQueryOutput = strQueryOutput & " And " & strDestinationsSQL
+            strQueryOutput = IIf(String.IsNullOrWhiteSpace(strQueryOutput), "", strQueryOutput & " And ") & strDestinationsSQL
         End If
 
         strQueryOutput = "SELECT tblSheets.SheetID, Count(tblBin.BinID) AS CountOfBinID, " & _
@@ -544,7 +545,7 @@ L2:     ' An error has occured.
         "tblSheets.SheetID = tblBin.BinSheetID " & _
         "GROUP BY tblSheets.SheetID, tblBin.BinDestinationID, tblDestination.DestinationName, tblDestination.DestinationLocal, " & _
         "tblBin.BinDate, tblBin.BinBoatID " & _
-        "HAVING " & strQueryOutput
+        IIf(String.IsNullOrWhiteSpace(strQueryOutput), "", "HAVING " & strQueryOutput)
 
         Return strQueryOutput
 

@@ -273,20 +273,38 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
-    Public Sub FilterOfNothingEnteredReportsEverySheetAndASheetRangeWithDatesOnlyTheRange()
+    Public Sub FilterOfNothingEnteredReportsEverySheetABoatOrDestinationAloneItsBinsAndRangesWithDatesOnlyTheRanges()
         ArrangeSheet()
         ' Nothing entered: no filter, so every sheet's bins are reported
         Using frm As frmReports = OpenReports("", "", "", "")
             Dim rdAll As ReportDocument = ShowReport(frm.btnrptSheetsDestination)
             Assert.Equal(2, Rows(rdAll).Count(Function(r) CStr(r("DestinationName")) = "Export " & m_strTag))
             Assert.Equal({"Sheets=", "StartDate=", "EndDate="}, Parameters(rdAll))
+            ' The detailed report and its subreport too (the subreport's query had an empty HAVING)
+            Dim rdSheets As ReportDocument = ShowReport(frm.btnrptSheetsDetailed)
+            Assert.Equal(3, Rows(rdSheets).Count(Function(r) CInt(r("SheetID")) = m_intSheetID))
+            Assert.Equal(2, CInt(SubreportRows(rdSheets, "rptSheetsSubreport.rpt").Single(Function(r) CInt(r("BinSheetID")) = m_intSheetID)("CountOfBinID")))
             frm.Close()
         End Using
 
-        ' A sheet range and a date range both apply: the range's sheet on another day is left out
-        Using frm As frmReports = OpenReports(m_intSheetID & "-" & m_intSheetID, "", SHEET_DATE, SHEET_DATE)
+        ' A boat or a destination alone opens the filter by itself (was "HAVING  And ...")
+        Using frm As frmReports = OpenReports("", CStr(m_intBoat1), "", "")
+            Dim rdBoat As ReportDocument = ShowReport(frm.btnrptSheetsDetailed)
+            Assert.Equal(28.0, Sum(Rows(rdBoat), "BinDetailsBoatWeight"), 3)
+            Assert.Equal(2, CInt(SubreportRows(rdBoat, "rptSheetsSubreport.rpt").Single()("CountOfBinID")))
+            frm.txtBoats.Text = ""
+            frm.txtDestinations.Text = CStr(m_intDestination)
+            Assert.Equal({"E" & m_intBin1, "E" & m_intBin2}, Rows(ShowReport(frm.btnrptSheetsDestination)).Select(Function(r) CStr(r("BoxSerialNo"))).OrderBy(Function(s) s.Length).ThenBy(Function(s) s).ToArray())
+            frm.Close()
+        End Using
+
+        ' Two ranges each of sheets, boats and destinations, and a date range: all apply to every
+        ' range, so the sheet on another day is left out
+        Dim strNone As String = CStr(m_intSheetID + 1000)
+        Using frm As frmReports = OpenReports(m_intSheetID & "-" & m_intSheetID & "," & strNone & "-" & strNone, strNone & "-" & strNone & "," & m_intBoat1 & "-" & m_intBoat1, SHEET_DATE, SHEET_DATE)
+            frm.txtDestinations.Text = strNone & "-" & strNone & "," & m_intDestination & "-" & m_intDestination
             Dim rdRange As ReportDocument = ShowReport(frm.btnrptSheetsSum)
-            Assert.Equal(3, Rows(rdRange).Length)
+            Assert.Equal(2, Rows(rdRange).Length)
             Assert.All(Rows(rdRange), Sub(r) Assert.Equal(m_intSheetID, CInt(r("SheetID"))))
             frm.txtStartDate.Text = "18/03/2031"
             frm.txtEndDate.Text = "19/03/2031"
