@@ -1,4 +1,3 @@
-Imports System.Diagnostics
 Imports System.Net
 Imports System.Net.Sockets
 

@@ -1,5 +1,3 @@
-Imports System.Reflection
-
 ''' <summary>
 ''' The update check of frmMain: updater.ini beside the program names the manifest, whose highest
 ''' Version is compared with the program's own.
