@@ -51,18 +51,30 @@ Partial Public Class frmSheets
             ' this query returns first.
             m_dtSheet = clsDbtblSheets.GetLastSheet()
             m_dtEmployees = clsDbtblEmployees.GetComboBoxList()
+            ' Bound here, not only with a sheet, so the employee of a first sheet can be picked.
+            ucEmployees.DataSource = m_dtEmployees
+            ucEmployees.DisplayMember = "FirstName"
+            ucEmployees.ValueMember = "EmployeeID"
 
             ' Setup the sheet details and totals for the first sheet
             SheetSetup()
 
-            ' Runs after SheetSetup so the bin listing is already bound when a row is selected.
-            SelectBinRow(0)
+            ' Runs after SheetSetup so the bin listing is already bound when a row is selected;
+            ' with no sheet yet there is no bin listing.
+            If m_dtSheet.Rows.Count > 0 Then SelectBinRow(0)
 
         Catch ex As Exception
             ' Any failure during load is shown here, and the form stays open with whatever had
             ' been set before the error.
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error")
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' The employee picked (or the loaded sheet's) is the one a new sheet is started with.
+    ''' </summary>
+    Private Sub ucEmployees_ValueChanged(sender As Object, e As EventArgs) Handles ucEmployees.ValueChanged
+        EmployeeID = ucEmployees.Value
     End Sub
 
     ''' <summary>
@@ -77,8 +89,8 @@ Partial Public Class frmSheets
 #Region "Methods"
 
     ''' <summary>
-    ''' When the sheet table is empty, nothing here runs: SheetID stays at its default of 0, and no
-    ''' grid or combo is bound.
+    ''' When the sheet table is empty, nothing here runs: SheetID stays at its default of -1, and no
+    ''' grid is bound.
     ''' </summary>
     Sub SheetSetup()
         ' Sub to set all the sheet totals and display the sheet for the first sheet
@@ -100,11 +112,8 @@ Partial Public Class frmSheets
             chkSnapshot.Checked = Not IsDBNull(m_dtSheet.Rows(0).Item("SheetSnapshot")) AndAlso CBool(m_dtSheet.Rows(0).Item("SheetSnapshot"))
             btnSnapshot.Enabled = Not chkSnapshot.Checked
 
-            ucEmployees.DataSource = m_dtEmployees
-            ucEmployees.DisplayMember = "FirstName"
-            ucEmployees.ValueMember = "EmployeeID"
-            ' Value is set after DataSource and ValueMember so EmployeeID is matched against the
-            ' EmployeeID column while FirstName is shown.
+            ' The combo is bound in Load, so EmployeeID is matched against the EmployeeID column
+            ' while FirstName is shown.
             ucEmployees.Value = EmployeeID
 
             ' Set sheet data grids

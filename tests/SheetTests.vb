@@ -11,7 +11,7 @@ Imports Infragistics.Win.UltraWinGrid
 Public Class SheetTests
     Implements IDisposable
 
-    Private ReadOnly m_fixture As DatabaseFixture
+    Private m_fixture As DatabaseFixture
     Private ReadOnly m_strLabelFolder As String = Path.Combine(Path.GetTempPath(), "sms-sheet-labels-" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_strName As String = "Sheet " & Guid.NewGuid().ToString("N").Substring(0, 8)
     Private m_frmSheets As frmSheets
@@ -44,18 +44,43 @@ Public Class SheetTests
     End Function
 
     ''' <summary>
-    ''' An employee, two boats, a species, a product and a local destination of this test's own,
-    ''' and a sheet of that employee (the last sheet, which the window opens on).
+    ''' The master data of ArrangeSheet and a sheet of its employee (the last sheet, which the
+    ''' window opens on).
     ''' </summary>
     Private Function ArrangeSheet() As Integer
+        ArrangeMasterData()
+        Return AddSheet()
+    End Function
+
+    ''' <summary>
+    ''' An employee, two boats, a species, a product and a local destination of this test's own.
+    ''' </summary>
+    Private Sub ArrangeMasterData()
         m_intEmployeeID = AddRow("tblEmployees", "EmployeeID", "FirstName", m_strName, "LastName", "'Sheets'")
         m_intBoatA = AddRow("tblBoat", "BoatID", "BoatName", m_strName & " Boat A", "BoatReal", "1")
         m_intBoatB = AddRow("tblBoat", "BoatID", "BoatName", m_strName & " Boat B", "BoatReal", "1")
         m_intSpeciesID = AddRow("tblFishSpecies", "FishSpeciesID", "FishSpeciesCommonName", m_strName, "FishSpeciesName, FishSpeciesKg", "'Pagrus auratus', 1")
         m_intProductID = AddRow("tblProduct", "ProductID", "ProductDescription", m_strName, "ProductFrozen", "0")
         m_intDestinationID = AddRow("tblDestination", "DestinationID", "DestinationName", m_strName, "DestinationLocal, DestinationStock, DestinationWeightResolution", "1, 1, 1")
-        Return AddSheet()
-    End Function
+    End Sub
+
+    ''' <summary>
+    ''' Runs actTest on a database of its own, new from the schema (no sheet yet), and then points
+    ''' the program back at the shared one.
+    ''' </summary>
+    Private Sub OnANewDatabase(actTest As Action)
+        Dim fxShared As DatabaseFixture = m_fixture
+        m_fixture = New DatabaseFixture
+        Try
+            actTest()
+        Finally
+            If m_frmSheets IsNot Nothing Then m_frmSheets.Dispose()
+            m_fixture.Dispose()
+            m_fixture = fxShared
+            Settings.ConnectionString = m_fixture.ConnectionString
+            Settings.SaveSettings()
+        End Try
+    End Sub
 
     Private Function AddSheet() As Integer
         m_fixture.Execute("INSERT INTO tblSheets (SheetDate, SheetEmployeeID, SheetSnapshot, SheetDailyStaff) VALUES (@Date, @Employee, 0, 0)",
@@ -152,6 +177,47 @@ Public Class SheetTests
 #End Region
 
 #Region "Jobs"
+
+    <Fact>
+    Public Sub OpensWithoutAMessageOnANewDatabase()
+        OnANewDatabase(
+            Sub()
+                Using answers As New DialogAnswerer(DialogResult.OK)
+                    OpenSheets()
+                    Assert.Empty(answers.Texts)
+                    Assert.Equal("", m_frmSheets.txtSheetNo.Text)
+                End Using
+            End Sub)
+    End Sub
+
+    <Fact>
+    Public Sub NewSheetOnANewDatabaseIsStoredWithTheEmployeePickedAndIsInTheSheetReport()
+        OnANewDatabase(
+            Sub()
+                ArrangeMasterData()
+                Using answers As New DialogAnswerer(DialogResult.OK)
+                    OpenSheets()
+                    ' The employee is picked from the combo's list, then New (*) starts the sheet
+                    m_frmSheets.ucEmployees.SelectedIndex = m_frmSheets.ucEmployees.Items.IndexOf(m_strName)
+                    m_frmSheets.btnNew.PerformClick()
+                    Dim intSheet As Integer = CInt(m_fixture.Scalar("SELECT MAX(SheetID) FROM tblSheets"))
+                    Assert.Equal(m_intEmployeeID, CInt(m_fixture.Scalar("SELECT SheetEmployeeID FROM tblSheets WHERE SheetID = @s", New SqlParameter("@s", intSheet))))
+
+                    Dim intBin As Integer = AddBin(intSheet, 10.0F, 5)
+                    Dim rdShown As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+                    WhileModal(Function(frm) TypeOf frm Is frmReportViewer,
+                               Sub(frm)
+                                   rdShown = DirectCast(CType(frm, frmReportViewer).crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                                   frm.Close()
+                               End Sub,
+                               Sub() m_frmSheets.btnPrintSheetReport.PerformClick())
+                    Dim drRow As DataRow = Assert.Single(CType(rdShown.DataSource, DataView).Table.Rows.Cast(Of DataRow)())
+                    Assert.Equal(intBin, CInt(drRow("BinID")))
+                    Assert.Equal(m_strName, CStr(drRow("FirstName")))
+                    Assert.Empty(answers.Texts)
+                End Using
+            End Sub)
+    End Sub
 
     <Fact>
     Public Sub NewSheetTakesABinWithTwoDetailLinesSavedAndTotalled()
