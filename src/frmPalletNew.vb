@@ -325,7 +325,15 @@ Public Class frmPalletNew
     End Sub
 
     ''' <summary>
-    ''' Every edit to a bound pallet field is saved straight away. AcceptChanges in SavePallet
+    ''' The form shows one pallet row, so no change of position ends its edit: leaving a bound box
+    ''' ends it here, and RowChanged saves the row.
+    ''' </summary>
+    Private Sub PalletField_Validated(sender As Object, e As EventArgs) Handles udtPalletDate.Validated, udtPalletTime.Validated, ucPalletDestinationID.Validated, ucProductID.Validated, ucFishSpeciesID.Validated, txtPalletFishSpecies.Validated, txtPalletMinWeight.Validated, txtPalletMaxWeight.Validated, ucPalletStatus.Validated, chkPalletFinished.Validated
+        BindingContext(m_dtPallet).EndCurrentEdit()
+    End Sub
+
+    ''' <summary>
+    ''' Every edit to a bound pallet field is saved as its box is left. AcceptChanges in SavePallet
     ''' raises RowChanged again with Action Commit, so that action is skipped here; without the
     ''' filter each save would trigger another save.
     ''' </summary>

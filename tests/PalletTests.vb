@@ -236,6 +236,45 @@ Public Class PalletTests
     End Sub
 
     <Fact>
+    Public Sub PalletHeaderEditedInItsBoxesIsSavedAsEachBoxIsLeft()
+        Dim intDest As Integer = AddDestination("Header Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Header Gemfish")
+        Dim intProduct As Integer = AddProduct("Header Whole")
+        Dim intOpen As Integer = AddStatus("Header Open")
+        Dim intShipped As Integer = AddStatus("Header Shipped")
+        Dim intPallet As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intOpen)
+
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            frm.PalletID = intPallet
+            frm.btnViewPalletBins.PerformClick()
+            Application.DoEvents()
+            Dim frmNew As frmPalletNew = Application.OpenForms.OfType(Of frmPalletNew)().Single()
+            ' Each box is changed, then left for the next one
+            frmNew.txtPalletMaxWeight.Focus()
+            frmNew.txtPalletMaxWeight.Text = "2.5"
+            frmNew.txtPalletMinWeight.Focus()
+            frmNew.txtPalletMinWeight.Text = "1.5"
+            frmNew.ucPalletStatus.Focus()
+            frmNew.ucPalletStatus.Value = intShipped
+            frmNew.chkPalletFinished.Focus()
+            frmNew.chkPalletFinished.Checked = True
+            frmNew.btnUpdateFishSpecies.Focus()
+            Application.DoEvents()
+            frmNew.btnUpdateFishSpecies.PerformClick()
+            Assert.Equal("2.5", frmNew.txtPalletMaxWeight.Text)
+            frmNew.btnClose.PerformClick()
+            Assert.Empty(answers.Texts)
+        End Using
+
+        Assert.Equal(2.5F, CSng(PalletValue(intPallet, "PalletMaxWeight")))
+        Assert.Equal(1.5F, CSng(PalletValue(intPallet, "PalletMinWeight")))
+        Assert.Equal(intShipped, CInt(PalletValue(intPallet, "PalletStatus")))
+        Assert.True(CBool(PalletValue(intPallet, "PalletFinished")))
+    End Sub
+
+    <Fact>
     Public Sub AutomaticSelectionTicksPalletsOfEachCriterionAndMarksTheCompletedOnes()
         Dim intDest As Integer = AddDestination("Auto Dest", False)
         Dim intSpecies As Integer = AddSpecies("Auto Tarakihi")
