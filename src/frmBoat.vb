@@ -41,13 +41,13 @@ Public Class frmBoat
 
     Sub Reset()
         ' Bindings go first so the blanked text is not written back into the selected row.
-        txtBoatID.DataBindings.Clear()
+        ClearBindings(txtBoatID)
         txtBoatID.Text = ""
 
-        txtBoatName.DataBindings.Clear()
+        ClearBindings(txtBoatName)
         txtBoatName.Text = ""
 
-        txtLicense.DataBindings.Clear()
+        ClearBindings(txtLicense)
         txtLicense.Text = ""
     End Sub
 

@@ -36,15 +36,15 @@ Public Class frmDestination
     Private Sub ResetFeilds()
         ' Bindings are cleared before blanking each control, so the blanks are not written into
         ' the current row. LoadGrid is what binds them again.
-        txtDestinationID.DataBindings.Clear()
+        ClearBindings(txtDestinationID)
         txtDestinationID.Text = ""
-        txtDestinationName.DataBindings.Clear()
+        ClearBindings(txtDestinationName)
         txtDestinationName.Text = ""
-        chkLocal.DataBindings.Clear()
+        ClearBindings(chkLocal)
         chkLocal.Checked = False
-        chkStock.DataBindings.Clear()
+        ClearBindings(chkStock)
         chkStock.Checked = False
-        txtWeightResolution.DataBindings.Clear()
+        ClearBindings(txtWeightResolution)
         txtWeightResolution.Text = "1"
     End Sub
 

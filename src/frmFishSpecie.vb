@@ -22,17 +22,17 @@ Public Class frmFishSpecie
 
     End Sub
     Private Sub ResetFeilds()
-        txtFishSpeciesID.DataBindings.Clear()
+        ClearBindings(txtFishSpeciesID)
         txtFishSpeciesID.Text = ""
-        txtFishSpeciesCommonName.DataBindings.Clear()
+        ClearBindings(txtFishSpeciesCommonName)
         txtFishSpeciesCommonName.Text = ""
-        txtFishSpeciesName.DataBindings.Clear()
+        ClearBindings(txtFishSpeciesName)
         txtFishSpeciesName.Text = ""
-        chkUnitKG.DataBindings.Clear()
+        ClearBindings(chkUnitKG)
         chkUnitKG.Checked = False
-        txtFemaleMatch.DataBindings.Clear()
+        ClearBindings(txtFemaleMatch)
         txtFemaleMatch.Text = ""
-        chkRejects.DataBindings.Clear()
+        ClearBindings(chkRejects)
         chkRejects.Checked = False
 
     End Sub

@@ -41,11 +41,11 @@ Public Class frmProducts
     ''' </summary>
     Private Sub ResetFields()
 
-        txtProductID.DataBindings.Clear()
+        ClearBindings(txtProductID)
         txtProductID.Text = ""
-        txtProduct.DataBindings.Clear()
+        ClearBindings(txtProduct)
         txtProduct.Text = ""
-        chkFrozen.DataBindings.Clear()
+        ClearBindings(chkFrozen)
         chkFrozen.Checked = False
 
     End Sub

@@ -1688,6 +1688,20 @@ L0:
 
     End Sub
 
+    ''' <summary>
+    ''' Unbinds the control, so it neither shows nor writes the row it showed. Under Mono
+    ''' DataBindings.Clear only empties the list and each Binding still moves values between
+    ''' the control and its row, so each is first set to move none.
+    ''' </summary>
+    Public Sub ClearBindings(ByVal ctlControl As System.Windows.Forms.Control)
+
+        For Each bndBinding As System.Windows.Forms.Binding In ctlControl.DataBindings
+            bndBinding.DataSourceUpdateMode = DataSourceUpdateMode.Never
+            bndBinding.ControlUpdateMode = ControlUpdateMode.Never
+        Next
+        ctlControl.DataBindings.Clear()
+    End Sub
+
     ' Sets a Data field to a TextBox 
     Public Sub BindTextBox(ByRef txtTextBox As System.Windows.Forms.TextBox, ByVal dtBindingTable As DataTable, ByVal strColumn As String, Optional ByVal blnReadOnly As Boolean = False)
 

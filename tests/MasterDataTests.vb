@@ -363,6 +363,28 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub Boat_AddedAfterAnAdd_LeavesTheBoatShownBeforeAsItWas()
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            Dim frm As frmBoat = Open(Of frmBoat)()
+            For Each strName As String In {"One", "Two", "Three"}
+                frm.btnAddRecord.PerformClick()
+                ' Leaving a box, as a user does, is when a binding writes its text into the row.
+                frm.txtBoatName.Focus()
+                frm.txtBoatName.Text = m_strName & " " & strName
+                frm.txtLicense.Focus()
+                frm.txtLicense.Text = strName
+                frm.btnAddRecord.Focus()
+                frm.btnAddRecord.PerformClick()
+                Application.DoEvents()
+            Next
+            Assert.Empty(answers.Texts)
+        End Using
+        For Each strName As String In {"One", "Two", "Three"}
+            Assert.Equal(1, Count("SELECT COUNT(*) FROM tblBoat WHERE BoatName = @Name AND BoatLicenseNo = @Licence", New SqlParameter("@Name", m_strName & " " & strName), New SqlParameter("@Licence", strName)))
+        Next
+    End Sub
+
+    <Fact>
     Public Sub Add_WithoutTheName_InsertsNothing_AndSaysSoWhereTheFormDoes()
         Dim intBoats As Integer = Count("SELECT COUNT(*) FROM tblBoat")
         Dim intDestinations As Integer = Count("SELECT COUNT(*) FROM tblDestination")
