@@ -73,13 +73,13 @@ Public Class frmPalletSetup
 
     Private Sub ResetFields()
 
-        txtPalletSetupID.DataBindings.Clear()
+        ClearBindings(txtPalletSetupID)
         txtPalletSetupID.Text = ""
 
-        ucPalletSetupDestination.DataBindings.Clear()
-        ucSpecies.DataBindings.Clear()
+        ClearBindings(ucPalletSetupDestination)
+        ClearBindings(ucSpecies)
 
-        txtBins.DataBindings.Clear()
+        ClearBindings(txtBins)
         txtBins.Text = ""
 
 
