@@ -5,7 +5,9 @@ Imports Infragistics.Win.UltraWinGrid
 ''' the record boxes and saves a name typed into a cell, the absent-boats grid laid out on load with
 ''' boat names shown for the stored IDs, and a destination combo whose value and selected row fill
 ''' the destination label, a destination edited in the grid that the bound boxes show and keep when
-''' tabbed through, and the last-five grader grid headed with its columns' display names.
+''' tabbed through, the last-five grader grid headed with its columns' display names, the pallets
+''' counter following each tick, an absence deleted with the Delete key, Stock Pallets opened again
+''' after a logoff and logon, and price rows typed one after another through the add row.
 ''' </summary>
 <Collection("Database")>
 Public Class GridTests
@@ -28,6 +30,13 @@ Public Class GridTests
         Return CInt(m_fixture.Scalar("SELECT DestinationID FROM tblDestination WHERE DestinationName = @Name", New SqlParameter("@Name", strName)))
     End Function
 
+    Private Function AddPallet(intDestination As Integer) As Integer
+        Dim intPalletID As Integer = CInt(m_fixture.Scalar("SELECT MAX(PalletID) + 1 FROM tblPallets"))
+        m_fixture.Execute("INSERT INTO tblPallets (PalletID, PalletDestinationID, PalletFishSpeciesID, PalletFishSpecies, PalletProductID, PalletMinWeight, PalletMaxWeight, PalletFinished, PalletStatus, PalletSelect) VALUES (@ID, @Destination, 1, '', 1, 1, 2, 0, 1, 0)",
+                          New SqlParameter("@ID", intPalletID), New SqlParameter("@Destination", intDestination))
+        Return intPalletID
+    End Function
+
     ''' <summary>Types a text into a cell as a user does: focus, edit mode, the editor's text, leave the editor.</summary>
     Private Shared Sub TypeIntoCell(ugGrid As UltraGrid, aCell As UltraGridCell, strText As String)
         ugGrid.Focus()
@@ -37,6 +46,33 @@ Public Class GridTests
         Application.DoEvents()
         ugGrid.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = strText
         ugGrid.PerformAction(UltraGridAction.ExitEditMode)
+    End Sub
+
+    Private Const WM_KEYDOWN As Integer = &H100
+
+    ''' <summary>Hands a message to the control as the message loop does: key pre-processing first, then the window procedure.</summary>
+    Private Shared Sub SendMessage(ctlTarget As Control, intMessage As Integer, intWParam As Integer, intLParam As Integer)
+        Dim msg As Message = Message.Create(ctlTarget.Handle, intMessage, New IntPtr(intWParam), New IntPtr(intLParam))
+        If intMessage <> WM_KEYDOWN OrElse Not ctlTarget.PreProcessMessage(msg) Then
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlTarget, {msg})
+        End If
+        Application.DoEvents()
+    End Sub
+
+    ''' <summary>A key pressed in the grid: in the cell's editor while one is open, else on the grid's view.</summary>
+    Private Shared Sub PressKey(ugGrid As UltraGrid, kKey As Keys)
+        Dim dgvView As DataGridView = ugGrid.Controls.OfType(Of DataGridView)().Single()
+        SendMessage(If(dgvView.IsCurrentCellInEditMode AndAlso dgvView.EditingControl IsNot Nothing, dgvView.EditingControl, dgvView), WM_KEYDOWN, kKey, 0)
+    End Sub
+
+    ''' <summary>A left click in the middle of a cell (a check box cell's box), or of a row's header for column -1.</summary>
+    Private Shared Sub ClickCell(ugGrid As UltraGrid, intRow As Integer, intColumn As Integer)
+        Dim dgvView As DataGridView = ugGrid.Controls.OfType(Of DataGridView)().Single()
+        Dim rctCell As Rectangle = dgvView.GetRowDisplayRectangle(intRow, False)
+        If intColumn >= 0 Then rctCell = dgvView.GetCellDisplayRectangle(intColumn, intRow, False) Else rctCell.Width = dgvView.RowHeadersWidth
+        Dim intPoint As Integer = ((rctCell.Y + rctCell.Height \ 2) << 16) Or (rctCell.X + rctCell.Width \ 2)
+        SendMessage(dgvView, &H201, 1, intPoint)
+        SendMessage(dgvView, &H202, 0, intPoint)
     End Sub
 
     <Fact>
@@ -204,6 +240,152 @@ Public Class GridTests
             End Using
         Finally
             m_fixture.Execute("DELETE FROM tblBin WHERE BinID >= @First AND BoxSerialNo = 'GridLastFive'", New SqlParameter("@First", intFirstBin))
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PalletsSelectedCountsEachTickAndUntickOfTheSelectBox()
+        Dim intDestination As Integer = AddDestination("Grid Tick Dest")
+        AddPallet(intDestination)
+        AddPallet(intDestination)
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            ' The listing filtered to the two pallets of the destination.
+            frm.ucDestination.Value = intDestination
+            frm.btnFilter.PerformClick()
+            Application.DoEvents()
+            Dim ugGrid As UltraGrid = frm.ugPalletListings
+            Dim intSelect As Integer = ugGrid.Controls.OfType(Of DataGridView)().Single().Columns("PalletSelect").Index
+            Assert.Equal(2, ugGrid.Rows.Count)
+            Assert.Equal("0", frm.txtSelectedPallets.Text)
+
+            ' Both ticked with the mouse, then the second one unticked with the space key and ticked again.
+            ClickCell(ugGrid, 0, intSelect)
+            Assert.Equal("1", frm.txtSelectedPallets.Text)
+            ClickCell(ugGrid, 1, intSelect)
+            Assert.Equal("2", frm.txtSelectedPallets.Text)
+            PressKey(ugGrid, Keys.Space)
+            Assert.Equal("1", frm.txtSelectedPallets.Text)
+            PressKey(ugGrid, Keys.Space)
+            Assert.Equal("2", frm.txtSelectedPallets.Text)
+            Assert.Empty(answers.Texts)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AbsenceDeletedWithTheDeleteKeyIsGoneFromTheTableAtOnce()
+        Dim intBoat As Integer = AddBoat("Grid Delete Key Boat")
+        m_fixture.Execute("INSERT INTO tblAbsent (AbsentDate, AbsentBoatID, AbsentReasonID, AbsentNote) VALUES (@Date, @Boat, 1, 'Grid delete key')",
+                          New SqlParameter("@Date", Date.Today), New SqlParameter("@Boat", intBoat))
+        Using frm As New frmBoatAbsent, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim aRow As UltraGridRow = frm.ugBoatAbsent.Rows.Single(Function(r) CInt(r.Cells("AbsentBoatID").Value) = intBoat)
+
+            ' The row selected by its header, then the Delete key.
+            ClickCell(frm.ugBoatAbsent, aRow.Index, -1)
+            PressKey(frm.ugBoatAbsent, Keys.Delete)
+
+            Assert.Equal(0, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblAbsent WHERE AbsentBoatID = @Boat", New SqlParameter("@Boat", intBoat))))
+            Assert.Empty(answers.Texts)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub StockPalletsOpensAgainAfterLogoffAndLogon()
+        AddPallet(1)
+        Dim strUser As String = "grid-" & Guid.NewGuid().ToString("N")
+        m_fixture.Execute("INSERT INTO tblEmployees (FirstName, LastName, UserName, Password, Master) VALUES ('Grid', 'Logon', @User, 'pw', 0)", New SqlParameter("@User", strUser))
+        Dim frmFirst As New frmMain
+        Dim frmSecond As frmMain = Nothing
+        ' An exception in an event of the message loop, which would end the program.
+        Dim lstUnhandled As New List(Of Exception)
+        Dim tehRecord As New Threading.ThreadExceptionEventHandler(Sub(sender, e) lstUnhandled.Add(e.Exception))
+        AddHandler Application.ThreadException, tehRecord
+        Try
+            frmFirst.Show()
+            Application.DoEvents()
+            CType(frmFirst.uebMenu.Controls("itemStock Pallets"), Button).PerformClick()
+            Application.DoEvents()
+
+            ' Logoff asks for a logon, which opens a new main window.
+            Using tmrLogon As New Timer With {.Interval = 50}
+                AddHandler tmrLogon.Tick,
+                    Sub()
+                        Dim frmAsk As frmLogon = Application.OpenForms.OfType(Of frmLogon)().FirstOrDefault(Function(f) f.Visible)
+                        If frmAsk Is Nothing Then Exit Sub
+                        tmrLogon.Stop()
+                        frmAsk.txtUserName.Text = strUser
+                        frmAsk.txtPassword.Text = "pw"
+                        frmAsk.btnOk.PerformClick()
+                    End Sub
+                tmrLogon.Start()
+                CType(frmFirst.uebMenu.Controls("itemLogoff"), Button).PerformClick()
+            End Using
+            frmSecond = Application.OpenForms.OfType(Of frmMain)().Single(Function(f) f IsNot frmFirst)
+
+            CType(frmSecond.uebMenu.Controls("itemStock Pallets"), Button).PerformClick()
+            Application.DoEvents()
+            Assert.Empty(lstUnhandled)
+            Assert.Contains(frmSecond.MdiChildren, Function(f) TypeOf f Is frmPallet AndAlso f.Visible)
+        Finally
+            RemoveHandler Application.ThreadException, tehRecord
+            If frmSecond IsNot Nothing Then frmSecond.Close()
+            frmFirst.Close()
+            For Each frm As Form In Application.OpenForms.Cast(Of Form)().Where(Function(f) TypeOf f Is frmPallet OrElse TypeOf f Is frmMainMenu).ToList()
+                frm.Dispose()
+            Next
+        End Try
+    End Sub
+
+    <Fact>
+    Public Sub PriceRowsTypedOneAfterAnotherAreEachStoredWhenLeft()
+        Dim intDestination As Integer = AddDestination("Grid Price Dest")
+        m_fixture.Execute("INSERT INTO tblFishSpecies (FishSpeciesCommonName, FishSpeciesName, FishSpeciesKg, FishSpeciesReject) VALUES ('Grid Price Species', 'Species', 1, 0)")
+        Dim intSpecies As Integer = CInt(m_fixture.Scalar("SELECT MAX(FishSpeciesID) FROM tblFishSpecies"))
+        m_fixture.Execute("INSERT INTO tblProduct (ProductDescription, ProductFrozen) VALUES ('Grid Price Product', 0)")
+        Dim intProduct As Integer = CInt(m_fixture.Scalar("SELECT MAX(ProductID) FROM tblProduct"))
+        Try
+            Using frm As New frmStockValueReport, answers As New DialogAnswerer(DialogResult.OK)
+                frm.Show()
+                Application.DoEvents()
+                Dim ugGrid As UltraGrid = frm.ugPalletReportSubForm
+                Dim dgvView As DataGridView = ugGrid.Controls.OfType(Of DataGridView)().Single()
+                ugGrid.Focus()
+                If ugGrid.Rows.Count > 0 Then ugGrid.ActiveRow = ugGrid.Rows(ugGrid.Rows.Count - 1)
+
+                ' Down from the last row starts a row; each is typed from its first cell with the
+                ' arrow keys (back across the new row's empty cells from the second row on).
+                For intRow As Integer = 1 To 3
+                    PressKey(ugGrid, Keys.Down)
+                    For intLeft As Integer = 1 To 8
+                        If dgvView.CurrentCell.ColumnIndex = dgvView.Columns("fldPalletReportDestinationID").Index Then Exit For
+                        PressKey(ugGrid, Keys.Left)
+                    Next
+                    Dim dicValues As New Dictionary(Of String, Integer) From {
+                        {"fldPalletReportDestinationID", intDestination}, {"fldPalletReportSpeciesID", intSpecies}, {"fldPalletReportProductID", intProduct},
+                        {"fldPalletReportMinSize", intRow}, {"fldPalletReportMaxSize", intRow + 1}, {"fldPalletReportBinCount", 2},
+                        {"fldPalletReportBinKG", 20}, {"fldPalletReportCostPriceKG", 5}, {"fldPalletReportSellPriceKG", 7}}
+                    For intCell As Integer = 1 To dicValues.Count
+                        If intCell > 1 Then PressKey(ugGrid, Keys.Right)
+                        dgvView.EditingControl.Text = CStr(dicValues(dgvView.CurrentCell.OwningColumn.Name))
+                    Next
+                Next
+                ' The third row is left by Down, and the new row then left untyped is dropped.
+                PressKey(ugGrid, Keys.Down)
+                PressKey(ugGrid, Keys.Up)
+
+                Assert.Empty(answers.Texts)
+                Assert.False(ugGrid.Rows.Last().IsAddRow)
+                Assert.Equal(3, CInt(m_fixture.Scalar("SELECT COUNT(DISTINCT fldPalletReportMinSize) FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species AND fldPalletReportMaxSize = fldPalletReportMinSize + 1 AND fldPalletReportSellPriceKG = 7",
+                                                      New SqlParameter("@Species", intSpecies))))
+                frm.Close()
+            End Using
+        Finally
+            m_fixture.Execute("DELETE FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", New SqlParameter("@Species", intSpecies))
         End Try
     End Sub
 

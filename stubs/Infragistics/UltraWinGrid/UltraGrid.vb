@@ -46,6 +46,13 @@ Namespace Infragistics.Win.UltraWinGrid
                         m_Owner.AddNewRow()
                         Return True
                     End If
+                    ' Delete on the view (not in a cell's editor) deletes the selected rows as
+                    ' DeleteSelectedRows does: Mono's view removes them from the list itself and raises
+                    ' no UserDeletingRow or UserDeletedRow.
+                    If keyData = Keys.Delete AndAlso msg.HWnd = Me.Handle AndAlso Me.AllowUserToDeleteRows AndAlso m_Owner.Selected.Rows.Count > 0 Then
+                        m_Owner.DeleteSelectedRows()
+                        Return True
+                    End If
                 End If
                 Return MyBase.ProcessCmdKey(msg, keyData)
             End Function
@@ -72,6 +79,9 @@ Namespace Infragistics.Win.UltraWinGrid
 
             Public Overrides Function ParseFormattedValue(formattedValue As Object, cellStyle As DataGridViewCellStyle, formattedValueTypeConverter As System.ComponentModel.TypeConverter, valueTypeConverter As System.ComponentModel.TypeConverter) As Object
                 Dim aColumn As UltraGridColumn = If(Me.OwningColumn Is Nothing, Nothing, TryCast(Me.OwningColumn.Tag, UltraGridColumn))
+                ' An empty text is an empty (DBNull) value: Mono's view cannot parse it into a number,
+                ' and an edit it cannot parse makes it commit the whole row, an empty new row too.
+                If aColumn IsNot Nothing AndAlso aColumn.DataType IsNot GetType(String) AndAlso Convert.ToString(formattedValue) = "" Then Return DBNull.Value
                 If aColumn Is Nothing OrElse aColumn.ValueList Is Nothing Then
                     Return MyBase.ParseFormattedValue(formattedValue, cellStyle, formattedValueTypeConverter, valueTypeConverter)
                 End If
@@ -444,7 +454,11 @@ Namespace Infragistics.Win.UltraWinGrid
                     If m_View.IsCurrentCellInEditMode Then m_View.EndEdit()
                 Catch ex As Exception
                 End Try
+                Dim intRow As Integer = If(dgvCell Is Nothing, -1, dgvCell.RowIndex)
+                Dim intColumn As Integer = If(dgvCell Is Nothing, -1, dgvCell.ColumnIndex)
                 If Not CommitRow(objItem) Then Exit Sub
+                ' A committed new row rebuilds the view (SyncView): the cell is taken again from it.
+                If intRow >= 0 AndAlso dgvCell.DataGridView IsNot m_View AndAlso intRow < m_View.Rows.Count Then dgvCell = m_View.Rows(intRow).Cells(intColumn)
             End If
             Try
                 m_View.CurrentCell = dgvCell
@@ -509,7 +523,8 @@ Namespace Infragistics.Win.UltraWinGrid
             Dim objItem As Object = CurrentListObject()
             If objItem IsNot m_LastActiveObject Then
                 m_LastActiveObject = objItem
-                If Not m_Binding Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
+                ' Raised when a row becomes active, never for none (as while the view rebinds).
+                If Not m_Binding AndAlso objItem IsNot Nothing Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
             End If
         End Sub
 
@@ -540,11 +555,33 @@ Namespace Infragistics.Win.UltraWinGrid
             Return m_Dirty.Contains(objItem)
         End Function
 
+        ' A new row that holds only empty values and its columns' DefaultCellValue.
+        Private Function IsUntouchedNewRow(objItem As Object) As Boolean
+            Dim drvRow As DataRowView = TryCast(objItem, DataRowView)
+            If drvRow Is Nothing OrElse Not drvRow.IsNew Then Return False
+            For Each aColumn As UltraGridColumn In m_Layout.Bands(0).Columns
+                Dim objValue As Object = drvRow(aColumn.Key)
+                If Not IsDBNull(objValue) AndAlso Not objValue.Equals(aColumn.DefaultCellValue) Then Return False
+            Next
+            Return True
+        End Function
+
         ' Commits one row: BeforeRowUpdate (which may cancel), the data source update, AfterRowUpdate.
         ' Returns False when the row was kept back.
         Private Function CommitRow(objItem As Object, Optional blnFromView As Boolean = False) As Boolean
             If Not IsDirty(objItem) Then
                 m_Dirty.Remove(objItem)
+                Return True
+            End If
+            ' A new row left with nothing typed into it is dropped, as the add row is.
+            If IsUntouchedNewRow(objItem) Then
+                m_Dirty.Remove(objItem)
+                m_ListChanging = True
+                Try
+                    CType(objItem, DataRowView).CancelEdit()
+                Finally
+                    m_ListChanging = False
+                End Try
                 Return True
             End If
             Dim aRow As UltraGridRow = RowFor(objItem)
@@ -729,28 +766,19 @@ Namespace Infragistics.Win.UltraWinGrid
             If Not m_Dirty.Contains(m_List(e.RowIndex)) Then m_Dirty.Add(m_List(e.RowIndex))
         End Sub
 
-        Private Sub m_View_CurrentCellDirtyStateChanged(sender As Object, e As EventArgs) Handles m_View.CurrentCellDirtyStateChanged
-            If m_View.IsCurrentCellDirty AndAlso m_View.CurrentCell IsNot Nothing Then
-                Dim aCell As UltraGridCell = ActiveCell
-                If aCell IsNot Nothing Then RaiseEvent CellChange(Me, New CellEventArgs(aCell))
+        ' Each tick or untick of a check box (a click on it or the space key) raises CellChange, the
+        ' cell's Text giving the new tick: Mono's view raises no CurrentCellDirtyStateChanged.
+        Private Sub m_View_CellContentClick(sender As Object, e As DataGridViewCellEventArgs) Handles m_View.CellContentClick
+            If e.RowIndex < 0 OrElse e.RowIndex >= ListCount OrElse e.ColumnIndex < 0 Then Exit Sub
+            Dim dgvCell As DataGridViewCell = m_View.Rows(e.RowIndex).Cells(e.ColumnIndex)
+            If TypeOf dgvCell Is DataGridViewCheckBoxCell AndAlso dgvCell.IsInEditMode Then
+                RaiseEvent CellChange(Me, New CellEventArgs(New UltraGridCell(GetRow(e.RowIndex), ColumnFor(m_View.Columns(e.ColumnIndex)))))
             End If
         End Sub
 
         Private Sub m_View_CellClick(sender As Object, e As DataGridViewCellEventArgs) Handles m_View.CellClick
             If e.RowIndex < 0 OrElse e.RowIndex >= ListCount OrElse e.ColumnIndex < 0 Then Exit Sub
             RaiseEvent ClickCell(Me, New ClickCellEventArgs(New UltraGridCell(GetRow(e.RowIndex), ColumnFor(m_View.Columns(e.ColumnIndex)))))
-        End Sub
-
-        Private Sub m_View_UserDeletingRow(sender As Object, e As DataGridViewRowCancelEventArgs) Handles m_View.UserDeletingRow
-            If e.Row.Index < 0 OrElse e.Row.Index >= ListCount Then Exit Sub
-            Dim eBefore As New BeforeRowsDeletedEventArgs({GetRow(e.Row.Index)})
-            RaiseEvent BeforeRowsDeleted(Me, eBefore)
-            e.Cancel = eBefore.Cancel
-        End Sub
-
-        Private Sub m_View_UserDeletedRow(sender As Object, e As DataGridViewRowEventArgs) Handles m_View.UserDeletedRow
-            RaiseEvent AfterRowsDeleted(Me, EventArgs.Empty)
-            CheckActiveRowChanged()
         End Sub
 
         ' A value list shows its text for the stored value, and takes a text back as its value.
