@@ -7,7 +7,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' the destination label, a destination edited in the grid that the bound boxes show and keep when
 ''' tabbed through, the last-five grader grid headed with its columns' display names, the pallets
 ''' counter following each tick, an absence deleted with the Delete key, Stock Pallets opened again
-''' after a logoff and logon, and price rows typed one after another through the add row.
+''' after a logoff and logon, price rows typed one after another through the add row, and Stock
+''' Pallets' columns shown in the order the form sets.
 ''' </summary>
 <Collection("Database")>
 Public Class GridTests
@@ -387,6 +388,18 @@ Public Class GridTests
         Finally
             m_fixture.Execute("DELETE FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", New SqlParameter("@Species", intSpecies))
         End Try
+    End Sub
+
+    <Fact>
+    Public Sub StockPalletsShowsItsColumnsInTheOrderTheFormSets()
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim astrHeaders() As String = frm.ugPalletListings.Controls.OfType(Of DataGridView)().Single().Columns.Cast(Of DataGridViewColumn)().
+                Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText).ToArray()
+            Assert.Equal({"Select", "ID", "Dest.", "Species", "Product", "Min Weight", "Max Weight", "Date", "Finished", "Mixed", "Status"}, astrHeaders)
+            frm.Close()
+        End Using
     End Sub
 
 End Class

@@ -361,12 +361,15 @@ Namespace Infragistics.Win.UltraWinGrid
             End Try
         End Sub
 
+        ' Each column in turn is put after all the others: Mono's view numbers its columns again after
+        ' each DisplayIndex set, and puts a column set to a taken place after the column there when
+        ' that column's Index is lower, so a column set straight to its place can land elsewhere.
         Friend Sub ApplyColumnOrder()
             Dim lstOrder As List(Of UltraGridColumn) = m_Layout.Bands(0).DisplayOrder
             For intPosition As Integer = 0 To lstOrder.Count - 1
                 Dim dgvColumn As DataGridViewColumn = lstOrder(intPosition).ViewColumn
                 If dgvColumn IsNot Nothing AndAlso dgvColumn.DataGridView IsNot Nothing AndAlso intPosition < m_View.Columns.Count Then
-                    dgvColumn.DisplayIndex = intPosition
+                    dgvColumn.DisplayIndex = m_View.Columns.Count
                 End If
             Next
         End Sub
