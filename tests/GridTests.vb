@@ -7,8 +7,8 @@ Imports Infragistics.Win.UltraWinGrid
 ''' the destination label, a destination edited in the grid that the bound boxes show and keep when
 ''' tabbed through, the last-five grader grid headed with its columns' display names, the pallets
 ''' counter following each tick, an absence deleted with the Delete key, Stock Pallets opened again
-''' after a logoff and logon, price rows typed one after another through the add row, and Stock
-''' Pallets' columns shown in the order the form sets.
+''' after a logoff and logon, price rows typed one after another through the add row, Stock Pallets'
+''' columns shown in the order the form sets, and an absence typed across its row with Tab.
 ''' </summary>
 <Collection("Database")>
 Public Class GridTests
@@ -398,6 +398,34 @@ Public Class GridTests
             Dim astrHeaders() As String = frm.ugPalletListings.Controls.OfType(Of DataGridView)().Single().Columns.Cast(Of DataGridViewColumn)().
                 Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex).Select(Function(c) c.HeaderText).ToArray()
             Assert.Equal({"Select", "ID", "Dest.", "Species", "Product", "Min Weight", "Max Weight", "Date", "Finished", "Mixed", "Status"}, astrHeaders)
+            frm.Close()
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub AbsenceTypedAcrossItsRowWithTabPutsEachValueInItsCell()
+        Dim intBoat As Integer = AddBoat("Grid Tab Boat")
+        Using frm As New frmBoatAbsent, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim ugGrid As UltraGrid = frm.ugBoatAbsent
+            Dim dgvView As DataGridView = ugGrid.Controls.OfType(Of DataGridView)().Single()
+            ugGrid.Focus()
+            If ugGrid.Rows.Count > 0 Then ugGrid.ActiveRow = ugGrid.Rows(ugGrid.Rows.Count - 1)
+            PressKey(ugGrid, Keys.Down)
+            ugGrid.ActiveCell = ugGrid.ActiveRow.Cells("AbsentBoatID")
+
+            ' Boat, Tab, reason, Tab, note, Tab: the last Tab leaves the grid, which stores the row.
+            For Each strText As String In {"Grid Tab Boat", "3", "Grid Tab note"}
+                ugGrid.PerformAction(UltraGridAction.EnterEditMode)
+                dgvView.EditingControl.Text = strText
+                PressKey(ugGrid, Keys.Tab)
+            Next
+
+            Assert.False(ugGrid.ContainsFocus)
+            Assert.Equal(3, CInt(m_fixture.Scalar("SELECT AbsentReasonID FROM tblAbsent WHERE AbsentBoatID = @Boat", New SqlParameter("@Boat", intBoat))))
+            Assert.Equal("Grid Tab note", m_fixture.Scalar("SELECT AbsentNote FROM tblAbsent WHERE AbsentBoatID = @Boat", New SqlParameter("@Boat", intBoat)))
+            Assert.Empty(answers.Texts)
             frm.Close()
         End Using
     End Sub

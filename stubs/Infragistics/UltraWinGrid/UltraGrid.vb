@@ -70,6 +70,13 @@ Namespace Infragistics.Win.UltraWinGrid
                 If Me.EditingControl IsNot Nothing AndAlso m.HWnd <> Me.Handle AndAlso m_Owner.PreviewKeyOnParent(m) Then Return True
                 Return MyBase.ProcessKeyPreview(m)
             End Function
+
+            ' Tab and Shift+Tab go to the next (previous) visible cell in display order: Mono's view
+            ' steps onto a hidden column and from there to the first visible column by index.
+            Protected Overrides Function ProcessDataGridViewKey(e As KeyEventArgs) As Boolean
+                If e.KeyCode = Keys.Tab AndAlso Not e.Control AndAlso Me.CurrentCell IsNot Nothing Then Return m_Owner.MoveByTab(Me.CurrentCell.RowIndex, Me.CurrentCell.ColumnIndex, Not e.Shift)
+                Return MyBase.ProcessDataGridViewKey(e)
+            End Function
         End Class
 
         ' A text cell that takes a value-list column's shown text back as the list's value. A text
