@@ -158,6 +158,24 @@ Public Class SheetTests
                    End Sub, actShow)
     End Sub
 
+    ''' <summary>A left click at a point of the control (its window procedure, as the message loop hands it on).</summary>
+    Private Shared Sub ClickAt(ctlTarget As Control, ptAt As Point)
+        For Each intMessage As Integer In {&H201, &H202}
+            Dim msg As Message = Message.Create(ctlTarget.Handle, intMessage, New IntPtr(If(intMessage = &H201, 1, 0)), New IntPtr((ptAt.Y << 16) Or ptAt.X))
+            GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlTarget, {msg})
+            Application.DoEvents()
+        Next
+    End Sub
+
+    ''' <summary>A key pressed on the keyboard: it reaches the control with the focus (key pre-processing first).</summary>
+    Private Sub PressKeyWhereTheFocusIs(kKey As Keys)
+        Dim ctlFocused As Control = AllControls(m_frmSheets).SingleOrDefault(Function(c) c.Focused)
+        Assert.True(ctlFocused IsNot Nothing, "No control has the focus, so the key reaches none.")
+        Dim msg As Message = Message.Create(ctlFocused.Handle, &H100, New IntPtr(kKey), IntPtr.Zero)
+        If Not ctlFocused.PreProcessMessage(msg) Then GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(ctlFocused, {msg})
+        Application.DoEvents()
+    End Sub
+
     Private Function BinRow(intBinID As Integer) As UltraGridRow
         Return m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)().Single(Function(r) CInt(r.Cells("BinID").Value) = intBinID)
     End Function
@@ -394,6 +412,34 @@ Public Class SheetTests
             Assert.Equal(0, CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinSheetID = @s", New SqlParameter("@s", intSheet))))
             Assert.Equal(0, m_frmSheets.ugSheetBinSubForm.Rows.Count)
             Assert.Equal(0, m_frmSheets.ugSheetBinDetailsSubForm.Rows.Count)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub DetailLineIsEnteredInTheDetailsGridClickedWhileTheNewBinsCellIsBeingEdited()
+        AddBin(ArrangeSheet(), 3.5F, 4)
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            ' F5 starts a bin with its destination cell being edited; the destination is typed there
+            PressKey(Keys.F5)
+            m_frmSheets.ugSheetBinSubForm.Controls.OfType(Of DataGridView)().Single().EditingControl.Text = CStr(m_intDestinationID)
+            Dim intBinID As Integer = CInt(m_frmSheets.ugSheetBinSubForm.ActiveRow.Cells("BinID").Value)
+
+            ' A click into the empty details grid, then Down there starts the bin's detail line
+            Dim ugDetails As UltraGrid = m_frmSheets.ugSheetBinDetailsSubForm
+            ClickAt(ugDetails.Controls.OfType(Of DataGridView)().Single(), New Point(ugDetails.Width \ 2, ugDetails.Height \ 2))
+            PressKeyWhereTheFocusIs(Keys.Down)
+            Dim rowLine As UltraGridRow = Assert.Single(ugDetails.Rows.Cast(Of UltraGridRow)())
+            Assert.Equal(intBinID, CInt(rowLine.Cells("BinDetailsID").Value))
+            rowLine.Cells("BinDetailsBoatID").Value = m_intBoatA
+            rowLine.Cells("BinDetailsFishSpeciesID").Value = m_intSpeciesID
+            rowLine.Cells("BinDetailsBoatWeight").Value = 12.5F
+            rowLine.Cells("BinDetailsBoatCount").Value = 30
+            ' Down again leaves the line for a next one, and the line is saved
+            PressKeyWhereTheFocusIs(Keys.Down)
+            Assert.Equal(12.5F, CSng(m_fixture.Scalar("SELECT BinDetailsBoatWeight FROM tblBinDetails WHERE BinDetailsID = @b AND BinDetailsBoatID = @boat", New SqlParameter("@b", intBinID), New SqlParameter("@boat", m_intBoatA))))
+            Assert.Equal("12.5", m_frmSheets.txtTotalBinWeight.Text)
+            Assert.Empty(answers.Texts)
         End Using
     End Sub
 

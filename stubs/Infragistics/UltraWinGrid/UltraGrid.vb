@@ -70,6 +70,24 @@ Namespace Infragistics.Win.UltraWinGrid
                 If Me.EditingControl IsNot Nothing AndAlso m.HWnd <> Me.Handle AndAlso m_Owner.PreviewKeyOnParent(m) Then Return True
                 Return MyBase.ProcessKeyPreview(m)
             End Function
+
+            ' Left for a clicked control while a cell is edited, Mono's view closes the editor, which
+            ' has the focus, before that control gets it, and the focus then goes nowhere (keys reach
+            ' no control): once the click is done, the form's active control is given the focus.
+            Protected Overrides Sub OnLeave(e As EventArgs)
+                Dim blnEditorFocused As Boolean = Me.EditingControl IsNot Nothing AndAlso Me.EditingControl.Focused
+                MyBase.OnLeave(e)
+                If blnEditorFocused AndAlso Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf FocusActiveControl))
+            End Sub
+
+            Private Sub FocusActiveControl()
+                Dim ctlActive As Control = Me.FindForm()
+                If ctlActive Is Nothing OrElse ctlActive.IsDisposed OrElse ctlActive.ContainsFocus Then Exit Sub
+                Do While TypeOf ctlActive Is ContainerControl AndAlso CType(ctlActive, ContainerControl).ActiveControl IsNot Nothing
+                    ctlActive = CType(ctlActive, ContainerControl).ActiveControl
+                Loop
+                ctlActive.Focus()
+            End Sub
         End Class
 
         ' A text cell that takes a value-list column's shown text back as the list's value. A text
