@@ -78,23 +78,29 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return MyBase.ProcessDataGridViewKey(e)
             End Function
 
-            ' Left for a clicked control while a cell is edited, Mono's view closes the editor, which
-            ' has the focus, before that control gets it, and the focus then goes nowhere (keys reach
-            ' no control): once the click is done, the form's active control is given the focus.
+            ' Left for another control while a cell is edited, Mono's view closes the editor, which has
+            ' the focus, before that control gets it, and the focus then goes nowhere (keys reach no
+            ' control): once the click or key is done, the control the view was left for gets the focus.
+            ' For Tab the form has made it active as the view is left; for a click, only afterwards.
             Protected Overrides Sub OnLeave(e As EventArgs)
-                Dim blnEditorFocused As Boolean = Me.EditingControl IsNot Nothing AndAlso Me.EditingControl.Focused
+                Dim ctlLeftFor As Control = If(Me.EditingControl IsNot Nothing AndAlso Me.EditingControl.Focused, ActiveControlOf(Me.FindForm()), Nothing)
                 MyBase.OnLeave(e)
-                If blnEditorFocused AndAlso Me.IsHandleCreated Then Me.BeginInvoke(New MethodInvoker(AddressOf FocusActiveControl))
+                If ctlLeftFor IsNot Nothing AndAlso Me.IsHandleCreated Then Me.BeginInvoke(New Action(Of Control)(AddressOf FocusActiveControl), ctlLeftFor)
             End Sub
 
-            Private Sub FocusActiveControl()
-                Dim ctlActive As Control = Me.FindForm()
-                If ctlActive Is Nothing OrElse ctlActive.IsDisposed OrElse ctlActive.ContainsFocus Then Exit Sub
+            Private Sub FocusActiveControl(ctlLeftFor As Control)
+                Dim frmForm As Form = Me.FindForm()
+                If frmForm Is Nothing OrElse frmForm.IsDisposed OrElse frmForm.ContainsFocus Then Exit Sub
+                If ctlLeftFor.IsDisposed OrElse ctlLeftFor Is m_Owner OrElse m_Owner.Contains(ctlLeftFor) Then ctlLeftFor = ActiveControlOf(frmForm)
+                ctlLeftFor.Focus()
+            End Sub
+
+            Private Shared Function ActiveControlOf(ctlActive As Control) As Control
                 Do While TypeOf ctlActive Is ContainerControl AndAlso CType(ctlActive, ContainerControl).ActiveControl IsNot Nothing
                     ctlActive = CType(ctlActive, ContainerControl).ActiveControl
                 Loop
-                ctlActive.Focus()
-            End Sub
+                Return ctlActive
+            End Function
         End Class
 
         ' A text cell that takes a value-list column's shown text back as the list's value. A text
