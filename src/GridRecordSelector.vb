@@ -103,14 +103,14 @@ Public Class GridRecordSelector
         ' Nothing grid.
         If Not m_blnIgnoreEvent AndAlso m_ugGrid.Rows.Count > 0 Then
             If IsNumeric(Me.txtRecordSelected.Text) Then
-                ' CInt rounds a decimal entry, so "2.6" selects record 3. Entries outside 1 to
-                ' Count are ignored.
+                ' CInt rounds a decimal entry, so "2.6" selects record 3. Entries with no
+                ' visible row are ignored.
                 intIndex = CInt(Me.txtRecordSelected.Text)
                 intIndex -= 1
-                If intIndex < Me.Count And intIndex >= 0 Then
+                If intIndex >= 0 AndAlso Not m_ugGrid.Rows.GetRowAtVisibleIndex(intIndex) Is Nothing Then
                     Me.index = intIndex
                     m_ugGrid.Selected.Rows.Clear()
-                    m_ugGrid.ActiveRow = m_ugGrid.Rows(Me.index)
+                    m_ugGrid.ActiveRow = m_ugGrid.Rows.GetRowAtVisibleIndex(Me.index)
                 End If
             End If
         End If

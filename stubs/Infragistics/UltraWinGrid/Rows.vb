@@ -25,6 +25,12 @@ Namespace Infragistics.Win.UltraWinGrid
             End Get
         End Property
 
+        ' The row shown at this place in display order, or Nothing where no row is shown there.
+        Public Function GetRowAtVisibleIndex(intIndex As Integer) As UltraGridRow
+            If intIndex < 0 OrElse intIndex >= Count Then Return Nothing
+            Return m_Grid.GetRow(intIndex)
+        End Function
+
         Public Function GetEnumerator() As IEnumerator(Of UltraGridRow) Implements IEnumerable(Of UltraGridRow).GetEnumerator
             Dim lstRows As New List(Of UltraGridRow)
             For intIndex As Integer = 0 To m_Grid.ListCount - 1
