@@ -61,14 +61,6 @@ Partial Public Class frmGraderInterface
         ' as a second update. For example, a local destination and new ID 1523 give "L1523".
         clsDbtblBin.Update(lngNewRecordID, New SqlClient.SqlParameter("@BoxSerialNo", strDestinationLocal & lngNewRecordID))
 
-        ' A bin carrying a label note gets the default weight description instead of its grade
-        ' range.
-        If strNote = "" Then
-            mdlGeneralStartup.strWeightDescription = Me.GetBinWeightDescription(lngNewRecordID)
-        Else
-            mdlGeneralStartup.strWeightDescription = mdlGeneralStartup.strWeightDescriptionDefault
-        End If
-
         '
         ' Check if boat has been split between Bins and insert those splits into BinDetails
         '
@@ -111,6 +103,14 @@ Partial Public Class frmGraderInterface
         '
 
         clsDbtblBinDetails.InsertOrUpdate(lngNewRecordID, intBoat, intSpecies, intCount - intRemainingCount, sngAdjustedWeight - sngRemainingWeight, Now())
+
+        ' A bin carrying a label note gets the default weight description instead of its grade
+        ' range.
+        If strNote = "" Then
+            mdlGeneralStartup.strWeightDescription = Me.GetBinWeightDescription(lngNewRecordID)
+        Else
+            mdlGeneralStartup.strWeightDescription = mdlGeneralStartup.strWeightDescriptionDefault
+        End If
 
         SaveBinData = lngNewRecordID
         Exit Function
