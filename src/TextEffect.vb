@@ -20,7 +20,9 @@ Public Class TextEffect
     Protected Overrides Sub OnPaint(e As PaintEventArgs)
         Dim g As Graphics
         g = e.Graphics
-        CreateShadowText(g, New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point), Me.Text, Brushes.White, Me.ClientSize.Width / 2, Me.ClientSize.Height / 2)
+        Using fFont As New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
+            CreateShadowText(g, fFont, Me.Text, Brushes.White, Me.ClientSize.Width / 2, Me.ClientSize.Height / 2)
+        End Using
     End Sub
 
     Private Sub CreateShadowText(ByRef gGraphics As Graphics, fFont As Font, strText As String, bBrush As Brush, x As Single, y As Single)
@@ -29,6 +31,7 @@ Public Class TextEffect
         ' x arrives as the centre, and taking off half the measured width centres the text, e.g.
         ' 100 - 80/2 = 60.
         x -= size.Width / 2
+        y -= size.Height / 2
         ' The shadow, 5 right and 3 up, is drawn first so the main text covers it.
         gGraphics.DrawString(strText, fFont, Brushes.Black, x + 5, y - 3)
         gGraphics.DrawString(strText, fFont, bBrush, x, y)
