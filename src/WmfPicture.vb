@@ -41,7 +41,11 @@ Public Class WmfPicture
                         If img IsNot Nothing Then
                             ' Set meta-file and refresh the control
                             Using pStream As New MemoryStream(img)
-                                m_mImageMetafile = New Metafile(pStream)
+                                Dim pNewMetafile As New Metafile(pStream)
+                                If m_mImageMetafile IsNot Nothing Then
+                                    m_mImageMetafile.Dispose()
+                                End If
+                                m_mImageMetafile = pNewMetafile
                             End Using
                             Invalidate()
                         End If
