@@ -7,12 +7,13 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
         ' Nothing and the empty string both pass this check and are returned as they are. The
         ' caller then ends up with "ORDER BY " and no column, which the server rejects. The
-        ' pattern allows only word characters, brackets, whitespace, commas and dots. That lets
+        ' pattern allows only a comma-separated list of column names, plain or bracketed and
+        ' optionally dotted, each optionally followed by ASC or DESC. That lets
         ' "[LocalConfigKey] DESC, LocalConfigMachine" through, but "LEN(LocalConfigKey)" fails on
         ' its parentheses. Quotes, semicolons and dashes are refused too, because the argument is
         ' joined into the SQL text rather than sent as a parameter.
         If strOrderBy IsNot Nothing AndAlso _
-                Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,.]*$") Then
+                Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException( _
                 "Invalid ORDER BY argument: " & strOrderBy)
         End If

@@ -20,6 +20,14 @@ Module mdlDeclaration
     End Property
 
     ''' <summary>
+    ''' The sort text that the data classes let into an ORDER BY: nothing, or a comma-separated
+    ''' list of column names, plain or in square brackets and optionally dotted, each optionally
+    ''' followed by ASC or DESC, e.g. "[SheetDate] DESC, tblSheets.SheetID".
+    ''' </summary>
+    Private Const strOrderByItem As String = "(\w+|\[[\w\s]+\])(\.(\w+|\[[\w\s]+\]))*(\s+(ASC|DESC))?"
+    Public Const g_strOrderByPattern As String = "(?i)^\s*(" & strOrderByItem & "(\s*,\s*" & strOrderByItem & ")*)?\s*$"
+
+    ''' <summary>
     ''' The label printer of this machine, loaded by frmMainMenu from Config("PrinterName").
     ''' Nothing prints to the default printer.
     ''' </summary>
