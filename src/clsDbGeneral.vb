@@ -204,8 +204,7 @@ Public Class clsDbGeneral
             'Build insert string
             Dim strInsert = "INSERT INTO [" & strTable & "] " & _
                 "(" & String.Join(", ", vFNames.ToArray) & ") " & _
-                "VALUES (" & String.Join(", ", vFValues.ToArray) & ") " & _
-                strWhere
+                "VALUES (" & String.Join(", ", vFValues.ToArray) & ")"
 
             'Run insert
             Using sqlConn = New SqlConnection(g_strConnectionString)
