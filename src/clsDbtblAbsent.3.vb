@@ -908,8 +908,8 @@ Partial Friend NotInheritable Class clsDbtblAbsent
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
 
-        ' Nothing and an empty string skip the pattern check and are returned as given.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' Nothing, an empty and a blank string skip the pattern check and sort by the primary key.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[AbsentID]"
 
         ' A sort item is a bare word or a bracketed name holding no [, ], ; or '. It may be
         ' dotted, as in t.[AbsentDate], and may end with ASC or DESC in any letter case. Because
