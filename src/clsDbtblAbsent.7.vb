@@ -417,7 +417,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
     Friend Shared Function LikeParamAbsentNote(ByVal strAbsentNote As String) As SqlParameter
         Return New SqlParameter With {.ParameterName = "@AbsentNote",
                                         .SqlDbType = Global.System.Data.SqlDbType.NVarChar,
-                                        .Value = "%" & strAbsentNote.Replace("%", "[%]") & "%"}
+                                        .Value = "%" & strAbsentNote.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
     End Function
 
 #End Region
