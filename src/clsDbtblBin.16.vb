@@ -22,10 +22,10 @@ Partial Friend NotInheritable Class clsDbtblBin
             Dim rowtblBinRow As clsDrtblBin
             rowtblBinRow = CType(Me.NewRow, clsDrtblBin)
             ' Values are placed by position, so this array must follow the column order set in
-            ' InitClass. BinID comes first, and SSMA_TimeStamp, the last column, has no entry
-            ' here. Adding, removing or reordering a column means changing this list and the
-            ' parameter list together.
-            Dim columnValuesArray() As Object = New Object() {BinID, BinSheetID, BinDate, BinTime, BinDestinationID, BinBoatID, BinFishSpeciesID, BinProductID, BinTotalWeight, BinTotalCount, BinTemperature, BinAccurateWeight, BinMix, BinSplit, BoxSerialNo, BinMark, BinGradeMaxWeight, BinGradeMinWeight, BinGraderBay, BinPalletID, BinPalletIDPart, BinNote, BinNewWeight}
+            ' InitClass. BinID comes first, and SSMA_TimeStamp, the last column, gets an empty
+            ' byte array here. Adding, removing or reordering a column means changing this list
+            ' and the parameter list together.
+            Dim columnValuesArray() As Object = New Object() {BinID, BinSheetID, BinDate, BinTime, BinDestinationID, BinBoatID, BinFishSpeciesID, BinProductID, BinTotalWeight, BinTotalCount, BinTemperature, BinAccurateWeight, BinMix, BinSplit, BoxSerialNo, BinMark, BinGradeMaxWeight, BinGradeMinWeight, BinGraderBay, BinPalletID, BinPalletIDPart, BinNote, BinNewWeight, New Byte() {}}
             ' ItemArray copies each value by index into the row's columns. An array shorter than
             ' the column count leaves the remaining columns at whatever the new row already holds.
             ' A value that does not convert to its column's type throws here, before the row is
