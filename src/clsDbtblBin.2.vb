@@ -24,6 +24,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' Parameters are bound by name, not by position. Every @name in VALUES must be added
             ' exactly once below, but the order of the Add calls does not matter.
             Dim strSQL As String = _
+                "SET IDENTITY_INSERT [tblBin] ON; " & _
                 "INSERT INTO [tblBin] (" & _
                     "[BinID], " & _
                     "[BinSheetID], " & _
@@ -72,7 +73,8 @@ Partial Friend NotInheritable Class clsDbtblBin
                     "@BinPalletIDPart, " & _
                     "@BinNote, " & _
                     "@BinNewWeight" & _
-                ")"
+                "); " & _
+                "SET IDENTITY_INSERT [tblBin] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
