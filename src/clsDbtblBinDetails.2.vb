@@ -559,6 +559,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
         Friend Shared Function GetDataTableLike(ByVal ParamArray aspParams() As SqlClient.SqlParameter) As clsDttblBinDetails
             Dim dtReturn As clsDttblBinDetails
             Try
+                If (aspParams Is Nothing) Then aspParams = New SqlClient.SqlParameter() {}
                 Dim strSQL As String
                 Dim spParameter As SqlClient.SqlParameter
                 Dim lstParameters As New List(Of String)
