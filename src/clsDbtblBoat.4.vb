@@ -510,11 +510,12 @@ Partial Friend NotInheritable Class clsDbtblBoat
     End Function
 
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' The sort text may hold only letters, digits, underscores, whitespace, square brackets,
-        ' commas and dots. For example, "[BoatName] DESC, BoatID" passes. Quotes, semicolons,
-        ' parentheses and hyphens are refused, which also rules out "--" comments and function
-        ' calls. Column names are not checked against the table.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        ' The sort text must be a comma-separated list of column names, plain or in square
+        ' brackets and optionally dotted, each optionally followed by ASC or DESC. For example,
+        ' "[BoatName] DESC, BoatID" passes. Quotes, semicolons, parentheses and hyphens are
+        ' refused, which also rules out "--" comments and function calls. Column names are not
+        ' checked against the table.
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
         ' Null and empty text pass the check unchanged. ORDER BY then ends with nothing and the
