@@ -179,7 +179,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
     End Function
 
     Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp As Byte()) As SqlParameter
-        Return New SqlParameter() With {.ParameterName = "@SSMA_TimeStamp", .SqlDbType = SqlDbType.Image, .Value = abytSSMA_TimeStamp}
+        Return New SqlParameter() With {.ParameterName = "@SSMA_TimeStamp", .SqlDbType = SqlDbType.Timestamp, .Value = abytSSMA_TimeStamp}
     End Function
 
     Friend Shared Function GetBoat(ByVal strHaving As String) As DataTable
