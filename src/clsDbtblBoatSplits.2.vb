@@ -624,13 +624,13 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
 	Private Shared Function IsSafeOrderBy(ByVal strOrderBy As String) As Boolean
 		' A missing order string is rejected rather than producing "ORDER BY " with nothing after
 		' it.
-		If strOrderBy Is Nothing Then Return False
-		' Allows only letters, digits, underscores, square brackets, dots, whitespace and commas,
-		' and at least one character. "[fldWeight] DESC, fldCount" passes. A string containing a
-		' quote, semicolon, dash or parenthesis fails, and so does an empty string. Column names
-		' are not checked against the table, so an unknown name passes here and fails in SQL
-		' Server.
-		Return System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$")
+		If String.IsNullOrWhiteSpace(strOrderBy) Then Return False
+		' Allows only a comma-separated list of column names, each optionally bracketed or dotted
+		' and optionally followed by ASC or DESC. "[fldWeight] DESC, fldCount" passes. A string
+		' containing a quote, semicolon, dash or parenthesis fails, and so does an empty or blank
+		' string. Column names are not checked against the table, so an unknown name passes here
+		' and fails in SQL Server.
+		Return System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)
 	End Function
 
 End Class
