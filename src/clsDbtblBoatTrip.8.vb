@@ -521,7 +521,7 @@ Partial Friend NotInheritable Class clsDbtblBoatTrip
         Return New SqlParameter() With _
         { _
             .ParameterName = "@SSMA_TimeStamp", _
-            .SqlDbType = SqlDbType.Image, _
+            .SqlDbType = SqlDbType.Timestamp, _
             .Value = abytSSMA_TimeStamp _
         }
     End Function
