@@ -111,7 +111,7 @@ Partial Friend NotInheritable Class clsDbtblBoatTrip
 
         Public Overloads Function AddtblBoatTripRow(ByVal fldBoatTripSheetID As Integer, ByVal fldBoatTripBoatID As Integer, ByVal fldBoatTripNoPots As Integer, ByVal fldBoatTripMoonPhase As Single, ByVal fldBoatTripTemp As Single) As clsDrtblBoatTrip
             Dim rowtblBoatTripRow As clsDrtblBoatTrip = CType(Me.NewRow, clsDrtblBoatTrip)
-            Dim columnValuesArray() As Object = New Object() {fldBoatTripSheetID, fldBoatTripBoatID, fldBoatTripNoPots, fldBoatTripMoonPhase, fldBoatTripTemp}
+            Dim columnValuesArray() As Object = New Object() {fldBoatTripSheetID, fldBoatTripBoatID, fldBoatTripNoPots, fldBoatTripMoonPhase, fldBoatTripTemp, New Byte() {}}
             rowtblBoatTripRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowtblBoatTripRow)
             Return rowtblBoatTripRow
