@@ -129,6 +129,9 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' back in whatever order the server returns them.
         Try
 
+            ' A filter array of Nothing means no filters.
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
+
             ' Initialise the where statement for parameters.
             Dim strWhereStatement As List(Of String) = New List(Of String)
 
@@ -231,6 +234,9 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' and a parameter name are wrong, the sort order error is the one reported. The WHERE
         ' clause is appended before ORDER BY, as SQL requires.
         Try
+
+            ' A filter array of Nothing means no filters.
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
 
             ' Build the sort order from the columns of the table.
             strOrderBy = BuildOrderBy(strOrderBy)
@@ -786,6 +792,9 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' values are compared with =, and a DBNull value matches no row under the default
         ' ANSI_NULLS setting. No ORDER BY is added.
         Try
+
+            ' A filter array of Nothing means no filters.
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
 
             ' Initialise the where statement for parameters.
             Dim strWhereStatement As List(Of String) = New List(Of String)
