@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 	Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp() As Byte) As SqlParameter
 		Dim spParam As New SqlParameter()
 		spParam.ParameterName = "@SSMA_TimeStamp"
-		spParam.SqlDbType = SqlDbType.Image
+		spParam.SqlDbType = SqlDbType.Timestamp
 		spParam.Value = abytSSMA_TimeStamp
 		Return spParam
 	End Function
