@@ -85,7 +85,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             ' pattern. "[LastName] DESC, [FirstName]" is accepted, while text containing a quote,
             ' semicolon or dash is rejected before anything is appended.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection)
                 ascmdSelect.Parameters.AddRange(aspParams)
                 Using asdaAdapter As New SqlDataAdapter(ascmdSelect)
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             ' The sort text is checked before the statement is assembled, so an invalid expression
             ' throws without any query being sent.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
-            strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] WHERE [EmployeeID] = @EmployeeID ORDER BY " + strOrderBy
+            strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] WHERE [EmployeeID] = @EmployeeID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection)
                 ascmdSelect.Parameters.AddWithValue("@EmployeeID", intEmployeeID)
 
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         Try
             Dim strSQL As String
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
-            strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + strOrderBy
+            strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
 
                 Using asdaAdapter As New SqlDataAdapter(ascmdSelect)
@@ -235,7 +235,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
                 strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
             End If
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 ascmdSelect.Parameters.AddRange(aspParams)
                 Using asdaAdapter As New SqlDataAdapter(ascmdSelect)
@@ -308,7 +308,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
                 strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
             End If
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 ascmdSelect.Parameters.AddRange(aspParams)
                 Using asdaAdapter As New SqlDataAdapter(ascmdSelect)
