@@ -47,7 +47,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
                 "[SSMA_TimeStamp] " & _
                 "FROM [tblEmployees] " & _
                 "WHERE [EmployeeID] = @EmployeeID " & _
-                "ORDER BY " & strOrderBy
+                "ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 
             ' This method owns its connection. It opens one from g_strConnectionString, and the
             ' Using block closes and disposes it even when Open or Fill throws.
@@ -783,7 +783,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
                 "[Logged], " & _
                 "[SSMA_TimeStamp] " & _
                 "FROM [tblEmployees] " & _
-                "ORDER BY " & strOrderBy
+                "ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 
             Using cmdSQL As New SqlCommand(strSQL, scConnection)
 
@@ -940,7 +940,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             ' T-SQL requires ORDER BY to follow WHERE, so these two appends cannot swap places.
             ' With @State and "[LastName]" the result ends in "WHERE [State] = @State ORDER BY
             ' [LastName]".
-            strSQL += " ORDER BY " & strOrderBy
+            strSQL += " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 
             Using cmdSQL As New SqlCommand(strSQL, scConnection)
 
@@ -1110,7 +1110,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
 
             ' ORDER BY must come after WHERE in T-SQL, so this append stays last.
-            strSQL += " ORDER BY " & strOrderBy
+            strSQL += " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 
             Using cmdSQL As New SqlCommand(strSQL, scConnection)
 
