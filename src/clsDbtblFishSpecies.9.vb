@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp As Byte()) As SqlParameter
         Dim spParam As New SqlParameter
         spParam.ParameterName = "@SSMA_TimeStamp"
-        spParam.SqlDbType = SqlDbType.Image
+        spParam.SqlDbType = SqlDbType.Timestamp
         ' The byte array is assigned as given, without the Nothing-to-DBNull step the other
         ' builders use.
         spParam.Value = abytSSMA_TimeStamp
