@@ -64,7 +64,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
            End If
 
            'Add the ORDER BY (if needed)
-           strSQL += " ORDER BY " & strOrderBy
+           If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+               strSQL += " ORDER BY " & strOrderBy
+           End If
 
            'Connect to the database
            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -243,7 +245,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
            End If
 
            'Add the ORDER BY (if needed)
-           strSQL += " ORDER BY " & strOrderBy
+           If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+               strSQL += " ORDER BY " & strOrderBy
+           End If
 
            'Connect to the database
            Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -762,8 +766,10 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
              "[fldPalletAutoMaxSize], " & _
              "[fldPalletAutoSpeciesID], " & _
              "[fldPalletAutoCompleted] " & _
-             "FROM [tblPalletAuto]" & _
-             " ORDER BY " & strOrderBy
+             "FROM [tblPalletAuto]"
+           If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+               strSQL += " ORDER BY " & strOrderBy
+           End If
 
            'Execute the command
            Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
@@ -901,7 +907,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
            End If
 
            'Add the ORDER BY (if needed)
-           strSQL += " ORDER BY " & strOrderBy
+           If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+               strSQL += " ORDER BY " & strOrderBy
+           End If
 
            'Execute the command
            Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
