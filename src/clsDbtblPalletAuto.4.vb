@@ -55,7 +55,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 				' the ApplicationException raised below.
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
-			strSql &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSql &= " ORDER BY " & strOrderBy
+			End If
 
 			Using cmdTemp As New SqlClient.SqlCommand(strSql, scConnection)
 				' A SqlParameter can belong to only one parameter collection, so callers must pass
@@ -122,7 +124,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 				"SELECT [fldPalletAutoQTY], [fldPalletAutoMinSize], [fldPalletAutoMaxSize], " &
 				"[fldPalletAutoSpeciesID], [fldPalletAutoCompleted] " &
 				"FROM [tblPalletAuto] " &
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 			Using cmdTemp As New SqlClient.SqlCommand(strSql, scConnection)
 				Using daTemp As New SqlClient.SqlDataAdapter(cmdTemp)
 					dsResult = New clsDstblPalletAuto
@@ -211,7 +213,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
-			strSql &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSql &= " ORDER BY " & strOrderBy
+			End If
 
 			Using cmdTemp As New SqlClient.SqlCommand(strSql, scConnection)
 				cmdTemp.Parameters.AddRange(aspParams)
@@ -310,7 +314,9 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
-			strSql &= " ORDER BY " & strOrderBy
+			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
+				strSql &= " ORDER BY " & strOrderBy
+			End If
 
 			Using cmdTemp As New SqlClient.SqlCommand(strSql, scConnection)
 				cmdTemp.Parameters.AddRange(aspParams)
@@ -624,7 +630,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 				"SELECT [fldPalletAutoQTY], [fldPalletAutoMinSize], [fldPalletAutoMaxSize], " &
 				"[fldPalletAutoSpeciesID], [fldPalletAutoCompleted] " &
 				"FROM [tblPalletAuto] " &
-				"ORDER BY " & strOrderBy
+				If(String.IsNullOrWhiteSpace(strOrderBy), "", "ORDER BY " & strOrderBy)
 			Using cmdTemp As New SqlClient.SqlCommand(strSql, scConnection, stTransaction)
 				Using daTemp As New SqlClient.SqlDataAdapter(cmdTemp)
 					dtResult = New clsDttblPalletAuto
