@@ -743,10 +743,13 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 
     'Only column names, brackets, commas, dots and ASC/DESC may be used for sorting
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
-        ' Null or empty text is returned unchanged, which leaves a bare " ORDER BY " that SQL
-        ' Server rejects. Any other text may hold only word characters, whitespace, brackets,
+        ' Null, empty or blank text gives "(SELECT NULL)", which sorts the rows in no particular
+        ' order. Any other text may hold only word characters, whitespace, brackets,
         ' commas and dots. For example "[fldPalletAutoQTY] DESC, fldPalletAutoMinSize" passes, and
         ' "fldPalletAutoQTY-1" throws because of the '-'.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then
+            Return "(SELECT NULL)"
+        End If
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]+$") Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
