@@ -51,7 +51,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
         strCmdText &= " WHERE " & Join(lsConditions.ToArray, " AND ")
       End If
       ' Allow only column names, optionally followed by ASC or DESC, in the sort order
-      If strOrderBy IsNot Nothing Then
+      If Not String.IsNullOrWhiteSpace(strOrderBy) Then
         For Each strSortItem As String In strOrderBy.Split(","c)
           ' Each comma-separated item must be one column name, optionally bracketed or qualified,
           ' followed by an optional ASC or DESC. For example, "fldPalletAutoQTY DESC,
@@ -59,8 +59,8 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
           ' and spaces inside names are rejected, and one bad item rejects the whole string.
           If Not System.Text.RegularExpressions.Regex.IsMatch(strSortItem, "^\s*(\[?\w+\]?\.)?\[?\w+\]?(\s+(ASC|DESC))?\s*$", System.Text.RegularExpressions.RegexOptions.IgnoreCase) Then Throw New ApplicationException("Invalid sort order: " & strOrderBy)
         Next
+        strCmdText &= " ORDER BY " & strOrderBy
       End If
-      strCmdText &= " ORDER BY " & strOrderBy
 
       ' initialize SqlCommand
       Using cmdSelect As SqlCommand = New SqlCommand(strCmdText, scConnection, stTransaction)
