@@ -95,7 +95,8 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
              ", [fldPalletReportBinCount] = @fldPalletReportBinCount" & _
              ", [fldPalletReportBinKG] = @fldPalletReportBinKG" & _
              ", [fldPalletReportCostPriceKG] = @fldPalletReportCostPriceKG" & _
-             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG"
+             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG" & _
+             " WHERE [PalletReportID] = @PalletReportID"
 
             ' Create new database objects (command) based on existing connection.
             ' Added "Using" statements to ensure database objects are destroyed.
@@ -149,7 +150,8 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
              ", [fldPalletReportBinCount] = @fldPalletReportBinCount" & _
              ", [fldPalletReportBinKG] = @fldPalletReportBinKG" & _
              ", [fldPalletReportCostPriceKG] = @fldPalletReportCostPriceKG" & _
-             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG"
+             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG" & _
+             " WHERE [PalletReportID] = @PalletReportID"
 
             ' Create new database objects (command) based on existing connection.
             ' Added "Using" statements to ensure database objects are destroyed.
@@ -262,7 +264,8 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
              ", [fldPalletReportBinCount] = @fldPalletReportBinCount" & _
              ", [fldPalletReportBinKG] = @fldPalletReportBinKG" & _
              ", [fldPalletReportCostPriceKG] = @fldPalletReportCostPriceKG" & _
-             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG"
+             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG" & _
+             " WHERE [PalletReportID] = @PalletReportID"
 
             ' Create new database objects (command) based on existing connection and transaction.
             ' Added "Using" statements to ensure database objects are destroyed.
@@ -318,7 +321,8 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
              ", [fldPalletReportBinCount] = @fldPalletReportBinCount" & _
              ", [fldPalletReportBinKG] = @fldPalletReportBinKG" & _
              ", [fldPalletReportCostPriceKG] = @fldPalletReportCostPriceKG" & _
-             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG"
+             ", [fldPalletReportSellPriceKG] = @fldPalletReportSellPriceKG" & _
+             " WHERE [PalletReportID] = @PalletReportID"
 
             ' Create new database objects (command) based on existing connection and transaction.
             ' Added "Using" statements to ensure database objects are destroyed.
