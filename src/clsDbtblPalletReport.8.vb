@@ -339,7 +339,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
 
             ' If two settings rows match the same pallet, every bin is joined twice. With
             ' identical prices, a pallet of 5 bins then reports BinCount 10 and double weight.
-            ' With different prices, the pallet appears once per price set. Destination is not
+            ' With different prices, the pallet appears once per price set. Destination is
             ' part of the match. Pallets without bins still appear with BinCount 0 and a NULL
             ' PalletWeight, because tblBin is outer-joined. Pallets without a matching settings
             ' row still appear with NULL bin kg and prices. The inner joins drop any pallet whose
@@ -359,7 +359,8 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
                         LEFT JOIN tblPalletReport ON fldPalletReportSpeciesID = PalletFishSpeciesID AND 
                         fldPalletReportProductID = PalletProductID AND 
                         fldPalletReportMinSize = PalletMinWeight AND
-                        fldPalletReportMaxSize = PalletMaxWeight
+                        fldPalletReportMaxSize = PalletMaxWeight AND
+                        fldPalletReportDestinationID = PalletDestinationID
                         WHERE tblPallets.PalletStatus = 1 OR tblPallets.PalletStatus = 2
                         GROUP BY tblPallets.PalletID, tblPallets.PalletProductID, tblProduct.ProductDescription, tblPallets.PalletDestinationID, 
                         tblPallets.PalletFishSpecies, tblPallets.PalletFishSpeciesID, tblFishSpecies.FishSpeciesCommonName, tblDestination.DestinationName, 
