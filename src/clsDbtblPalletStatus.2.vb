@@ -97,11 +97,11 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
       ' Assemble SQL statement
       strSQL = "UPDATE [tblPalletStatus] SET " & _
         String.Join(", ", lstColumns.ToArray()) & _
-        " WHERE [PalletStatus] = @PalletStatus"
+        " WHERE [PalletStatus] = @CurrentPalletStatus"
       Using cmCommand As New SqlCommand(strSQL, scConnection, stTransaction)
-        ' @PalletStatus holds the current key that selects the row. It is added before the
+        ' @CurrentPalletStatus holds the current key that selects the row. It is added before the
         ' caller's parameters.
-        cmCommand.Parameters.Add("@PalletStatus", SqlDbType.Int).Value = intPalletStatus
+        cmCommand.Parameters.Add("@CurrentPalletStatus", SqlDbType.Int).Value = intPalletStatus
         ' A SqlParameter can belong to only one parameter collection at a time, so pass new
         ' parameter objects to each call.
         cmCommand.Parameters.AddRange(aspParams)
