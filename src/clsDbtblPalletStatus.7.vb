@@ -789,11 +789,11 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
         Return spParam
     End Function
     Friend Shared Function LikeParamPalletstatusDescription(ByVal strPalletstatusDescription As String) As SqlClient.SqlParameter
-        ' Wraps the text in % so it matches anywhere in the description, and writes each % in
-        ' the input as [%] so it is taken literally. For example, "50%" becomes "%50[%]%".
+        ' Wraps the text in % so it matches anywhere in the description, and writes each %, _
+        ' and [ in the input in brackets so it is taken literally. For example, "50%" becomes "%50[%]%".
         ' Replace is called on the argument, so Nothing raises NullReferenceException; use
         ' ParamPalletstatusDescription for a null value.
-        Return New SqlClient.SqlParameter With {.ParameterName = "@PalletstatusDescription", .SqlDbType = SqlDbType.NVarChar, .Value = "%" + strPalletstatusDescription.Replace("%", "[%]") + "%"}
+        Return New SqlClient.SqlParameter With {.ParameterName = "@PalletstatusDescription", .SqlDbType = SqlDbType.NVarChar, .Value = "%" + strPalletstatusDescription.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") + "%"}
     End Function
 
     ' ******************************************************************************
