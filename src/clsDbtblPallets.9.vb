@@ -509,7 +509,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
     Friend Shared Function ParamSSMA_TimeStamp(abytSSMA_TimeStamp() As Byte) As SqlParameter
         Dim sparam As New SqlParameter
         sparam.ParameterName = "@SSMA_TimeStamp"
-        sparam.SqlDbType = SqlDbType.Image
+        sparam.SqlDbType = SqlDbType.Timestamp
         sparam.Value = abytSSMA_TimeStamp
 
         Return sparam
