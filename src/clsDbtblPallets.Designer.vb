@@ -40,7 +40,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         
         Public Overloads Function AddtblPalletsRow(ByVal PalletID As Integer, ByVal PalletDestinationID As Integer, ByVal PalletFishSpeciesID As Integer, ByVal PalletFishSpecies As String, ByVal PalletProductID As Integer, ByVal PalletMinWeight As Single, ByVal PalletMaxWeight As Single, ByVal PalletDate As Date, ByVal PalletTime As Date, ByVal PalletFinished As Boolean, ByVal PalletStatus As Integer, ByVal PalletSelect As Boolean) As clsDrtblPallets
             Dim rowclsDrtblPallets As clsDrtblPallets = CType(Me.NewRow,clsDrtblPallets)
-            Dim columnValuesArray() As Object = New Object() {PalletID, PalletDestinationID, PalletFishSpeciesID, PalletFishSpecies, PalletProductID, PalletMinWeight, PalletMaxWeight, PalletDate, PalletTime, PalletFinished, PalletStatus, PalletSelect}
+            Dim columnValuesArray() As Object = New Object() {PalletID, PalletDestinationID, PalletFishSpeciesID, PalletFishSpecies, PalletProductID, PalletMinWeight, PalletMaxWeight, PalletDate, PalletTime, PalletFinished, PalletStatus, PalletSelect, New Byte() {}}
             rowclsDrtblPallets.ItemArray = columnValuesArray
             Me.Rows.Add(rowclsDrtblPallets)
             Return rowclsDrtblPallets
