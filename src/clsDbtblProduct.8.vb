@@ -188,7 +188,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
         Public Overloads Function AddtblProductRow(ByVal ProductID As Integer, ByVal ProductDescription As String, ByVal ProductFrozen As Boolean) As clsDrtblProduct
             Dim rowtblProductRow As clsDrtblProduct = CType(Me.NewRow, clsDrtblProduct)
             ' These values fill the columns in the order InitClass added them.
-            Dim columnValuesArray() As Object = New Object() {ProductID, ProductDescription, ProductFrozen}
+            Dim columnValuesArray() As Object = New Object() {ProductID, ProductDescription, ProductFrozen, New Byte() {}}
             rowtblProductRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowtblProductRow)
             Return rowtblProductRow
