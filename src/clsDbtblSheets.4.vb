@@ -1222,13 +1222,14 @@ Partial Friend NotInheritable Class clsDbtblSheets
 	''' </summary>
 	''' <param name="strOrderBy">ORDER BY data values (without ORDER BY clause included)</param>
 	Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-		' Allows letters, digits, "_", "[", "]", ".", "," and white space. "[SheetDate] DESC,
-		' SheetID" passes, and "SheetDate-1" fails on "-". Nothing is treated as an empty
+		' Allows a comma-separated list of column names, plain or in brackets and optionally
+		' dotted, each optionally followed by ASC or DESC. "[SheetDate] DESC, SheetID" passes,
+		' and "SheetDate-1" fails on "-". Nothing is treated as an empty
 		' string because Regex.IsMatch throws on a null input. An empty or all-space list
 		' passes but leaves nothing after "ORDER BY", which SQL Server rejects when the
 		' command runs. Column names are not checked here, so an unknown column also fails
 		' only at execution.
-		If Not Regex.IsMatch(If(strOrderBy, String.Empty), "^[A-Za-z0-9_\[\]\.,\s]*$") Then
+		If Not Regex.IsMatch(If(strOrderBy, String.Empty), g_strOrderByPattern) Then
 			' Raised inside each caller's Try block, so callers receive it as the
 			' InnerException of that method's own ApplicationException.
 			Throw New ApplicationException("Invalid ORDER BY list: " & strOrderBy)
