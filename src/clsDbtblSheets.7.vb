@@ -4,15 +4,15 @@ Imports System.Text.RegularExpressions
 Partial Friend NotInheritable Class clsDbtblSheets
 #Region "Fill"
     ''' <summary>
-    ''' Checks a caller-supplied sort expression before it is pasted into ORDER BY. Only word
-    ''' characters, whitespace, square brackets, commas and periods are allowed. For example,
-    ''' "[SheetDate] DESC, SheetID" passes, while text holding a quote, semicolon, parenthesis or
-    ''' hyphen throws.
+    ''' Checks a caller-supplied sort expression before it is pasted into ORDER BY. Only a
+    ''' comma-separated list of column names, each optionally followed by ASC or DESC, is
+    ''' allowed. For example, "[SheetDate] DESC, SheetID" passes, while text holding a quote,
+    ''' semicolon, parenthesis or hyphen throws.
     ''' </summary>
     Private Shared Function EnsureSafeOrderBy(ByVal strOrderBy As String) As String
         ' Null or empty text is returned unchanged. The pattern check is not applied to it.
         If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
-        If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             ' Every caller builds its SQL inside its own Try, so this exception reaches the caller
             ' wrapped in a second ApplicationException whose message begins with the table name.
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
