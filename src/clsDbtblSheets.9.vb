@@ -121,9 +121,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <remarks></remarks>
     Friend Shared Function GetNextSheet(intSheetID As Integer) As DataTable
 
-        Dim intNextSheet As Integer = intSheetID + 1
+        Dim intNextSheet As Integer
 
         Try
+            intNextSheet = GetAdjacentSheetID(intSheetID, True)
             GetNextSheet = GetDataTable(intNextSheet)
 
             If GetNextSheet.Rows.Count = 0 Then
@@ -147,9 +148,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' <remarks></remarks>
     Friend Shared Function GetPreviousSheet(intSheetID As Integer) As DataTable
 
-        Dim intNextSheet As Integer = intSheetID - 1
+        Dim intNextSheet As Integer
 
         Try
+            intNextSheet = GetAdjacentSheetID(intSheetID, False)
             GetPreviousSheet = GetDataTable(intNextSheet)
 
             If GetPreviousSheet.Rows.Count = 0 Then
@@ -163,6 +165,21 @@ Partial Friend NotInheritable Class clsDbtblSheets
         End Try
 
 
+    End Function
+
+    Private Shared Function GetAdjacentSheetID(intSheetID As Integer, blnNext As Boolean) As Integer
+        Dim strSQL As String = If(blnNext,
+            "SELECT MIN([SheetID]) FROM [tblSheets] WHERE [SheetID] > @SheetID;",
+            "SELECT MAX([SheetID]) FROM [tblSheets] WHERE [SheetID] < @SheetID;")
+        Using SqlCon As New SqlClient.SqlConnection(g_strConnectionString)
+            SqlCon.Open()
+            Using SqlCmd As New SqlClient.SqlCommand(strSQL, SqlCon)
+                SqlCmd.Parameters.AddWithValue("@SheetID", intSheetID)
+                Dim objResult As Object = SqlCmd.ExecuteScalar()
+                If objResult Is Nothing OrElse IsDBNull(objResult) Then Return intSheetID
+                Return CInt(objResult)
+            End Using
+        End Using
     End Function
 
 
@@ -268,7 +285,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 
         Public Function AddtblSheetsRow(SheetID As Integer, SheetDate As DateTime, SheetEmployeeID As Integer, SheetSnapshot As Boolean, SheetDailyStaff As Integer) As clsDrtblSheets
             Dim rowtblSheets As clsDrtblSheets = CType(Me.NewRow(), clsDrtblSheets)
-            Dim columnValuesArray() As Object = New Object() {SheetID, SheetDate, SheetEmployeeID, SheetSnapshot, SheetDailyStaff}
+            Dim columnValuesArray() As Object = New Object() {SheetID, SheetDate, SheetEmployeeID, SheetSnapshot, SheetDailyStaff, New Byte() {}}
             rowtblSheets.ItemArray = columnValuesArray
             Me.Rows.Add(rowtblSheets)
             Return rowtblSheets
