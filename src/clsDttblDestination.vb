@@ -97,7 +97,7 @@ Partial Friend Class clsDbtblDestination
 
         Public Overloads Function AddtblDestinationRow(ByVal DestinationID As Integer, ByVal DestinationName As String, ByVal DestinationLocal As Boolean, ByVal DestinationStock As Boolean, ByVal DestinationWeightResolution As Integer) As clsDrtblDestination
             Dim row As clsDrtblDestination = CType(Me.NewRow, clsDrtblDestination)
-            Dim columnValuesArray() As Object = New Object() {DestinationID, DestinationName, DestinationLocal, DestinationStock, DestinationWeightResolution}
+            Dim columnValuesArray() As Object = New Object() {DestinationID, DestinationName, DestinationLocal, DestinationStock, New Byte() {}, DestinationWeightResolution}
             row.ItemArray = columnValuesArray
             Me.Rows.Add(row)
             Return row
