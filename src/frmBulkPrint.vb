@@ -178,9 +178,8 @@ Public Class frmBulkPrint
     End Sub
 
     Private Sub chkLabelNote_CheckedChanged(sender As Object, e As EventArgs) Handles chkLabelNote.CheckedChanged
-        ' Negating a Boolean gives 1 for checked and 0 for unchecked, which convert back to True
-        ' and False, so Case True matches a ticked box.
-        Select Case -chkLabelNote.Checked
+        ' The Checked value is compared directly, so Case True matches a ticked box.
+        Select Case chkLabelNote.Checked
             Case True
                 txtLabelNote.Enabled = True
                 txtLabelNote.Text = "BEST BEFORE : " & Format(DateTime.Now.AddYears(2), "dd-MM-yyyy")
