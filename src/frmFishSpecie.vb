@@ -125,7 +125,7 @@ Public Class frmFishSpecie
                     Case DataRowState.Deleted
                         ' A deleted row's current values can't be read, so the key comes from the
                         ' Original version.
-                        clsDbtblFishSpecies.Delete(drRow("FishSpeciesID", DataRowVersion.Original))
+                        clsDbtblFishSpecies.Delete(CInt(drRow("FishSpeciesID", DataRowVersion.Original)))
                         ' AcceptChanges raises RowChanged with Commit, which the handler skips,
                         ' and takes the deleted row out of the table.
                         drRow.AcceptChanges()
@@ -140,7 +140,7 @@ Public Class frmFishSpecie
         ugFishSpecies.DisplayLayout.Bands(0).PerformAutoResizeColumns(False, Infragistics.Win.UltraWinGrid.PerformAutoSizeType.VisibleRows)
 
     End Sub
-    Private Sub m_dtFishSpecies_RowChanged(sender As Object, e As DataRowChangeEventArgs) Handles m_dtFishSpecies.RowChanged
+    Private Sub m_dtFishSpecies_RowChanged(sender As Object, e As DataRowChangeEventArgs) Handles m_dtFishSpecies.RowChanged, m_dtFishSpecies.RowDeleted
         Try
             If Not e.Action = DataRowAction.Commit Then SaveRow(e.Row)
 
