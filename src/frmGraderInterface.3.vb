@@ -66,6 +66,8 @@ Err_Trap:
         ' what was buffered.
         strRXDString = ""
 
+        TXDString = True
+
         Exit Function
 Err_Trap:
         MsgBox("Error " & Err.Number & ": " & Err.Description, vbCritical, "mdlSerialCommunication.TXDString")
