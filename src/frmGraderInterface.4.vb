@@ -306,8 +306,7 @@ Partial Public Class frmGraderInterface
         LogEvent("Sent ACK")
 
         ' The ACK above goes out before this check, so the grader is acknowledged even when the
-        ' packet is rejected. With an empty packet, bay, weight, count and pallet stay 0 and are
-        ' still passed on below.
+        ' packet is rejected. With an empty packet, no bin work is queued below.
         If strHandlePacket <> "" Then
             intSCANVAEGTBay = Mid(strHandlePacket, 16, 2)
             ' Mid is 1-based. Bay is 2 characters at 16, count is 4 at 32, and weight is 8 at 46,
@@ -319,8 +318,8 @@ Partial Public Class frmGraderInterface
             ' weight.
             sngSCANVAEGTMinWeight = Mid(strHandlePacket, 54, 8)
             sngSCANVAEGTMaxWeight = Mid(strHandlePacket, 62, 8)
-            ' ProcessGraderData reads these form fields, not its bay argument, to choose the
-            ' fixed-weight, print and tag settings. Whatever sets them last decides those choices.
+            ' ProcessGraderData uses its bay and count arguments, not these form fields, to choose
+            ' the fixed-weight, print and tag settings.
             intCurrentGraderBay = intSCANVAEGTBay
             intCurrentGraderCount = intSCANVAEGTCount
             intDestination = GetBinDestination(intSCANVAEGTBay)
@@ -343,8 +342,11 @@ Partial Public Class frmGraderInterface
             End If
         End If
 
+        If strHandlePacket = "" Then Exit Sub
+        Dim strBinNote As String = strLabelNote
+
         ' Process SCANVAEGT Message 
-        Me.BeginInvoke(New _Bin5_BinProcessMessage_Fields(Sub() Bin5_BinProcessMessage(intSCANVAEGTBay, sngSCANVAEGTWeight, intSCANVAEGTCount, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, lngPalletID, strLabelNote, strNewWeight)))
+        Me.BeginInvoke(New _Bin5_BinProcessMessage_Fields(Sub() Bin5_BinProcessMessage(intSCANVAEGTBay, sngSCANVAEGTWeight, intSCANVAEGTCount, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, lngPalletID, strBinNote, strNewWeight)))
 
     End Sub
     ''' <summary>
@@ -413,6 +415,8 @@ ErrorHandler:
         Dim intResolution As Integer
         Dim blnBinFixedWeight As Boolean
         Dim intPercentageWaterFactor As Integer
+        Dim intCurrentGraderBay As Integer = intBinGraderBay
+        Dim intCurrentGraderCount As Integer = intCount
 
         Dim dtbTempBin As DataTable
         blnBinFixedWeight = False
@@ -460,7 +464,7 @@ ErrorHandler:
         'Is current bin weighing on a Fixed Weight Setting:
         If intCurrentGraderBay = 0 And chkBin9FixWeight.Checked = True Then
             blnBinFixedWeight = False
-        ElseIf intCurrentGraderBay = 0 And chkBin1FixWeight.Checked = False Then
+        ElseIf intCurrentGraderBay = 0 And chkBin9FixWeight.Checked = False Then
             blnBinFixedWeight = True
         End If
 
