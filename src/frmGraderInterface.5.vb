@@ -68,9 +68,9 @@ ERROR_HANDLER:
         ' once.
         If lblInterfacePrompt.Text = "Grader Interface Active" Then
 
-            ' Implicit conversion from text; a blank or non-numeric offset raises an error, and
-            ' the handler then skips every stop step below, leaving the interface active.
-            sngOffsetWeight = txtOffsetWeight.Text
+            ' Implicit conversion from text; a blank or non-numeric offset keeps the previous
+            ' value, so the stop steps below still run.
+            If IsNumeric(txtOffsetWeight.Text) Then sngOffsetWeight = txtOffsetWeight.Text
 
             '    // Set The Focus To The Exit Button
             btnExit.Focus()
@@ -163,6 +163,7 @@ ERROR_HANDLER:
 
         'Opens the form modally.
         fGradpl.ShowDialog()
+        fGradpl.Dispose()
     End Sub
 
 
@@ -176,7 +177,8 @@ ERROR_HANDLER:
                    "No processing is allowed to archive file, only current file." & vbCrLf & _
                    "Grader Interface will now close!", vbExclamation, "Operation Canceled")
             ' Returns before SetCombos and before the loaded flag is set, so none of the setup
-            ' below runs for archive data.
+            ' below runs for archive data; the form closes once loading finishes.
+            BeginInvoke(New MethodInvoker(AddressOf Close))
             Exit Sub
         End If
 
