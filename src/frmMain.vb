@@ -53,8 +53,9 @@ Public Class frmMain
                     frmMaintenance.WindowState = FormWindowState.Maximized
                     frmMaintenance.Show()
                 Else
-                    Dim frm As New frmAccessDenied
-                    frm.ShowDialog()
+                    Using frm As New frmAccessDenied
+                        frm.ShowDialog()
+                    End Using
                 End If
             Case "Stock Bins"
             Case "Production Warning"
@@ -62,14 +63,16 @@ Public Class frmMain
                 frmWarnings.WindowState = FormWindowState.Maximized
                 frmWarnings.Show()
             Case "Support"
-                Dim frm As New frmSupport
-                frm.ShowDialog()
+                Using frm As New frmSupport
+                    frm.ShowDialog()
+                End Using
             Case "Logoff"
                 ' The main window is only hidden, not closed, while the logon dialog is open.
                 Me.Hide()
 
-                Dim oLogon As New frmLogon
-                oLogon.ShowDialog()
+                Using oLogon As New frmLogon
+                    oLogon.ShowDialog()
+                End Using
             Case "Exit"
                 If MsgBox("Are You Sure You Want to Exit ?", MsgBoxStyle.YesNo, "Exit Program") = MsgBoxResult.Yes Then
                     Application.Exit()
