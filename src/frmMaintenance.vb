@@ -14,6 +14,7 @@ Public Class frmMaintenance
         ' Pallet setup opens modally, so this menu waits for it to close; the other editors open
         ' modeless.
         frmPalletSetup.ShowDialog()
+        frmPalletSetup.Dispose()
     End Sub
 
     '============================================================================
@@ -58,6 +59,7 @@ Public Class frmMaintenance
                 frmPassword.Close()
                 Dim frmStockValueReport = New frmStockValueReport()
                 frmStockValueReport.ShowDialog()
+                frmStockValueReport.Dispose()
             Else
                 frmPassword.Close()
             End If
