@@ -75,7 +75,7 @@ Public Class frmPallet
     Private Sub SelectPallet(ByVal intIndex As Integer)
         If m_dtPalletListing.Rows.Count > 0 Then
             ' An empty listing leaves PalletID and the selected row as they were.
-            PalletID = m_dtPalletListing.Rows(intIndex).Item("PalletID")
+            PalletID = ugPalletListings.Rows(intIndex).Cells("PalletID").Value
             m_ugrSelectedPalletRow = ugPalletListings.Rows(intIndex)
             m_intIndex = intIndex
         End If
@@ -323,7 +323,8 @@ Public Class frmPallet
         Try
             ucDestination.Value = ""
             ucStatus.Value = ""
-            ucStatus.Value = ""
+            ucSpecies.Value = ""
+            txtSpecies.Text = ""
             strReportFilter = ""
             m_strFilter = ""
             lblDestination.Text = ""
@@ -364,8 +365,8 @@ Public Class frmPallet
             End If
             ' This runs even when the update is declined, so every tick is cleared either way.
             RunSql(qryPalletsUnSelect)
-            PalletsSelected()
             SetPalletListing()
+            PalletsSelected()
             ' Clearing the values fires ValueChanged, which resets the description labels.
             ucStatusUpdate.Value = Nothing
             ucDestinationUpdate.Value = Nothing
