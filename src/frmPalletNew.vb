@@ -178,12 +178,12 @@ Public Class frmPalletNew
     Private Sub btnNewPallet_Click(sender As Object, e As EventArgs) Handles btnNewPallet.Click
 
         Try
-            ' The new number is stored first so that SetForm reloads the row just inserted.
-            PalletID = GetNewPalletNo()
+            ' The new number is stored once the insert succeeds so that SetForm reloads the row just inserted.
+            Dim lNewPalletID As Long = GetNewPalletNo()
 
             ' The new pallet copies the destination, species, product, weights and status shown on
             ' screen. Date and time are both set to Now.
-            clsDbtblPallets.Insert(PalletID,
+            clsDbtblPallets.Insert(lNewPalletID,
                                     ucPalletDestinationID.Value,
                                     ucFishSpeciesID.Value,
                                     m_dtFishSpecies.Rows(ucFishSpeciesID.SelectedRow.Index)("FishSpeciesCommonName"),
@@ -195,6 +195,7 @@ Public Class frmPalletNew
                                     False,
                                     ucPalletStatus.Value,
                                     False)
+            PalletID = lNewPalletID
             SetForm()
             RefreshPallets()
 
