@@ -18,8 +18,11 @@ Public Class frmReportViewer
         m_rdReport.PrintOptions.PrinterName = m_strPrinter
         m_rdReport.PrintOptions.ApplyPageMargins(New PageMargins(0, 0, 0, 0))
         m_rdReport.PrintOptions.PaperSize = PaperSize.DefaultPaperSize
-        m_rdReport.PrintToPrinter(m_intNoOfCopies, False, 0, 0)
-        m_rdReport.Dispose()
+        Try
+            m_rdReport.PrintToPrinter(m_intNoOfCopies, False, 0, 0)
+        Finally
+            m_rdReport.Dispose()
+        End Try
     End Sub
 
     Private Sub LoadReport(ByVal dcSubReports As Dictionary(Of String, DataSet), _
@@ -32,22 +35,20 @@ Public Class frmReportViewer
 
         m_rdReport.Load(m_strReportPath)
 
-        ' With no data source, the report still loads, but subreport data and parameters are never
-        ' applied.
+        ' With no data source, the main report uses its own connection.
         If m_dsSource IsNot Nothing Then
             ' Set Main Report
             m_rdReport.SetDataSource(m_dsSource.Tables(0).DefaultView)
-
-            ' Each key must name a subreport in the loaded file.
-            For Each kvpSubReport As KeyValuePair(Of String, DataSet) In dcSubReports
-                m_rdReport.Subreports(kvpSubReport.Key).SetDataSource(kvpSubReport.Value)
-            Next
-
-            For Each kvpParam As KeyValuePair(Of String, String) In dcParameters
-                m_rdReport.SetParameterValue(kvpParam.Key, kvpParam.Value)
-            Next
-
         End If
+
+        ' Each key must name a subreport in the loaded file.
+        For Each kvpSubReport As KeyValuePair(Of String, DataSet) In dcSubReports
+            m_rdReport.Subreports(kvpSubReport.Key).SetDataSource(kvpSubReport.Value)
+        Next
+
+        For Each kvpParam As KeyValuePair(Of String, String) In dcParameters
+            m_rdReport.SetParameterValue(kvpParam.Key, kvpParam.Value)
+        Next
 
     End Sub
 
@@ -77,5 +78,11 @@ Public Class frmReportViewer
         crvReport.ReportSource = m_rdReport
         crvReport.Refresh()
         Me.WindowState = FormWindowState.Maximized
+    End Sub
+
+    Private Sub frmReportViewer_Disposed(sender As Object, e As EventArgs) Handles Me.Disposed
+        If m_rdReport IsNot Nothing Then
+            m_rdReport.Dispose()
+        End If
     End Sub
 End Class
