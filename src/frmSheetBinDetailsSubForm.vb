@@ -7,7 +7,7 @@ Public Class frmSheetBinDetailsSubForm
     Public Property Boats As New DataTable
     Public Property FishSpecies As New DataTable
     Public Property BinNo As Integer
-    Private Property CellColour As Color = Color.FromArgb(0, 0, 0)
+    Private Property CellColour As Color = SystemColors.Window
 
     ''' <summary>
     ''' Reloads the bin entries, boats and species on every call, so BinNo must be set first.
