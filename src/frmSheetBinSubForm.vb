@@ -1,3 +1,4 @@
+Imports System.Collections.Generic
 Imports Infragistics.Win
 ''' <summary>
 ''' Grid panel listing the bins of one sheet. Set SheetID, then call SetUltraGrid; BinNo then holds
@@ -73,6 +74,7 @@ Public Class frmSheetBinSubForm
     ''' Written only by ugGrid_ClickCell, each click overwriting the last value.
     ''' </summary>
     Private _BinNo As Integer
+    Private _Combos As New List(Of UltraWinGrid.UltraCombo)
     Public Property BinNo() As Integer
         Get
             Return _BinNo
@@ -177,11 +179,17 @@ Public Class frmSheetBinSubForm
         ugGrid.DisplayLayout.Bands(0).Columns("BinBoatID").ValueList = BoatCombo
         ugGrid.DisplayLayout.Bands(0).Columns("BinFishSpeciesID").ValueList = SpeciesCombo
         ugGrid.DisplayLayout.Bands(0).Columns("BinProductID").ValueList = ProductCombo
+
+        For Each OldCombo As UltraWinGrid.UltraCombo In _Combos
+            OldCombo.Dispose()
+        Next
+        _Combos.Clear()
+        _Combos.AddRange({DestinationCombo, BoatCombo, SpeciesCombo, ProductCombo})
     End Sub
 
     Private Sub ugGrid_ClickCell(sender As Object, e As Infragistics.Win.UltraWinGrid.ClickCellEventArgs) Handles ugGrid.ClickCell
         ' CInt throws if this cell is DBNull, so a row with no value stops the click.
-        Me.BinNo = CInt(Me.BinListing.Rows(e.Cell.Row.Index).Item("BinDetailsBoatID"))
+        Me.BinNo = CInt(Me.BinListing.Rows(e.Cell.Row.Index).Item("BinID"))
     End Sub
 
 End Class
