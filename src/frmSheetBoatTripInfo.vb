@@ -24,9 +24,12 @@ Public Class frmSheetBoatTripInfo
     End Sub
 
     Private Sub frmSheetBoatTripInfo_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        Dim g As Graphics = pbTitle.CreateGraphics 'Create a Graphics instance
-        ' TextEffect TextOnly, x, y (in relationship to PictureBoxObject), ShadowColor, FontObject, left 
-        CreateShadowText(g, New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point), "Boat Trip Info Form", Brushes.White, pbTitle.Width / 2, 10)
+        Using g As Graphics = pbTitle.CreateGraphics 'Create a Graphics instance
+            ' TextEffect TextOnly, x, y (in relationship to PictureBoxObject), ShadowColor, FontObject, left 
+            Using titleFont As New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
+                CreateShadowText(g, titleFont, "Boat Trip Info Form", Brushes.White, pbTitle.Width / 2, 10)
+            End Using
+        End Using
     End Sub
 
     Private Sub SetSheetBoatTrip()
@@ -76,7 +79,7 @@ Public Class frmSheetBoatTripInfo
         Me.ugSheetBoatTripLine.DisplayLayout.Override.ActiveRowAppearance.Reset()
 
         Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLineNo").Header.Caption = "Line"
-        Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLinePots").Header.Caption = "Boat"
+        Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLinePots").Header.Caption = "Pots"
         Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLineLAT").Header.Caption = "LAT"
         Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLineLON").Header.Caption = "LON"
         Me.ugSheetBoatTripLine.DisplayLayout.Bands(0).Columns("fldBoatTripLineDepth").Header.Caption = "Depth"
