@@ -146,8 +146,8 @@ Partial Public Class frmSheets
             ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinNewWeight").Header.Caption = "NewWeight"
             ' The "/" is replaced by the current culture's date separator.
             ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinDate").Format = "dd/MM/yyyy"
-            ' hh is the 12-hour clock with no AM/PM mark, so 14:05:09 shows as 02:05:09.
-            ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinTime").Format = "hh:mm:ss"
+            ' HH is the 24-hour clock, so 14:05:09 shows as 14:05:09.
+            ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinTime").Format = "HH:mm:ss"
             ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinTime").Style = Infragistics.Win.UltraWinGrid.ColumnStyle.Time
             ' 12.345 shows as 12.35, 0.5 as .5 and 0 as an empty cell.
             ugSheetBinSubForm.DisplayLayout.Bands(0).Columns("BinTotalWeight").Format = "#.##"
