@@ -7,6 +7,7 @@ Partial Public Class frmSheets
 
         ' Code to check if the item is already in the list
         For Each r As DataRow In m_dtSheetBinDetailsSubForm.Rows
+            If r.RowState = DataRowState.Deleted Then Continue For
             ' Equals compares the boxed values, so a second row with no boat (DBNull) also counts
             ' as a repeat.
             If Equals(r.Item("BinDetailsBoatID"), e.Row.Cells("BinDetailsBoatID").Value) Then
