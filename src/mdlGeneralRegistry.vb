@@ -39,9 +39,11 @@ Module mdlGeneralRegistry
 			' Only these two hive names are handled; any other value returns without creating a
 			' key or showing a message.
 			If strPredefinedKey = "HKEY_LOCAL_MACHINE" Then
-				My.Computer.Registry.LocalMachine.CreateSubKey(KeyPath)
+				Using NewKey As WinReg.RegistryKey = My.Computer.Registry.LocalMachine.CreateSubKey(KeyPath)
+				End Using
 			ElseIf strPredefinedKey = "HKEY_CURRENT_USER" Then 
-				My.Computer.Registry.CurrentUser.CreateSubKey(KeyPath)
+				Using NewKey As WinReg.RegistryKey = My.Computer.Registry.CurrentUser.CreateSubKey(KeyPath)
+				End Using
 			End If
 		Catch e As Exception
 			' Errors are shown to the user and swallowed, so callers never get an exception.
