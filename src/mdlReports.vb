@@ -1024,8 +1024,7 @@ Module mdlReports
 
 
     ''' <summary>
-    ''' Same as GetMultiLabel except for the weight source column and its missing DBNull
-    ''' substitution.
+    ''' Same as GetMultiLabel except for the weight source column.
     ''' </summary>
     Public Function GetMultiLabelSmall(ByVal dtSource As DataTable, Optional ByVal blnSumOfBinDetailsBoatWeightDec As Boolean = True) As dsMultiLabelSmall
         'create a new report
@@ -1043,12 +1042,12 @@ Module mdlReports
                 dRow("SumOfBinDetailsBoatCount") = IIf(IsDBNull(row("SumOfBinDetailsBoatCount")), "", row("SumOfBinDetailsBoatCount"))
                 If blnSumOfBinDetailsBoatWeightDec Then
                     ' Unlike GetMultiLabel, the small label reads the summed
-                    ' SumOfBinDetailsBoatWeight column and substitutes nothing for DBNull before
+                    ' SumOfBinDetailsBoatWeight column, with 0 when it is missing, before
                     ' rounding. DestinationWeightResolution must again be non-null for CInt.
-                    dRow("SumOfBinDetailsBoatWeight") = RoundDown(row("SumOfBinDetailsBoatWeight"), CInt(row("DestinationWeightResolution")))
+                    dRow("SumOfBinDetailsBoatWeight") = RoundDown(CDec(IIf(IsDBNull(row("SumOfBinDetailsBoatWeight")), 0, row("SumOfBinDetailsBoatWeight"))), CInt(row("DestinationWeightResolution")))
                 Else
                     ' Whole-number weight toward negative infinity, for example 7.9 becomes 7.
-                    dRow("SumOfBinDetailsBoatWeight") = Math.Floor(row("SumOfBinDetailsBoatWeight"))
+                    dRow("SumOfBinDetailsBoatWeight") = Math.Floor(IIf(IsDBNull(row("SumOfBinDetailsBoatWeight")), 0, row("SumOfBinDetailsBoatWeight")))
                 End If
 
                 dRow("BoxSerialNo") = IIf(IsDBNull(row("BoxSerialNo")), "", row("BoxSerialNo"))
