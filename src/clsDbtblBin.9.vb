@@ -23,7 +23,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' holding a quote, semicolon, hyphen or parenthesis is rejected before any SQL is
             ' built. An empty string also passes.
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             Dim strSQL As String = strExc & " ORDER BY " & strOrderBy
@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' This is the same character check as the unfiltered sort. Here it runs after the
             ' WHERE text is assembled, but still before anything reaches the server.
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' ORDER BY has to follow WHERE in the statement, so it is appended last.
@@ -263,7 +263,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 strSQL += " WHERE " & Join(strParams.ToArray(), " AND ")
             End If
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             strSQL &= " ORDER BY " & strOrderBy
@@ -336,7 +336,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 " [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight]," & _
                 " [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin]"
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' The ID travels as a parameter, while only the checked sort text is concatenated into
@@ -408,7 +408,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 " [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight]," & _
                 " [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin]"
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             Dim strSQL As String = strExc & " ORDER BY " & strOrderBy
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 strSQL += " WHERE " & Join(strParams.ToArray(), " AND ")
             End If
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             strSQL &= " ORDER BY " & strOrderBy
@@ -626,7 +626,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 strSQL += " WHERE " & Join(strParams.ToArray(), " AND ")
             End If
             If (strOrderBy IsNot Nothing AndAlso _
-                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$")) Then
+                Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             strSQL &= " ORDER BY " & strOrderBy

@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
         ' brackets, white space, commas and dots. For example, "[BinDetailsDate] DESC,
         ' BinDetailsID" passes, while any value with a quote, semicolon, parenthesis or minus sign
         ' fails.
-        If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]+$") Then
+        If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             ' Every caller runs this check inside its own Try, so this exception reaches the
             ' caller wrapped in a second ApplicationException, with this message kept in the inner
             ' exception.

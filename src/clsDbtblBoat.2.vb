@@ -1175,7 +1175,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
 
 
         'Allow only column names, brackets, commas and sort directions
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+        If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
           ' Reached when strOrderBy is Nothing or fails the pattern. The pattern lets through only
           ' letters, digits, underscore, whitespace, square brackets, commas and dots, and needs
           ' at least one character. So "[BoatName] DESC, BoatID" passes, while an empty string or
@@ -1414,7 +1414,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
 
 
         'Allow only column names, brackets, commas and sort directions
-        If strOrderBy Is Nothing OrElse Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+        If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
           ' Same check as the unfiltered sort. It runs after the WHERE list is built, so a
           ' parameter name missing its '@' is reported before a bad sort expression. Both checks
           ' still come before the connection is opened.

@@ -133,7 +133,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             If asColumns.Count > 0 Then sSql &= " WHERE " & Join(asColumns.ToArray, " AND ")
 
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 ' The pattern admits only letters, digits, underscores, brackets, dots, spaces
                 ' and commas. So "BoatName DESC, [BoatID]" passes, while any list with quotes,
                 ' semicolons, hyphens or parentheses is refused before a connection is opened.
@@ -232,7 +232,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
 
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' With a single BoatID filter, ORDER BY only changes the order among rows sharing
@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
 
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' Example: "BoatID DESC" gives "... FROM [tblBoat] ORDER BY BoatID DESC".
@@ -447,7 +447,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             If asColumns.Count > 0 Then sSql &= " WHERE " & Join(asColumns.ToArray, " AND ")
 
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' The ORDER BY must follow the WHERE clause, so it is appended only after the
@@ -572,7 +572,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             Next
             If asColumns.Count > 0 Then sSql &= " WHERE " & Join(asColumns.ToArray, " AND ")
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             sSql &= " ORDER BY " & strOrderBy
@@ -662,7 +662,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
 
             ' Only allow field names, brackets, commas and sort directions in the sort list
-            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] WHERE [BoatID] = @BoatID ORDER BY " & strOrderBy

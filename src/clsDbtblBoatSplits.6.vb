@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             ' "[fldGraderBin] DESC, fldWeight" is accepted while "LEN(fldGraderBin)" fails on its
             ' parentheses. A null order is tested as an empty string, and because the pattern
             ' needs at least one character, a null or empty order is rejected too.
-            If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\.\s,]+$") Then
+            If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 ' The message carries the rejected text, and callers receive it wrapped in the
                 ' ApplicationException of the method that was building the query.
                 Throw New ApplicationException("Invalid sort order: " & strOrderBy)

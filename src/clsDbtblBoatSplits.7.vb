@@ -551,7 +551,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
         ' only word characters, whitespace, square brackets, commas and dots may appear, so
         ' "[fldWeight] DESC, [fldCount]" passes while "fldWeight-1" or anything with a quote or
         ' semicolon throws.
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
     End Sub

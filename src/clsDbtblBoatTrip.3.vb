@@ -74,7 +74,7 @@ Partial NotInheritable Class clsDbtblBoatTrip
             ' quote, semicolon, dash or parenthesis is refused. An empty string also matches and
             ' leaves a bare ORDER BY, which the server rejects. Nothing makes IsMatch throw. Every
             ' one of these cases reaches the caller as an ApplicationException.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 ' This ArgumentException is raised inside the Try, so the caller gets it wrapped
                 ' in an ApplicationException, not as an ArgumentException.
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
@@ -148,7 +148,7 @@ Partial NotInheritable Class clsDbtblBoatTrip
         Try
             ' The order text is checked before the connection opens, so a refused clause never
             ' reaches the server.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] ORDER BY " + strOrderBy
@@ -286,7 +286,7 @@ Partial NotInheritable Class clsDbtblBoatTrip
 
             ' The order text is checked only after the WHERE clause is built, so a bad parameter
             ' name is reported before a bad ORDER BY.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             ' ORDER BY is appended after WHERE, which the SQL grammar requires.
@@ -427,7 +427,7 @@ Partial NotInheritable Class clsDbtblBoatTrip
             If strWhere.Count > 0 Then strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
 
             ' This check comes after the WHERE loop, so parameter name errors are reported first.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             strSQL += " ORDER BY " + strOrderBy
@@ -500,7 +500,7 @@ Partial NotInheritable Class clsDbtblBoatTrip
 
         Try
             ' The order text is checked before the connection opens.
-            If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then
+            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             ' The key filter and the sort share one statement. The keys are bound and only the

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbtblBoatTrip
     ''' character.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        If Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]+$") Then
+        If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ArgumentException("Invalid sort expression: " + strOrderBy)
         End If
         Return strOrderBy

@@ -401,7 +401,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             ' rejected for its parentheses. Nothing or an empty string passes the check but leaves
             ' ORDER BY with no column list, which the server rejects; that error comes back
             ' wrapped in ApplicationException.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
             strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & strOrderBy
 
             'Create a command instance that retrieves all of the data in the table.
@@ -516,7 +516,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             End If
             ' ORDER BY is appended only after the WHERE clause is complete, because SQL requires
             ' ORDER BY to follow WHERE. The character rule is the same as in GetDataTableSort.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
             strSqlCmdText &= " ORDER BY " & strOrderBy
 
             'Create a command instance that performs retrieval.
@@ -637,7 +637,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             End If
             ' The check runs before the command is created, so a rejected order string never
             ' reaches the connection.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
             strSqlCmdText &= " ORDER BY " & strOrderBy
 
             'Create a command instance that performs retrieval.
@@ -723,7 +723,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 
             'Build the SQL
             Dim strSqlCmdText As String
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
             strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] WHERE [DestinationID] = @DestinationID ORDER BY " & strOrderBy
 
             'Create a command instance that performs retrieval.
@@ -805,7 +805,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 
             'Build the SQL
             Dim strSqlCmdText As String
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
             strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & strOrderBy
 
             'Create a command instance that retrieves all of the data in the table.

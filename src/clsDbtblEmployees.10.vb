@@ -84,7 +84,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             ' Only word characters, whitespace, square brackets, commas and dots pass this
             ' pattern. "[LastName] DESC, [FirstName]" is accepted, while text containing a quote,
             ' semicolon or dash is rejected before anything is appended.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
             strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection)
                 ascmdSelect.Parameters.AddRange(aspParams)
@@ -128,7 +128,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             Dim strSQL As String
             ' The sort text is checked before the statement is assembled, so an invalid expression
             ' throws without any query being sent.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
             strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] WHERE [EmployeeID] = @EmployeeID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection)
                 ascmdSelect.Parameters.AddWithValue("@EmployeeID", intEmployeeID)
@@ -168,7 +168,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
     Friend Shared Sub FillSort(ByVal dsDataSet As DataSet, ByVal strOrderBy As String, ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction)
         Try
             Dim strSQL As String
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
             strSQL = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
 
@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             If strWhere.Count > 0 Then
                 strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
             strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 ascmdSelect.Parameters.AddRange(aspParams)
@@ -307,7 +307,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             If strWhere.Count > 0 Then
                 strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
             End If
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " + strOrderBy)
             strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
             Using ascmdSelect As New SqlCommand(strSQL, scConnection, stTransaction)
                 ascmdSelect.Parameters.AddRange(aspParams)

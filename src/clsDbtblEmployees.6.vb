@@ -23,7 +23,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
             ' quote, semicolon, parenthesis or hyphen is rejected, so function calls cannot be
             ' used in a sort. An empty string also passes. The text is pasted into the SQL as is,
             ' because ORDER BY cannot take a query parameter.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
 
             ' Select all records by the Primary Key(s)
             strSQL = "SELECT " & _
@@ -761,7 +761,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 
             ' This is the same character check as in GetDataSetSort; the validated text is
             ' appended to the SQL as is.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
 
             strSQL = "SELECT " & _
                 "[EmployeeID], " & _
@@ -935,7 +935,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 
             ' The check must stay before the append below. By this point the WHERE clause is
             ' already in place, and the sort text is added after it unchanged.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
 
             ' T-SQL requires ORDER BY to follow WHERE, so these two appends cannot swap places.
             ' With @State and "[LastName]" the result ends in "WHERE [State] = @State ORDER BY
@@ -1107,7 +1107,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 
             ' The sort text must pass this character check before it is appended after the WHERE
             ' clause.
-            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\.\s,]*$") Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
+            If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid ORDER BY expression: " + strOrderBy)
 
             ' ORDER BY must come after WHERE in T-SQL, so this append stays last.
             strSQL += " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)

@@ -141,7 +141,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 		Try
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' strOrderBy is pasted straight into the SQL text, so it is only used after the
 			' pattern check above. That pattern lets through word characters, square brackets,
@@ -300,7 +300,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			End If
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
 			strSQL = strSQL + " ORDER BY " + strOrderBy
@@ -460,7 +460,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			End If
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
 			strSQL = strSQL + " ORDER BY " + strOrderBy
@@ -565,7 +565,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 		Try
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' The ID is sent as a parameter, but strOrderBy is still pasted in, which is why the
 			' pattern check runs first.
@@ -666,7 +666,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 		Try
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' The same sort pattern rules apply as in GetDataTableSort. The rows go into the data
 			' set's tblEmployees table.
@@ -806,7 +806,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			End If
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
 			strSQL = strSQL + " ORDER BY " + strOrderBy
@@ -960,7 +960,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			End If
 	
 			' Only allow field names, brackets, commas and sort directions in the sort expression.
-			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
 			strSQL = strSQL + " ORDER BY " + strOrderBy

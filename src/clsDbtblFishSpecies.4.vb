@@ -641,7 +641,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         ' skips the check entirely. Either one leaves "ORDER BY" with nothing after it. The
         ' server then rejects the query, and the caller receives that failure wrapped in
         ' ApplicationException. Callers must therefore pass at least one column.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         ' The string is returned unchanged and pasted into the SQL text, so the pattern alone

@@ -115,7 +115,7 @@ Partial Friend Class clsDbtblPalletAuto
         ' text containing a semicolon, quote, parenthesis or hyphen is rejected. The sort text is
         ' pasted into the SQL exactly as given, so every character this pattern admits reaches the
         ' statement. An empty string matches, but callers skip this check for blank input anyway.
-        If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\.,\s]*$") Then
+        If Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
     End Sub

@@ -1012,7 +1012,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
        ' commas and dots, which rules out quotes, semicolons, parentheses and dashes.
        ' "[fldPalletAutoQTY] DESC, fldPalletAutoMinSize" passes, while "fldPalletAutoQTY; DELETE"
        ' fails on the semicolon. The * also lets an empty string pass.
-       Return Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$")
+       Return Regex.IsMatch(strOrderBy, g_strOrderByPattern)
    End Function
 
 End Class

@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 			' commas and dots. So "[fldPalletAutoQTY] DESC, fldPalletAutoMinSize" passes, but
 			' quotes, semicolons, dashes and parentheses are refused before the text is spliced
 			' into the SQL. A Nothing sort expression is tested as an empty string.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
 				' This is thrown inside the Try, so callers receive it as the InnerException of
 				' the ApplicationException raised below.
 				Throw New System.ArgumentException("Invalid sort expression.")
@@ -117,7 +117,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 		Try
 			' Same sort-expression rule as the other sorted queries; a bad expression is refused
 			' before any SQL is built.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
 			Dim strSql As String =
@@ -210,7 +210,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 				strSql &= " WHERE " & Join(lstFilters.ToArray, " AND ")
 			End If
 			' The sort check runs after the WHERE clause is built but before any SQL is sent.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
 			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
@@ -311,7 +311,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 				strSql &= " WHERE " & Join(lstFilters.ToArray, " AND ")
 			End If
 			' Same allowed characters as the other sort checks.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
 			If Not String.IsNullOrWhiteSpace(strOrderBy) Then
@@ -623,7 +623,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
 		Try
 			' Checked before the SQL string is assembled, so a refused expression never reaches
 			' the server.
-			If Not Regex.IsMatch(If(strOrderBy, ""), "^[\w\[\]\s,\.]*$") Then
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
 				Throw New System.ArgumentException("Invalid sort expression.")
 			End If
 			Dim strSql As String =

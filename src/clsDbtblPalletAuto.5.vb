@@ -750,7 +750,7 @@ Partial Friend NotInheritable Class clsDbtblPalletAuto
         If String.IsNullOrWhiteSpace(strOrderBy) Then
             Return "(SELECT NULL)"
         End If
-        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]+$") Then
+        If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
         Return strOrderBy

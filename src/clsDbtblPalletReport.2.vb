@@ -646,7 +646,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
         ' ArgumentException.
         Try
             ' Accept only column names, brackets, commas and sort keywords in the sort expression.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]*$") Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 
             Dim strSQL As String = _
              "SELECT [PalletReportID], [fldPalletReportDestinationID], [fldPalletReportSpeciesID], [fldPalletReportProductID], [fldPalletReportMinSize], [fldPalletReportMaxSize], [fldPalletReportBinCount], [fldPalletReportBinKG], [fldPalletReportCostPriceKG], [fldPalletReportSellPriceKG] FROM [tblPalletReport] ORDER BY " & strOrderBy

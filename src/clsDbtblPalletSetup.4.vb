@@ -506,7 +506,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
         ' commas are allowed; ASC and DESC pass as ordinary words. For example "PalletSetupSpecies
         ' DESC, [PalletSetupBins]" passes, while anything with ';', '-', quotes or parentheses is
         ' rejected.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\]\.,]*$") Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
     End Sub
 
 End Class

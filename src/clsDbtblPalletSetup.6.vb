@@ -13,7 +13,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
         ' underscores, whitespace, brackets, commas and dots are accepted. Example:
         ' "[PalletSetupSpecies], [PalletSetupBins] DESC" passes, while text holding a quote,
         ' semicolon, dash or parenthesis throws.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If
     End Sub

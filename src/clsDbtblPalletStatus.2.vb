@@ -135,7 +135,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ' "LEN(PalletstatusDescription)", is rejected. Only the characters are checked, not whether
     ' the names are real columns.
     If strOrderBy IsNot Nothing AndAlso _
-        Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+        Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
       Throw New System.ApplicationException( _
             "Invalid order by clause: " & strOrderBy)
     End If

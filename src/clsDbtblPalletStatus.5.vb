@@ -329,7 +329,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' The check above admits only letters, digits, underscore, whitespace, brackets,
 			' commas and dots. For example, "[PalletstatusDescription] DESC, PalletStatus" passes,
@@ -477,7 +477,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
 			strSQL &= " ORDER BY " & strOrderBy
@@ -634,7 +634,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
 			strSQL &= " ORDER BY " & strOrderBy
@@ -741,7 +741,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus]" _
 				& " WHERE [PalletStatus] = @PalletStatus ORDER BY " & strOrderBy
@@ -840,7 +840,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus] ORDER BY " & strOrderBy
 
@@ -978,7 +978,7 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
 			strSQL &= " ORDER BY " & strOrderBy

@@ -572,8 +572,8 @@ Partial Friend NotInheritable Class clsDbtblPallets
     Private Shared Sub CheckOrderByClause(ByVal strOrderBy As String)
         ' The pattern accepts word characters, square brackets, whitespace, commas and dots, and
         ' nothing else. Quotes, semicolons, parentheses and dashes all fail it.
-        If strOrderBy Is Nothing OrElse
-            Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\[\]\s,\.]+$") Then
+        If String.IsNullOrWhiteSpace(strOrderBy) OrElse
+            Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
     End Sub

@@ -254,7 +254,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 ' rejected. A null strOrderBy is turned into "" and fails, as does an empty one,
                 ' so every sort method needs a sort expression. Column names in the expression are
                 ' not checked here, only when SQL Server runs the query.
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 ' The validated expression is appended as-is after the column list, with no WHERE,
@@ -412,7 +412,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     strQuery &= " WHERE " & Join(lstrCriteria.ToArray, " AND ")
                 End If
                 ' Extend SELECT statement with ORDER BY
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 strQuery &= " ORDER BY " & strOrderBy
@@ -591,7 +591,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     strQuery &= " WHERE " & Join(lstrCriteria.ToArray, " AND ")
                 End If
                 ' Extend SELECT statement with ORDER BY
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 strQuery &= " ORDER BY " & strOrderBy
@@ -709,7 +709,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 Dim strQuery As String
                 ' The expression is validated before it is pasted into the SQL text, so a rejected
                 ' value never reaches the database.
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 ' ORDER BY here only orders rows that share the requested PalletID.
@@ -815,7 +815,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 Dim strQuery As String
                 ' The same pattern applies as in the table methods: letters, digits, underscore,
                 ' whitespace, brackets, commas and periods only, with at least one character.
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 strQuery = "SELECT [PalletID], [PalletDestinationID], [PalletFishSpeciesID], [PalletFishSpecies], [PalletProductID], [PalletMinWeight], [PalletMaxWeight], [PalletDate], [PalletTime], [PalletFinished], [PalletStatus], [PalletSelect], [SSMA_TimeStamp] FROM [tblPallets] ORDER BY " & _
@@ -976,7 +976,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     strQuery &= " WHERE " & Join(lstrCriteria.ToArray, " AND ")
                 End If
                 ' Extend SELECT statement with ORDER BY
-                If Not System.Text.RegularExpressions.Regex.IsMatch(If(strOrderBy, ""), "^[\w\s\[\],.]+$") Then
+                If String.IsNullOrWhiteSpace(strOrderBy) OrElse Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                     Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
                 End If
                 strQuery &= " ORDER BY " & strOrderBy

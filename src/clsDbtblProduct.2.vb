@@ -921,7 +921,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
         ' and a dot. Because of "*", an empty string also passes. Names are not checked against
         ' the table's columns, so an unknown name fails at the server.
         If strOrderBy IsNot Nothing AndAlso _
-                Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],\.]*$") Then
+                Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException( _
                     "Invalid sort expression: " & strOrderBy)
         End If

@@ -92,7 +92,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ' brackets and dots pass this pattern. So "ProductDescription ASC, [ProductID] DESC"
             ' is accepted, while a quote, semicolon, hyphen or parenthesis is rejected before any
             ' SQL is built. The check runs only when the clause is not Nothing.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
             ' The sort clause is appended as raw text rather than passed as a parameter, because
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ' The sort clause is checked only after the WHERE text is built, but still before
             ' anything is sent. ORDER BY has to follow WHERE in the statement, which is why it is
             ' appended last.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
             ' With parameters given, the statement reads SELECT ... WHERE [a] = @a AND [b] = @b
@@ -434,7 +434,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             End If
             ' This is the same pattern as in the other sort methods; only word characters,
             ' whitespace, commas, brackets and dots get past it.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
             ' The LIKE filters and the sort combine, e.g. WHERE [ProductDescription] LIKE
@@ -554,7 +554,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
             ' The sort clause is validated before the statement is assembled, so a rejected clause
             ' never reaches the server.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
             ' The ProductID filter is fixed in the text and is always parameterised; only the sort
@@ -1175,7 +1175,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
             ' The same character whitelist guards this concatenated ORDER BY, so a clause such as
             ' "ProductID DESC" passes and "ProductID; DROP" does not.
-            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, "^[\w\s,\[\]\.]*$") Then
+            If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
             strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] ORDER BY " & strOrderBy

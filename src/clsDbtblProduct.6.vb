@@ -16,7 +16,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
         ' An empty or Nothing value passes this test. The callers then send a bare "ORDER BY "
         ' that the server rejects, so callers must always give at least one column.
-        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, "^[\w\s\[\],.]*$") Then
+        If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             ' Every caller runs this inside its own Try, so this exception reaches the caller
             ' wrapped in another ApplicationException whose message still carries this text.
             Throw New ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
