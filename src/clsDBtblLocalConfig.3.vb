@@ -5,10 +5,9 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
     ''' commas, dots, spaces and sort keywords.
     ''' </summary>
     Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing and the empty string both pass this check and are returned as they are. The
-        ' caller then ends up with "ORDER BY " and no column, which the server rejects. The
-        ' pattern allows only a comma-separated list of column names, plain or bracketed and
-        ' optionally dotted, each optionally followed by ASC or DESC. That lets
+        ' Nothing, the empty string and blank text sort by the primary key. The pattern allows
+        ' only a comma-separated list of column names, plain or bracketed and optionally dotted,
+        ' each optionally followed by ASC or DESC. That lets
         ' "[LocalConfigKey] DESC, LocalConfigMachine" through, but "LEN(LocalConfigKey)" fails on
         ' its parentheses. Quotes, semicolons and dashes are refused too, because the argument is
         ' joined into the SQL text rather than sent as a parameter.
@@ -17,6 +16,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
             Throw New ApplicationException( _
                 "Invalid ORDER BY argument: " & strOrderBy)
         End If
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[LocalConfigID]"
         ' The string is returned unchanged, so the column names in it are not checked against the
         ' table here. An unknown column fails only when the server runs the query.
         Return strOrderBy

@@ -15,7 +15,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' dashes make it throw before any SQL is built. The text is appended to the query
             ' as it stands, so it must hold only column names and sort keywords.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort order: " + strOrderBy)
-            Dim strSQL As String = "SELECT [BinID], [BinSheetID], [BinDate], [BinTime], [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight], [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin] WHERE [BinID] = @BinID ORDER BY " + strOrderBy
+            Dim strSQL As String = "SELECT [BinID], [BinSheetID], [BinDate], [BinTime], [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight], [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin] WHERE [BinID] = @BinID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddWithValue("@BinID", intBinID)
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class clsDbtblBin
         Try
             ' Same sort text check as in the single bin FillSort above.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort order: " + strOrderBy)
-            Dim strSQL As String = "SELECT [BinID], [BinSheetID], [BinDate], [BinTime], [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight], [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin] ORDER BY " + strOrderBy
+            Dim strSQL As String = "SELECT [BinID], [BinSheetID], [BinDate], [BinTime], [BinDestinationID], [BinBoatID], [BinFishSpeciesID], [BinProductID], [BinTotalWeight], [BinTotalCount], [BinTemperature], [BinAccurateWeight], [BinMix], [BinSplit], [BoxSerialNo], [BinMark], [BinGradeMaxWeight], [BinGradeMinWeight], [BinGraderBay], [BinPalletID], [BinPalletIDPart], [BinNote], [BinNewWeight], [SSMA_TimeStamp] FROM [tblBin] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlDataAdapter(scCommand)
@@ -119,7 +119,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             If lstrWhere.Count > 0 Then strSQL += " WHERE " + Join(lstrWhere.ToArray, " AND ")
             ' ORDER BY has to follow the WHERE clause, so it is appended only after the
             ' filters.
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -182,7 +182,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             If lstrWhere.Count > 0 Then strSQL += " WHERE " + Join(lstrWhere.ToArray, " AND ")
             ' ORDER BY has to follow the WHERE clause, so it is appended only after the
             ' filters.
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)

@@ -26,7 +26,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            Dim strSQL As String = strExc & " ORDER BY " & strOrderBy
+            Dim strSQL As String = strExc & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
                     GetDataTableSort = New clsDttblBin
@@ -144,7 +144,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' ORDER BY has to follow WHERE in the statement, so it is appended last.
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 sQLCommand.Parameters.AddRange(aspParams)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
@@ -266,7 +266,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 sQLCommand.Parameters.AddRange(aspParams)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
@@ -341,7 +341,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             End If
             ' The ID travels as a parameter, while only the checked sort text is concatenated into
             ' the statement.
-            Dim strSQL As String = strExc & " WHERE [BinID] = @BinID ORDER BY " & strOrderBy
+            Dim strSQL As String = strExc & " WHERE [BinID] = @BinID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 sQLCommand.Parameters.AddWithValue("@BinID", intBinID)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
@@ -411,7 +411,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            Dim strSQL As String = strExc & " ORDER BY " & strOrderBy
+            Dim strSQL As String = strExc & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
                     GetDataSetSort = New clsDstblBin
@@ -514,7 +514,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 sQLCommand.Parameters.AddRange(aspParams)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)
@@ -629,7 +629,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                 Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern)) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BinID]", strOrderBy)
             Using sQLCommand As New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 sQLCommand.Parameters.AddRange(aspParams)
                 Using sqlDataAdapter As New System.Data.SqlClient.SqlDataAdapter(sQLCommand)

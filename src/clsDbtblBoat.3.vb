@@ -139,10 +139,8 @@ Partial Friend NotInheritable Class clsDbtblBoat
                 ' semicolons, hyphens or parentheses is refused before a connection is opened.
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            ' Nothing or an empty string passes the check above but leaves ORDER BY with no
-            ' column. SQL Server rejects that text, and the error comes back wrapped by the
-            ' Catch below.
-            sSql &= " ORDER BY " & strOrderBy
+            ' Nothing or an empty string passes the check above and sorts by [BoatID].
+            sSql &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlClient.SqlCommand(sSql, scConnection)
@@ -237,7 +235,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             End If
             ' With a single BoatID filter, ORDER BY only changes the order among rows sharing
             ' that ID.
-            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] WHERE [BoatID] = @BoatID ORDER BY " & strOrderBy
+            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] WHERE [BoatID] = @BoatID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -333,7 +331,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
             ' Example: "BoatID DESC" gives "... FROM [tblBoat] ORDER BY BoatID DESC".
-            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] ORDER BY " & strOrderBy
+            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlClient.SqlCommand(sSql, scConnection)
@@ -452,7 +450,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             End If
             ' The ORDER BY must follow the WHERE clause, so it is appended only after the
             ' filter is complete.
-            sSql &= " ORDER BY " & strOrderBy
+            sSql &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -575,7 +573,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            sSql &= " ORDER BY " & strOrderBy
+            sSql &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()
@@ -665,7 +663,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
             If strOrderBy IsNot Nothing AndAlso Not Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
             End If
-            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] WHERE [BoatID] = @BoatID ORDER BY " & strOrderBy
+            sSql = "SELECT [BoatID], [BoatName], [BoatLicenseNo], [BoatReal], [SSMA_TimeStamp] FROM [tblBoat] WHERE [BoatID] = @BoatID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[BoatID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(mdlDeclaration.g_strConnectionString)
                 scConnection.Open()

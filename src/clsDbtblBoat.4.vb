@@ -518,8 +518,8 @@ Partial Friend NotInheritable Class clsDbtblBoat
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
         End If
-        ' Null and empty text pass the check unchanged. ORDER BY then ends with nothing and the
-        ' server rejects the statement, so callers must name at least one column.
+        ' Null, empty and blank text sort by the primary key.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[BoatID]"
         Return strOrderBy
     End Function
 

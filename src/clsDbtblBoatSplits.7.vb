@@ -41,7 +41,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             End If
             'ADD the order by
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             End If
             'Add the order by
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -214,7 +214,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             ' The check runs before the ORDER BY text is concatenated into the statement below.
             CheckOrderBy(strOrderBy)
             'Sql statement to fetch data from tables.
-            Dim strSQL As String = "SELECT [fldBoatSplitID], [fldBoatID], [fldGraderBin], [fldWeight], [fldCount] FROM [tblBoatSplits] WHERE [fldBoatSplitID] = @fldBoatSplitID ORDER BY " & strOrderBy
+            Dim strSQL As String = "SELECT [fldBoatSplitID], [fldBoatID], [fldGraderBin], [fldWeight], [fldCount] FROM [tblBoatSplits] WHERE [fldBoatSplitID] = @fldBoatSplitID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection)
@@ -284,7 +284,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             ' WHERE clause, so the whole table is loaded in this order.
             CheckOrderBy(strOrderBy)
             strSQL = "SELECT [fldBoatSplitID], [fldBoatID], [fldGraderBin], [fldWeight], [fldCount]" & _
-            " FROM [tblBoatSplits] ORDER BY " & strOrderBy
+            " FROM [tblBoatSplits] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -383,7 +383,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             End If
             'Add the order by
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
             End If
             'Add the order by
             CheckOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatSplitID]", strOrderBy)
             'create a SQL command.
             'NOTICE: auto dispose is used for SQL command.
             Using cmdCommand As SqlClient.SqlCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -546,9 +546,8 @@ Partial Friend NotInheritable Class clsDbtblBoatSplits
     ''' Rejects an ORDER BY clause holding anything but column names, brackets, commas, dots and spaces.
     '''</summary>
     Private Shared Sub CheckOrderBy(ByVal strOrderBy As String)
-        ' An empty or Nothing ORDER BY passes this check, so callers must supply at least one
-        ' column or the statement ends in a bare ORDER BY and the server rejects it. Otherwise
-        ' only word characters, whitespace, square brackets, commas and dots may appear, so
+        ' An empty or Nothing ORDER BY passes this check, and the callers then sort by
+        ' [fldBoatSplitID]. Otherwise only word characters, whitespace, square brackets, commas and dots may appear, so
         ' "[fldWeight] DESC, [fldCount]" passes while "fldWeight-1" or anything with a quote or
         ' semicolon throws.
         If Not String.IsNullOrEmpty(strOrderBy) AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then

@@ -71,17 +71,16 @@ Partial NotInheritable Class clsDbtblBoatTrip
         Try
             ' The pattern admits only letters, digits, underscore, brackets, dots, whitespace and
             ' commas. So "[fldBoatTripTemp] DESC, [fldBoatTripBoatID]" passes, and any text with a
-            ' quote, semicolon, dash or parenthesis is refused. An empty string also matches and
-            ' leaves a bare ORDER BY, which the server rejects. Nothing makes IsMatch throw. Every
-            ' one of these cases reaches the caller as an ApplicationException.
-            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
+            ' quote, semicolon, dash or parenthesis is refused, and reaches the caller as an
+            ' ApplicationException. Nothing or an empty string sorts by the primary key.
+            If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
                 ' This ArgumentException is raised inside the Try, so the caller gets it wrapped
                 ' in an ApplicationException, not as an ArgumentException.
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             ' The checked text is appended unchanged, so it must name columns of tblBoatTrip or
             ' the server refuses the query.
-            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] WHERE [fldBoatTripSheetID] = @fldBoatTripSheetID AND [fldBoatTripBoatID] = @fldBoatTripBoatID ORDER BY " + strOrderBy
+            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] WHERE [fldBoatTripSheetID] = @fldBoatTripSheetID AND [fldBoatTripBoatID] = @fldBoatTripBoatID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatTripSheetID], [fldBoatTripBoatID]", strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -148,10 +147,10 @@ Partial NotInheritable Class clsDbtblBoatTrip
         Try
             ' The order text is checked before the connection opens, so a refused clause never
             ' reaches the server.
-            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
+            If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
-            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] ORDER BY " + strOrderBy
+            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatTripSheetID], [fldBoatTripBoatID]", strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -286,11 +285,11 @@ Partial NotInheritable Class clsDbtblBoatTrip
 
             ' The order text is checked only after the WHERE clause is built, so a bad parameter
             ' name is reported before a bad ORDER BY.
-            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
+            If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             ' ORDER BY is appended after WHERE, which the SQL grammar requires.
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatTripSheetID], [fldBoatTripBoatID]", strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -427,10 +426,10 @@ Partial NotInheritable Class clsDbtblBoatTrip
             If strWhere.Count > 0 Then strSQL += " WHERE " + Join(strWhere.ToArray(), " AND ")
 
             ' This check comes after the WHERE loop, so parameter name errors are reported first.
-            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
+            If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
-            strSQL += " ORDER BY " + strOrderBy
+            strSQL += " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatTripSheetID], [fldBoatTripBoatID]", strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -500,12 +499,12 @@ Partial NotInheritable Class clsDbtblBoatTrip
 
         Try
             ' The order text is checked before the connection opens.
-            If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
+            If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then
                 Throw New ArgumentException("Invalid ORDER BY clause: " + strOrderBy)
             End If
             ' The key filter and the sort share one statement. The keys are bound and only the
             ' order text is concatenated.
-            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] WHERE [fldBoatTripSheetID] = @fldBoatTripSheetID AND [fldBoatTripBoatID] = @fldBoatTripBoatID ORDER BY " + strOrderBy
+            Dim strSQL As String = "SELECT [fldBoatTripSheetID], [fldBoatTripBoatID], [fldBoatTripNoPots], [fldBoatTripMoonPhase], [fldBoatTripTemp], [SSMA_TimeStamp] FROM [tblBoatTrip] WHERE [fldBoatTripSheetID] = @fldBoatTripSheetID AND [fldBoatTripBoatID] = @fldBoatTripBoatID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[fldBoatTripSheetID], [fldBoatTripBoatID]", strOrderBy)
             Using scConnection As New SqlConnection(g_strConnectionString)
                 scConnection.Open()
                 Using scCommand As New SqlCommand(strSQL, scConnection)

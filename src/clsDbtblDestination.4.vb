@@ -398,11 +398,10 @@ Partial Friend NotInheritable Class clsDbtblDestination
             Dim strSqlCmdText As String
             ' Only word characters, whitespace, square brackets, commas and periods pass.
             ' "[DestinationName] DESC, DestinationID" is accepted, while "LEN(DestinationName)" is
-            ' rejected for its parentheses. Nothing or an empty string passes the check but leaves
-            ' ORDER BY with no column list, which the server rejects; that error comes back
-            ' wrapped in ApplicationException.
+            ' rejected for its parentheses. Nothing or an empty string passes the check and sorts
+            ' by [DestinationID].
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & strOrderBy
+            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[DestinationID]", strOrderBy)
 
             'Create a command instance that retrieves all of the data in the table.
             Using scCommand As New SqlClient.SqlCommand(strSqlCmdText, scConnection)
@@ -517,7 +516,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             ' ORDER BY is appended only after the WHERE clause is complete, because SQL requires
             ' ORDER BY to follow WHERE. The character rule is the same as in GetDataTableSort.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-            strSqlCmdText &= " ORDER BY " & strOrderBy
+            strSqlCmdText &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[DestinationID]", strOrderBy)
 
             'Create a command instance that performs retrieval.
             Using scCommand As New SqlClient.SqlCommand(strSqlCmdText, scConnection)
@@ -638,7 +637,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             ' The check runs before the command is created, so a rejected order string never
             ' reaches the connection.
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-            strSqlCmdText &= " ORDER BY " & strOrderBy
+            strSqlCmdText &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[DestinationID]", strOrderBy)
 
             'Create a command instance that performs retrieval.
             Using scCommand As New SqlClient.SqlCommand(strSqlCmdText, scConnection)
@@ -724,7 +723,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             'Build the SQL
             Dim strSqlCmdText As String
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] WHERE [DestinationID] = @DestinationID ORDER BY " & strOrderBy
+            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] WHERE [DestinationID] = @DestinationID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[DestinationID]", strOrderBy)
 
             'Create a command instance that performs retrieval.
             Using scCommand As New SqlClient.SqlCommand(strSqlCmdText, scConnection)
@@ -806,7 +805,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
             'Build the SQL
             Dim strSqlCmdText As String
             If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid ORDER BY clause: " & strOrderBy)
-            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & strOrderBy
+            strSqlCmdText = "SELECT [DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [SSMA_TimeStamp], [DestinationWeightResolution] FROM [tblDestination] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[DestinationID]", strOrderBy)
 
             'Create a command instance that retrieves all of the data in the table.
             Using scCommand As New SqlClient.SqlCommand(strSqlCmdText, scConnection)

@@ -146,9 +146,9 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			' strOrderBy is pasted straight into the SQL text, so it is only used after the
 			' pattern check above. That pattern lets through word characters, square brackets,
 			' whitespace, commas and dots, e.g. "[LastName] DESC, FirstName". A semicolon, quote,
-			' parenthesis or hyphen makes it throw. An empty or Nothing value passes the check but
-			' leaves "ORDER BY" with nothing after it, so the server rejects the query.
-			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + strOrderBy
+			' parenthesis or hyphen makes it throw. An empty or Nothing value passes the check and
+			' sorts by [EmployeeID].
+			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -303,7 +303,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
-			strSQL = strSQL + " ORDER BY " + strOrderBy
+			strSQL = strSQL + " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
-			strSQL = strSQL + " ORDER BY " + strOrderBy
+			strSQL = strSQL + " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -569,7 +569,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	
 			' The ID is sent as a parameter, but strOrderBy is still pasted in, which is why the
 			' pattern check runs first.
-			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] WHERE [EmployeeID] = @EmployeeID ORDER BY " + strOrderBy
+			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] WHERE [EmployeeID] = @EmployeeID ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -670,7 +670,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 	
 			' The same sort pattern rules apply as in GetDataTableSort. The rows go into the data
 			' set's tblEmployees table.
-			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + strOrderBy
+			Dim strSQL As String = "SELECT [EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged], [SSMA_TimeStamp] FROM [tblEmployees] ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -809,7 +809,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
-			strSQL = strSQL + " ORDER BY " + strOrderBy
+			strSQL = strSQL + " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
@@ -963,7 +963,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 			If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 	
 			' Add the ORDER BY clause to sort the data.
-			strSQL = strSQL + " ORDER BY " + strOrderBy
+			strSQL = strSQL + " ORDER BY " + If(String.IsNullOrWhiteSpace(strOrderBy), "[EmployeeID]", strOrderBy)
 	
 			' Create a new SqlCommand object.
 			Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)

@@ -637,10 +637,8 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
     ''' Allows only field names, brackets, commas, dots and spaces in an ORDER BY list.
     ''' </summary>
     Private Shared Function ValidateOrderByClause(ByVal strOrderBy As String) As String
-        ' An empty string passes, because the pattern allows zero characters, and Nothing
-        ' skips the check entirely. Either one leaves "ORDER BY" with nothing after it. The
-        ' server then rejects the query, and the caller receives that failure wrapped in
-        ' ApplicationException. Callers must therefore pass at least one column.
+        ' Nothing, an empty and a blank string sort by the primary key.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[FishSpeciesID]"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New System.ApplicationException("Invalid ORDER BY clause: " & strOrderBy)
         End If

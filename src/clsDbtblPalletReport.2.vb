@@ -649,7 +649,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ArgumentException("Invalid sort expression.", "strOrderBy")
 
             Dim strSQL As String = _
-             "SELECT [PalletReportID], [fldPalletReportDestinationID], [fldPalletReportSpeciesID], [fldPalletReportProductID], [fldPalletReportMinSize], [fldPalletReportMaxSize], [fldPalletReportBinCount], [fldPalletReportBinKG], [fldPalletReportCostPriceKG], [fldPalletReportSellPriceKG] FROM [tblPalletReport] ORDER BY " & strOrderBy
+             "SELECT [PalletReportID], [fldPalletReportDestinationID], [fldPalletReportSpeciesID], [fldPalletReportProductID], [fldPalletReportMinSize], [fldPalletReportMaxSize], [fldPalletReportBinCount], [fldPalletReportBinKG], [fldPalletReportCostPriceKG], [fldPalletReportSellPriceKG] FROM [tblPalletReport] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             ' Create new database objects (connection, command, adapter).
             ' Added "Using" statements to ensure database objects are destroyed.

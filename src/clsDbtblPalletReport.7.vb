@@ -67,7 +67,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
 
             Dim strSQL As String
             strSQL = "SELECT [PalletReportID], [fldPalletReportDestinationID], [fldPalletReportSpeciesID], [fldPalletReportProductID], [fldPalletReportMinSize], [fldPalletReportMaxSize], [fldPalletReportBinCount], [fldPalletReportBinKG], [fldPalletReportCostPriceKG], [fldPalletReportSellPriceKG] FROM [tblPalletReport] ORDER BY " & _
-                strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 Using sdaDataAdapter As New SqlDataAdapter(scCommand)
@@ -170,7 +170,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
             ' ORDER BY has to follow the WHERE clause, so it is appended only after all conditions
             ' are added.
             strSQL = strSQL & " ORDER BY " & _
-                 strOrderBy
+                 If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -276,7 +276,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
             ' ORDER BY has to follow the WHERE clause, so it is appended only after all conditions
             ' are added.
             strSQL = strSQL & " ORDER BY " & _
-                  strOrderBy
+                  If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection)
                 scCommand.Parameters.AddRange(aspParams)
@@ -342,7 +342,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
 
             Dim strSQL As String
             strSQL = "SELECT [PalletReportID], [fldPalletReportDestinationID], [fldPalletReportSpeciesID], [fldPalletReportProductID], [fldPalletReportMinSize], [fldPalletReportMaxSize], [fldPalletReportBinCount], [fldPalletReportBinKG], [fldPalletReportCostPriceKG], [fldPalletReportSellPriceKG] FROM [tblPalletReport] ORDER BY " & _
-                strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 Using sdaDataAdapter As New SqlDataAdapter(scCommand)
@@ -433,7 +433,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
                 strSQL = strSQL & " WHERE " & Join(aslstWHERE.ToArray(), " AND ")
             End If
             strSQL = strSQL & " ORDER BY " & _
-                strOrderBy
+                If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)
@@ -533,7 +533,7 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
                 strSQL = strSQL & " WHERE " & Join(aslstWHERE.ToArray(), " AND ")
             End If
             strSQL = strSQL & " ORDER BY " & _
-                 strOrderBy
+                 If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletReportID]", strOrderBy)
 
             Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 scCommand.Parameters.AddRange(aspParams)

@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ' all conditions must hold, because they are joined with AND.
             If lstColumns.Count > 0 Then strSQL = strSQL & " WHERE " & Join(lstColumns.ToArray, " AND ")
             ' The ORDER BY has to come after the optional WHERE for the statement to be valid.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            strSQL = strSQL & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 ' The caller's own parameter objects are attached, so their names must match the
                 ' placeholders built in the loop above.
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             Next
             If lstColumns.Count > 0 Then strSQL = strSQL & " WHERE " & Join(lstColumns.ToArray, " AND ")
             ' The ORDER BY is appended after the WHERE clause, which SQL requires.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            strSQL = strSQL & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 scmSelect.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scmSelect)
@@ -174,7 +174,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ValidateOrderByClause(strOrderBy)
             Dim strSQL As String
             ' The sort text goes after the fixed WHERE on species and destination.
-            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & strOrderBy
+            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 scmSelect.Parameters.AddWithValue("@PalletSetupSpecies", intPalletSetupSpecies)
                 scmSelect.Parameters.AddWithValue("@PalletSetupDestination", intPalletSetupDestination)
@@ -225,7 +225,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ' Must run before concatenation, because the clause goes straight into the SQL text.
             ValidateOrderByClause(strOrderBy)
             Dim strSQL As String
-            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] ORDER BY " & strOrderBy
+            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 Using sdaAdapter As New SqlDataAdapter(scmSelect)
                     GetDataSetSort = New clsDstblPalletSetup
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                 lstColumns.Add("[" & sp.ParameterName.Trim("@"c) & "] = " & sp.ParameterName)
             Next
             If lstColumns.Count > 0 Then strSQL = strSQL & " WHERE " & Join(lstColumns.ToArray, " AND ")
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            strSQL = strSQL & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 scmSelect.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scmSelect)
@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             If lstColumns.Count > 0 Then strSQL = strSQL & " WHERE " & Join(lstColumns.ToArray, " AND ")
             ' Appended after the WHERE clause, or directly after the table name when there are no
             ' parameters.
-            strSQL = strSQL & " ORDER BY " & strOrderBy
+            strSQL = strSQL & " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 scmSelect.Parameters.AddRange(aspParams)
                 Using sdaAdapter As New SqlDataAdapter(scmSelect)
@@ -396,7 +396,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ValidateOrderByClause(strOrderBy)
             Dim strSQL As String
             ' The validated sort clause follows the fixed two-key WHERE.
-            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & strOrderBy
+            strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using scmSelect As New SqlCommand(strSQL, scConnection)
                 scmSelect.Parameters.AddWithValue("@PalletSetupSpecies", intPalletSetupSpecies)
                 scmSelect.Parameters.AddWithValue("@PalletSetupDestination", intPalletSetupDestination)
@@ -501,8 +501,8 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
 
     ''' <summary>Allows only column names, brackets, dots, commas, spaces and ASC/DESC in an ORDER BY clause</summary>
     Private Shared Sub ValidateOrderByClause(strOrderBy As String)
-        ' Nothing and an empty string both pass this check, so callers of the Sort methods must
-        ' supply a non-empty clause. Letters, digits, underscore, whitespace, brackets, dots and
+        ' Nothing and an empty string both pass this check, and the Sort methods then sort by
+        ' [PalletSetupID]. Letters, digits, underscore, whitespace, brackets, dots and
         ' commas are allowed; ASC and DESC pass as ordinary words. For example "PalletSetupSpecies
         ' DESC, [PalletSetupBins]" passes, while anything with ';', '-', quotes or parentheses is
         ' rejected.

@@ -9,7 +9,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
 
     'Only column names, brackets, commas, dots and ASC/DESC may be used in an ORDER BY
     Private Shared Sub ValidatePalletSetupOrderBy(ByVal strOrderBy As String)
-        ' Nothing and an empty string pass this check. Otherwise only letters, digits,
+        ' Nothing and an empty string pass this check and sort by [PalletSetupID]. Otherwise only letters, digits,
         ' underscores, whitespace, brackets, commas and dots are accepted. Example:
         ' "[PalletSetupSpecies], [PalletSetupBins] DESC" passes, while text holding a quote,
         ' semicolon, dash or parenthesis throws.
@@ -48,9 +48,8 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ' string.
             ValidatePalletSetupOrderBy(strOrderBy)
             ' WHERE must come before ORDER BY in SQL, so this append stays after the filter
-            ' clause. strOrderBy must name at least one column, because the text follows " ORDER
-            ' BY " directly.
-            strSQL &= " ORDER BY " & strOrderBy
+            ' clause.
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
 
             ' stTransaction must be the transaction open on scConnection, or Nothing when none is
             ' open. SqlClient rejects a command whose transaction does not match its connection's.
@@ -155,7 +154,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             Next apsParamEach
             If alsParams.Count > 0 Then strSQL &= " WHERE " & Join(alsParams.ToArray(), " AND ")
             ValidatePalletSetupOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using objCommand = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 objCommand.Parameters.AddRange(aspParams)
                 Using objAdapter = New SqlClient.SqlDataAdapter(objCommand)
@@ -341,7 +340,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             ValidatePalletSetupOrderBy(strOrderBy)
             strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] " & _
                 "FROM [tblPalletSetup] " & _
-                "ORDER BY " & strOrderBy
+                "ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using objConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 objConnection.Open()
                 Using objCommand As New SqlClient.SqlCommand(strSQL, objConnection)
@@ -414,7 +413,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             Next apsParamEach
             If alsParams.Count > 0 Then strSQL &= " WHERE " & Join(alsParams.ToArray(), " AND ")
             ValidatePalletSetupOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
 
             Using objConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -501,7 +500,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             Next apsParamEach
             If alsParams.Count > 0 Then strSQL &= " WHERE " & Join(alsParams.ToArray(), " AND ")
             ValidatePalletSetupOrderBy(strOrderBy)
-            strSQL &= " ORDER BY " & strOrderBy
+            strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using objConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 objConnection.Open()
                 Using objCommand As New SqlClient.SqlCommand(strSQL, objConnection)
@@ -554,7 +553,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
             Dim strSQL As String
             ValidatePalletSetupOrderBy(strOrderBy)
             strSQL = "SELECT [PalletSetupID], [PalletSetupSpecies], [PalletSetupDestination], [PalletSetupBins] " & _
-                "FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & strOrderBy
+                "FROM [tblPalletSetup] WHERE [PalletSetupSpecies] = @PalletSetupSpecies AND [PalletSetupDestination] = @PalletSetupDestination ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletSetupID]", strOrderBy)
             Using objConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 objConnection.Open()
                 Using objCommand As New SqlClient.SqlCommand(strSQL, objConnection)

@@ -129,11 +129,12 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
   '                   keywords in an order by clause.
   ' ********************************************************************************
   Private Shared Function CheckOrderBy(ByVal strOrderBy As String) As String
-    ' Nothing passes through unchanged. Any other text may hold only word characters, whitespace,
-    ' square brackets, commas and periods. "[PalletStatus] DESC, PalletstatusDescription" passes,
+    ' Nothing, an empty and a blank string sort by the primary key. Any other text may hold only
+    ' word characters, whitespace, square brackets, commas and periods. "[PalletStatus] DESC, PalletstatusDescription" passes,
     ' while text with quotes, semicolons, dashes or parentheses, such as
     ' "LEN(PalletstatusDescription)", is rejected. Only the characters are checked, not whether
     ' the names are real columns.
+    If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[PalletStatus]"
     If strOrderBy IsNot Nothing AndAlso _
         Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
       Throw New System.ApplicationException( _

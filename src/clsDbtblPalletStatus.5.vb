@@ -329,16 +329,13 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' The check above admits only letters, digits, underscore, whitespace, brackets,
 			' commas and dots. For example, "[PalletstatusDescription] DESC, PalletStatus" passes,
-			' while any ';', quote or '-' is rejected. An empty string passes too, but it leaves a
-			' bare "ORDER BY" that SQL Server rejects. A string that itself starts with "ORDER BY"
-			' also passes and doubles the keyword. A Nothing sort makes Regex.IsMatch throw
-			' ArgumentNullException. Each of these reaches the caller as the wrapped
-			' ApplicationException.
-			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus] ORDER BY " & strOrderBy
+			' while any ';', quote or '-' is rejected and reaches the caller as the wrapped
+			' ApplicationException. Nothing or an empty string sorts by [PalletStatus].
+			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -477,10 +474,10 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
-			strSQL &= " ORDER BY " & strOrderBy
+			strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -634,10 +631,10 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
-			strSQL &= " ORDER BY " & strOrderBy
+			strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -741,10 +738,10 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus]" _
-				& " WHERE [PalletStatus] = @PalletStatus ORDER BY " & strOrderBy
+				& " WHERE [PalletStatus] = @PalletStatus ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -840,9 +837,9 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			Dim strSQL As String
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
-			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus] ORDER BY " & strOrderBy
+			strSQL = "SELECT [PalletStatus], [PalletstatusDescription] FROM [tblPalletStatus] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)
@@ -978,10 +975,10 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 			End If
 
 			' Only column names, directions and separators are allowed in the sort
-			If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
+			If Not Regex.IsMatch(If(strOrderBy, ""), g_strOrderByPattern) Then Throw New ApplicationException("Invalid sort expression: " & strOrderBy)
 
 			' Apply custom sort
-			strSQL &= " ORDER BY " & strOrderBy
+			strSQL &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[PalletStatus]", strOrderBy)
 
 			' Create command
 			Using Command As New SqlCommand(strSQL, scConnection, stTransaction)

@@ -916,10 +916,11 @@ Partial Friend NotInheritable Class clsDbtblProduct
     ''' Allows only column names, brackets, commas, dots and spaces
     ''' in a sort expression.
     Private Shared Function ValidateOrderBy(ByVal strOrderBy As String) As String
-        ' Nothing skips the check and is returned unchanged. \w covers letters, digits and
-        ' underscore, and \s covers any whitespace. The only other characters allowed are [ ] ,
-        ' and a dot. Because of "*", an empty string also passes. Names are not checked against
-        ' the table's columns, so an unknown name fails at the server.
+        ' Nothing, an empty and a blank string sort by the primary key. \w covers letters, digits
+        ' and underscore, and \s covers any whitespace. The only other characters allowed are
+        ' [ ] , and a dot. Names are not checked against the table's columns, so an unknown name
+        ' fails at the server.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[ProductID]"
         If strOrderBy IsNot Nothing AndAlso _
                 Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             Throw New ApplicationException( _

@@ -98,7 +98,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ' The sort clause is appended as raw text rather than passed as a parameter, because
             ' SQL Server cannot take column names or sort directions as parameters. The pattern
             ' check above is the only limit on what reaches this point.
-            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] ORDER BY " & strOrderBy
+            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -265,7 +265,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             End If
             ' With parameters given, the statement reads SELECT ... WHERE [a] = @a AND [b] = @b
             ' ORDER BY <clause>.
-            strCommand &= " ORDER BY " & strOrderBy
+            strCommand &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -439,7 +439,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             End If
             ' The LIKE filters and the sort combine, e.g. WHERE [ProductDescription] LIKE
             ' @ProductDescription ORDER BY ProductDescription ASC, ProductID DESC.
-            strCommand &= " ORDER BY " & strOrderBy
+            strCommand &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -559,7 +559,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             End If
             ' The ProductID filter is fixed in the text and is always parameterised; only the sort
             ' clause is concatenated.
-            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] WHERE [ProductID] = @ProductID ORDER BY " & strOrderBy
+            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] WHERE [ProductID] = @ProductID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -1178,7 +1178,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             If strOrderBy IsNot Nothing AndAlso Not System.Text.RegularExpressions.Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
                 Throw New ApplicationException("Invalid order by clause: " & strOrderBy)
             End If
-            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] ORDER BY " & strOrderBy
+            strCommand = "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] FROM [tblProduct] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
 
             Using scCommand As New SqlClient.SqlCommand(strCommand, scConnection)
                 Using sdaAdapter As New SqlClient.SqlDataAdapter(scCommand)

@@ -350,7 +350,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             strSelect = _
                 "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] " & _
                 "FROM [tblProduct]" & _
-                " ORDER BY " & strOrderBy
+                " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                 As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
@@ -486,7 +486,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ValidateOrderBy(strOrderBy)
             ' ORDER BY must follow WHERE, which is why it is appended only after the filter is
             ' built.
-            strSelect &= " ORDER BY " & strOrderBy
+            strSelect &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                 As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
@@ -633,7 +633,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ValidateOrderBy(strOrderBy)
             ' The sort goes after the WHERE clause. ValidateOrderBy has already rejected anything
             ' outside the field-list pattern.
-            strSelect &= " ORDER BY " & strOrderBy
+            strSelect &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                 As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
@@ -741,7 +741,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
                 "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] " & _
                 "FROM [tblProduct] " & _
                 "WHERE [ProductID] = @ProductID" & _
-                " ORDER BY " & strOrderBy
+                " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                     As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
@@ -842,7 +842,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             strSelect = _
                 "SELECT [ProductID], [ProductDescription], [ProductFrozen], [SSMA_TimeStamp] " & _
                 "FROM [tblProduct]" & _
-                " ORDER BY " & strOrderBy
+                " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                     As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)
@@ -979,7 +979,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
             ValidateOrderBy(strOrderBy)
             ' ORDER BY is appended after WHERE, using only an expression that passed
             ' ValidateOrderBy.
-            strSelect &= " ORDER BY " & strOrderBy
+            strSelect &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[ProductID]", strOrderBy)
             'Instantiate SqlCommand object
             Using cmSelect _
                 As New SqlClient.SqlCommand(strSelect, scConnection, stTransaction)

@@ -10,12 +10,12 @@ Partial Friend NotInheritable Class clsDbtblProduct
     ''' <summary>
     ''' Checks an ORDER BY text before it is pasted into the SQL. Only word characters,
     ''' whitespace, square brackets, commas and dots may appear. "[ProductDescription] DESC,
-    ''' ProductID" passes, but "LEN(ProductDescription)" fails on the parentheses. Nothing is
-    ''' returned unchanged.
+    ''' ProductID" passes, but "LEN(ProductDescription)" fails on the parentheses. Nothing gives
+    ''' the primary key.
     ''' </summary>
     Private Shared Function SafeOrderBy(ByVal strOrderBy As String) As String
-        ' An empty or Nothing value passes this test. The callers then send a bare "ORDER BY "
-        ' that the server rejects, so callers must always give at least one column.
+        ' An empty, blank or Nothing value sorts by the primary key.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[ProductID]"
         If strOrderBy IsNot Nothing AndAlso Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             ' Every caller runs this inside its own Try, so this exception reaches the caller
             ' wrapped in another ApplicationException whose message still carries this text.

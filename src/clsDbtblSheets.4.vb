@@ -645,7 +645,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 			' check order by
 			CheckOrderBy(strOrderBy)
 			' define strings/variables
-			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] ORDER BY " & strOrderBy
+			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[SheetID]", strOrderBy)
 			' define/populate data command
 			Using dbCommand As New SqlCommand(strSelect, scConnection)
 				' define/populate data adapter
@@ -787,7 +787,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 			' the SQL text as is and cannot be a parameter. For example, strOrderBy
 			' "[SheetDate] DESC" with "@SheetEmployeeID" gives "... WHERE [SheetEmployeeID] =
 			' @SheetEmployeeID ORDER BY [SheetDate] DESC".
-			strSelect &= " ORDER BY " & strOrderBy
+			strSelect &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[SheetID]", strOrderBy)
 			' data adapter
 			Using dbCommand As New SqlCommand(strSelect, scConnection)
 				' - create parameters
@@ -936,7 +936,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 			CheckOrderBy(strOrderBy)
 			' Order is checked after the LIKE and "=" conditions are built. The list is
 			' appended as text, so only what CheckOrderBy lets through reaches SQL Server.
-			strSelect &= " ORDER BY " & strOrderBy
+			strSelect &= " ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[SheetID]", strOrderBy)
 			' data adapter
 			Using dbCommand As New SqlCommand(strSelect, scConnection)
 				' - create parameters
@@ -1083,7 +1083,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 			' check order by
 			CheckOrderBy(strOrderBy)
 			' define strings/variables
-			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] WHERE [SheetID] = @SheetID ORDER BY " & strOrderBy
+			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] WHERE [SheetID] = @SheetID ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[SheetID]", strOrderBy)
 			' define/populate data command
 			Using dbCommand As New SqlCommand(strSelect, scConnection)
 				' define/populate parameters
@@ -1194,7 +1194,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 			' check order by
 			CheckOrderBy(strOrderBy)
 			' define strings/variables
-			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] ORDER BY " & strOrderBy
+			Dim strSelect As String = "SELECT [SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff], [SSMA_TimeStamp] FROM [tblSheets] ORDER BY " & If(String.IsNullOrWhiteSpace(strOrderBy), "[SheetID]", strOrderBy)
 			' define/populate data command
 			Using dbCommand As New SqlCommand(strSelect, scConnection)
 				' define/populate data adapter
@@ -1226,8 +1226,7 @@ Partial Friend NotInheritable Class clsDbtblSheets
 		' dotted, each optionally followed by ASC or DESC. "[SheetDate] DESC, SheetID" passes,
 		' and "SheetDate-1" fails on "-". Nothing is treated as an empty
 		' string because Regex.IsMatch throws on a null input. An empty or all-space list
-		' passes but leaves nothing after "ORDER BY", which SQL Server rejects when the
-		' command runs. Column names are not checked here, so an unknown column also fails
+		' passes, and the callers then sort by [SheetID]. Column names are not checked here, so an unknown column also fails
 		' only at execution.
 		If Not Regex.IsMatch(If(strOrderBy, String.Empty), g_strOrderByPattern) Then
 			' Raised inside each caller's Try block, so callers receive it as the

@@ -10,8 +10,8 @@ Partial Friend NotInheritable Class clsDbtblSheets
     ''' semicolon, parenthesis or hyphen throws.
     ''' </summary>
     Private Shared Function EnsureSafeOrderBy(ByVal strOrderBy As String) As String
-        ' Null or empty text is returned unchanged. The pattern check is not applied to it.
-        If String.IsNullOrEmpty(strOrderBy) Then Return strOrderBy
+        ' Null, empty or blank text sorts by the primary key. The pattern check is not applied to it.
+        If String.IsNullOrWhiteSpace(strOrderBy) Then Return "[SheetID]"
         If Not Regex.IsMatch(strOrderBy, g_strOrderByPattern) Then
             ' Every caller builds its SQL inside its own Try, so this exception reaches the caller
             ' wrapped in a second ApplicationException whose message begins with the table name.
