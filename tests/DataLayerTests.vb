@@ -52,6 +52,26 @@ Public Class DataLayerTests
     End Sub
 
     <Fact>
+    Public Sub SortRefusesASecondStatementInWords()
+        clsDbtblPalletStatus.Insert("Sort words kept")
+
+        Assert.Throws(Of ApplicationException)(Function() clsDbtblPalletStatus.GetDataTableSort("PalletStatus DELETE FROM tblPalletStatus"))
+
+        Assert.Equal(1, DCount("*", "tblPalletStatus", "[PalletstatusDescription] = 'Sort words kept'"))
+    End Sub
+
+    <Fact>
+    Public Sub SortWithoutTextOrdersByTheKey()
+        clsDbtblPalletStatus.Insert("Unsorted b")
+        clsDbtblPalletStatus.Insert("Unsorted a")
+
+        For Each strOrderBy As String In {Nothing, ""}
+            Dim lstKeys As List(Of Integer) = clsDbtblPalletStatus.GetDataTableSort(strOrderBy).Rows.Cast(Of DataRow)().Select(Function(r) CInt(r("PalletStatus"))).ToList()
+            Assert.Equal(lstKeys.OrderBy(Function(i) i), lstKeys)
+        Next
+    End Sub
+
+    <Fact>
     Public Sub GetDataSetFillsTheTypedTable()
         m_fixture.Execute("INSERT INTO [tblEmployees] ([FirstName], [LastName]) VALUES (@FirstName, @LastName)", New SqlParameter("@FirstName", "Fill"), New SqlParameter("@LastName", "Typed"))
 
