@@ -16,7 +16,7 @@ CREATE TABLE [tblAbsent] (                       -- clsDbtblAbsent*, tblAbsent.D
 
 CREATE TABLE [tblBin] (                          -- clsDbtblBin*, clsDbtblBin.16.vb:100-179, PalletBinTableAdapter
     [BinID]             int IDENTITY(1,1) NOT NULL, -- @@IDENTITY clsDbtblBin.vb:231; SCOPE_IDENTITY clsDbtblBin.15.vb:14;
-                                                    -- explicit BinID inserts: clsDbtblBin.vb:257 (no IDENTITY_INSERT!), clsDbtblBin.15.vb:87 (with)
+                                                    -- explicit BinID inserts with IDENTITY_INSERT: clsDbtblBin.vb:257, clsDbtblBin.15.vb:87
     [BinSheetID]        int           NULL,        -- -> tblSheets.SheetID
     [BinDate]           datetime2(0)  NULL,
     [BinTime]           datetime2(0)  NULL,        -- full DateTime sent (clsDbtblBin.vb:114)
@@ -202,7 +202,7 @@ CREATE TABLE [tblPallets] (                      -- clsDbtblPallets*, clsDbtblPa
 
 CREATE TABLE [tblPalletSetup] (                  -- clsDbtblPalletSetup*, clsDbtblPalletSetup.8.vb:288-297
     [PalletSetupID]          int IDENTITY(1,1) NOT NULL,  -- omitted from INSERT at clsDbtblPalletSetup.8.vb:125, mdlSQLQueries.vb:149;
-                                                          -- but explicit-key INSERT at clsDbtblPalletSetup.vb:14 (no IDENTITY_INSERT)
+                                                          -- explicit-key INSERT with IDENTITY_INSERT at clsDbtblPalletSetup.vb:14
     [PalletSetupSpecies]     int NOT NULL,
     [PalletSetupDestination] int NOT NULL,
     [PalletSetupBins]        int NULL,

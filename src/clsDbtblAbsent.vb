@@ -90,7 +90,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Inserts with an AbsentID supplied by the caller, and no key is read back. An ID already
         ' in the table makes the server reject the insert, and that error is wrapped below.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Connection = New SqlClient.SqlConnection(g_strConnectionString)
                 Connection.Open()
                 Using Command = New SqlClient.SqlCommand(strSQL, Connection)
@@ -184,7 +184,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Inserts drRow on a new connection, taking its AbsentID as the key. The row itself is not
         ' changed.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Connection = New SqlClient.SqlConnection(g_strConnectionString)
                 Connection.Open()
                 Using Command = New SqlClient.SqlCommand(strSQL, Connection)
@@ -283,7 +283,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Caller-connection form of the explicit-key insert. The connection must be open and have
         ' no pending transaction, and it stays open afterwards.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Command = New SqlClient.SqlCommand(strSQL, scConnection)
                 Command.Parameters.Add("@AbsentID", SqlDbType.Int).Value = intAbsentID
                 If Not dtAbsentDate.HasValue Then
@@ -363,7 +363,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Caller-connection form of InsertManualKeys. The connection stays open, and drRow is only
         ' read.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Command = New SqlClient.SqlCommand(strSQL, scConnection)
                 Command.Parameters.Add("@AbsentID", SqlDbType.Int).Value = drRow("AbsentID")
                 Command.Parameters.Add("@AbsentDate", SqlDbType.DateTime2).Value = drRow("AbsentDate")
@@ -456,7 +456,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Explicit-key insert inside the caller's transaction. A duplicate key fails here, and the
         ' caller decides whether to roll back the rest of the transaction.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Command = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Command.Parameters.Add("@AbsentID", SqlDbType.Int).Value = intAbsentID
                 If Not dtAbsentDate.HasValue Then
@@ -538,7 +538,7 @@ Partial Friend NotInheritable Class clsDbtblAbsent
         ' Transaction form of InsertManualKeys. The row is only read, and the insert becomes
         ' permanent only on the caller's commit.
         Try
-            Const strSQL As String = "INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote)"
+            Const strSQL As String = "SET IDENTITY_INSERT [tblAbsent] ON; INSERT INTO [tblAbsent] ([AbsentID], [AbsentDate], [AbsentBoatID], [AbsentReasonID], [AbsentNote]) VALUES (@AbsentID, @AbsentDate, @AbsentBoatID, @AbsentReasonID, @AbsentNote); SET IDENTITY_INSERT [tblAbsent] OFF"
             Using Command = New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 Command.Parameters.Add("@AbsentID", SqlDbType.Int).Value = drRow("AbsentID")
                 Command.Parameters.Add("@AbsentDate", SqlDbType.DateTime2).Value = drRow("AbsentDate")

@@ -463,7 +463,7 @@ Partial Friend NotInheritable Class clsDbtblBin
         Try
             Dim strSQL As String
             strSQL = _
-                "INSERT INTO [tblBin] (" & _
+                "SET IDENTITY_INSERT [tblBin] ON; INSERT INTO [tblBin] (" & _
                     "[BinID], " & _
                     "[BinSheetID], " & _
                     "[BinDate], " & _
@@ -511,7 +511,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                     "@BinPalletIDPart, " & _
                     "@BinNote, " & _
                     "@BinNewWeight" & _
-                ")"
+                "); SET IDENTITY_INSERT [tblBin] OFF"
 
             ' As in the other overload, no transaction is set on this command, so the connection
             ' must not be inside a pending local transaction.

@@ -130,12 +130,12 @@ Partial Friend NotInheritable Class clsDbtblBin
     Friend Shared Sub InsertManualKeys(ByVal scConnection As SqlClient.SqlConnection, ByVal drRow As clsDrtblBin)
         ' BinID is taken from the row instead of being generated. InsertAutoKeys reads BinID back
         ' as the identity value, so an explicit value here is accepted only while IDENTITY_INSERT
-        ' is ON for tblBin in this session, and this method does not turn it on. As in
+        ' is ON for tblBin in this session, and the statement turns it on around the insert. As in
         ' InsertAutoKeys, the command has no transaction, so the connection must have none
         ' pending.
         Try
             Dim strSQL As String = _
-                    "INSERT INTO [tblBin] (" & _
+                    "SET IDENTITY_INSERT [tblBin] ON; INSERT INTO [tblBin] (" & _
                         "[BinID], " & _
                         "[BinSheetID], " & _
                         "[BinDate], " & _
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                         "@BinPalletIDPart, " & _
                         "@BinNote, " & _
                         "@BinNewWeight" & _
-                    ")"
+                    "); SET IDENTITY_INSERT [tblBin] OFF"
 
             Using cmdToExecute As SqlClient.SqlCommand = scConnection.CreateCommand
                 With cmdToExecute

@@ -280,7 +280,7 @@ Partial Friend NotInheritable Class clsDbtblBin
 
         ' Same statement as the key-returning Insert plus BinID, whose value comes from the caller
         ' instead of being generated. Keep both column lists in step when the table changes.
-        Const strSQLStatement As String = "INSERT INTO [tblBin] " & _
+        Const strSQLStatement As String = "SET IDENTITY_INSERT [tblBin] ON; INSERT INTO [tblBin] " & _
                     "([BinID], " & _
                     "[BinSheetID], " & _
                     "[BinDate], " & _
@@ -327,7 +327,7 @@ Partial Friend NotInheritable Class clsDbtblBin
                     "@BinPalletID, " & _
                     "@BinPalletIDPart, " & _
                     "@BinNote, " & _
-                    "@BinNewWeight)"
+                    "@BinNewWeight); SET IDENTITY_INSERT [tblBin] OFF"
 
         ' Opens, executes and closes a connection per call, so each record is written in its own
         ' session with no transaction shared with other calls.

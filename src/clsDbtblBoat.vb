@@ -93,7 +93,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
             
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
             
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
             
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
             
             Using objConnection As New SqlConnection(g_strConnectionString)
                 objConnection.Open()
@@ -269,7 +269,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
             
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
             
             Using objCommand As New SqlCommand(strSQL, scConnection)
                 objCommand.Parameters.Add("@BoatID", SqlDbType.Int).Value = intBoatID
@@ -344,7 +344,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
             
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
             
             Using objCommand As New SqlCommand(strSQL, scConnection)
                 objCommand.Parameters.Add("@BoatID", SqlDbType.Int).Value = drRow("BoatID")
@@ -433,7 +433,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
             
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
 
             Using objCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 objCommand.Parameters.Add("@BoatID", SqlDbType.Int).Value = intBoatID
@@ -510,7 +510,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
         Try
             Dim strSQL As String
 
-            strSQL = "INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal)"
+            strSQL = "SET IDENTITY_INSERT [tblBoat] ON; INSERT INTO [tblBoat] ([BoatID], [BoatName], [BoatLicenseNo], [BoatReal]) VALUES (@BoatID, @BoatName, @BoatLicenseNo, @BoatReal); SET IDENTITY_INSERT [tblBoat] OFF"
             
             Using objCommand As New SqlCommand(strSQL, scConnection, stTransaction)
                 objCommand.Parameters.Add("@BoatID", SqlDbType.Int).Value = drRow("BoatID")

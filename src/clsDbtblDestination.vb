@@ -94,8 +94,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				' open connection to database 
@@ -204,8 +204,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				' open connection to database 
@@ -305,8 +305,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			' Insert record into table "tblDestination" 
 			Using cmdToExecute As SqlCommand = New SqlCommand(strInsert, scConnection)
@@ -395,8 +395,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			' Insert record into table "tblDestination" 
 			Using cmdToExecute As SqlCommand = New SqlCommand(strInsert, scConnection)
@@ -488,8 +488,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			' Insert record into table "tblDestination" 
 			Using cmdToExecute As SqlCommand = New SqlCommand(strInsert, scConnection, stTransaction)
@@ -579,8 +579,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Try
 
 			' SQL command to insert records into table "tblDestination" 
-			strInsert = "INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
-			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution)"
+			strInsert = "SET IDENTITY_INSERT [tblDestination] ON; INSERT INTO [tblDestination] ([DestinationID], [DestinationName], [DestinationLocal], [DestinationStock], [DestinationWeightResolution]) " &
+			"VALUES (@DestinationID, @DestinationName, @DestinationLocal, @DestinationStock, @DestinationWeightResolution); SET IDENTITY_INSERT [tblDestination] OFF"
 
 			' Insert record into table "tblDestination" 
 			Using cmdToExecute As SqlCommand = New SqlCommand(strInsert, scConnection, stTransaction)

@@ -53,14 +53,14 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         Try
 
             ' Create the command
-            Dim strCommand As String = "INSERT INTO [tblEmployees] " & _
+            Dim strCommand As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] " & _
                 "([EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], " & _
                 "[State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], " & _
                 "[Email], [UserName], [Password], [Master], [Logged]) " & _
                 "VALUES (" & _
                 "@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, " & _
                 "@State, @Country, @DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, " & _
-                "@Email, @UserName, @Password, @Master, @Logged)"
+                "@Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
             ' Create the insert command
             Using scCommand As New SqlClient.SqlCommand(strCommand, scConnection)
@@ -304,14 +304,14 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         Try
 
             ' Create the command
-            Dim strCommand As String = "INSERT INTO [tblEmployees] " & _
+            Dim strCommand As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] " & _
                 "([EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], " & _
                 "[State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], " & _
                 "[Email], [UserName], [Password], [Master], [Logged]) " & _
                 "VALUES (" & _
                 "@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, " & _
                 "@State, @Country, @DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, " & _
-                "@Email, @UserName, @Password, @Master, @Logged)"
+                "@Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
             ' Create the insert command
             Using scCommand As New SqlClient.SqlCommand(strCommand, scConnection)
@@ -610,14 +610,14 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         Try
 
             ' Create the command
-            Dim strCommand As String = "INSERT INTO [tblEmployees] " & _
+            Dim strCommand As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] " & _
                 "([EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], " & _
                 "[State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], " & _
                 "[Email], [UserName], [Password], [Master], [Logged]) " & _
                 "VALUES (" & _
                 "@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, " & _
                 "@State, @Country, @DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, " & _
-                "@Email, @UserName, @Password, @Master, @Logged)"
+                "@Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
             ' Create the insert command
             Using scCommand As New SqlClient.SqlCommand(strCommand, scConnection, stTransaction)

@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 		Try
 
 			'-- SQL Command to insert row.
-			Dim strSQL As String = "INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged]) VALUES (@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, @State, @Country, @DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], [Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], [MobilePhone], [Email], [UserName], [Password], [Master], [Logged]) VALUES (@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, @State, @Country, @DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
 			'-- Define sql insert command.
 			Using cmdInsert As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)

@@ -219,11 +219,11 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         )
 
         ' Initial variables.
-        Const strSQL As String = "INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], " & _
+        Const strSQL As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], " & _
             "[Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], " & _
             "[MobilePhone], [Email], [UserName], [Password], [Master], [Logged]) " & _
             "VALUES (@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, @State, @Country, " & _
-            "@DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged)"
+            "@DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
         Try
             ' Creates and opens an ADO.NET connection.
@@ -432,11 +432,11 @@ Partial Friend NotInheritable Class clsDbtblEmployees
     Friend Shared Sub InsertManualKeys(ByVal drRow As clsDbtblEmployees.clsDrtblEmployees)
 
         ' Initial variables.
-        Const strSQL As String = "INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], " & _
+        Const strSQL As String = "SET IDENTITY_INSERT [tblEmployees] ON; INSERT INTO [tblEmployees] ([EmployeeID], [FirstName], [LastName], " & _
             "[Address], [Suburb], [Post_Code], [State], [Country], [DateOfBirth], [HomePhone], [WorkPhone], " & _
             "[MobilePhone], [Email], [UserName], [Password], [Master], [Logged]) " & _
             "VALUES (@EmployeeID, @FirstName, @LastName, @Address, @Suburb, @Post_Code, @State, @Country, " & _
-            "@DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged)"
+            "@DateOfBirth, @HomePhone, @WorkPhone, @MobilePhone, @Email, @UserName, @Password, @Master, @Logged); SET IDENTITY_INSERT [tblEmployees] OFF"
 
         Try
             ' Creates and opens an ADO.NET connection.

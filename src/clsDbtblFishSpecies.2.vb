@@ -84,9 +84,9 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         Try
 
             'Build the SQL statement.
-            Dim strSql As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strSql As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                      "([FishSpeciesID], [FishSpeciesCommonName], [FishSpeciesName], [FishSpeciesKg], [FishSpeciesIDMatch], [FishSpeciesReject]) " & _
-                     "VALUES (@FishSpeciesID, @FishSpeciesCommonName, @FishSpeciesName, @FishSpeciesKg, @FishSpeciesIDMatch, @FishSpeciesReject)"
+                     "VALUES (@FishSpeciesID, @FishSpeciesCommonName, @FishSpeciesName, @FishSpeciesKg, @FishSpeciesIDMatch, @FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             'Create the command object.
             Using cmdInsert As New SqlCommand(strSql, scConnection, stTransaction)

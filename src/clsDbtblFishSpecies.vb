@@ -140,7 +140,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
             ' FishSpeciesID is listed explicitly and stored as given. This method neither checks
             ' nor reserves the number, so any rejection by the database comes back as
             ' ApplicationException.
-            Dim strInsertSQL As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                                          "([FishSpeciesID], " & _
                                          "[FishSpeciesCommonName], " & _
                                          "[FishSpeciesName], " & _
@@ -153,7 +153,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
                                          "@FishSpeciesName, " & _
                                          "@FishSpeciesKg, " & _
                                          "@FishSpeciesIDMatch, " & _
-                                         "@FishSpeciesReject)"
+                                         "@FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionstring)
 
@@ -296,7 +296,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         ' Inserts drRow including its own FishSpeciesID, on a connection opened and disposed
         ' within this call. The row is not changed, and no identity is read back.
         Try
-            Dim strInsertSQL As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                                          "([FishSpeciesID], " & _
                                          "[FishSpeciesCommonName], " & _
                                          "[FishSpeciesName], " & _
@@ -309,7 +309,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
                                          "@FishSpeciesName, " & _
                                          "@FishSpeciesKg, " & _
                                          "@FishSpeciesIDMatch, " & _
-                                         "@FishSpeciesReject)"
+                                         "@FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionstring)
 
@@ -457,7 +457,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         ' Inserts one species with a caller-chosen FishSpeciesID on the caller's open connection,
         ' without a transaction. The connection is left open.
         Try
-            Dim strInsertSQL As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                                          "([FishSpeciesID], " & _
                                          "[FishSpeciesCommonName], " & _
                                          "[FishSpeciesName], " & _
@@ -470,7 +470,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
                                          "@FishSpeciesName, " & _
                                          "@FishSpeciesKg, " & _
                                          "@FishSpeciesIDMatch, " & _
-                                         "@FishSpeciesReject)"
+                                         "@FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strInsertSQL, scConnection)
 
@@ -596,7 +596,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         ' Inserts drRow including its own FishSpeciesID on the caller's open connection, without a
         ' transaction. The row is not changed and the connection is left open.
         Try
-            Dim strInsertSQL As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                                          "([FishSpeciesID], " & _
                                          "[FishSpeciesCommonName], " & _
                                          "[FishSpeciesName], " & _
@@ -609,7 +609,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
                                          "@FishSpeciesName, " & _
                                          "@FishSpeciesKg, " & _
                                          "@FishSpeciesIDMatch, " & _
-                                         "@FishSpeciesReject)"
+                                         "@FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strInsertSQL, scConnection)
 
@@ -752,7 +752,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         ' The row stays only if the caller commits, and the connection and transaction are left as
         ' they were.
         Try
-            Dim strInsertSQL As String = "INSERT INTO [tblFishSpecies] " & _
+            Dim strInsertSQL As String = "SET IDENTITY_INSERT [tblFishSpecies] ON; INSERT INTO [tblFishSpecies] " & _
                                          "([FishSpeciesID], " & _
                                          "[FishSpeciesCommonName], " & _
                                          "[FishSpeciesName], " & _
@@ -765,7 +765,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
                                          "@FishSpeciesName, " & _
                                          "@FishSpeciesKg, " & _
                                          "@FishSpeciesIDMatch, " & _
-                                         "@FishSpeciesReject)"
+                                         "@FishSpeciesReject); SET IDENTITY_INSERT [tblFishSpecies] OFF"
 
             ' The command must carry stTransaction, or SqlClient refuses it on a connection with a
             ' pending transaction.

@@ -11,7 +11,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
         ' PalletSetupID is supplied by the caller, not generated here. Any failure reaches the
         ' caller as ApplicationException.
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -21,7 +21,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             ' See connection string in mdlDeclaration
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -66,7 +66,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     ''' </summary>
     Friend Shared Sub InsertManualKeys(ByVal drRow As clsDrtblPalletSetup)
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -76,7 +76,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             ' See connection string in mdlDeclaration
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
@@ -115,7 +115,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                              ByVal intPalletSetupDestination As Integer, _
                              ByVal intPalletSetupBins As Integer?)
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -125,7 +125,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 ' Add parameters to command with values
@@ -156,7 +156,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     ''' </summary>
     Friend Shared Sub InsertManualKeys(ByVal scConnection As SqlClient.SqlConnection, ByVal drRow As clsDrtblPalletSetup)
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -166,7 +166,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection)
                 ' Add parameters to command with values
@@ -197,7 +197,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                              ByVal intPalletSetupDestination As Integer, _
                              ByVal intPalletSetupBins As Integer?)
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -207,7 +207,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add parameters to command with values
@@ -238,7 +238,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
     ''' </summary>
     Friend Shared Sub InsertManualKeys(ByVal scConnection As SqlClient.SqlConnection, ByVal stTransaction As SqlClient.SqlTransaction, ByVal drRow As clsDrtblPalletSetup)
         Try
-            Dim strSQL As String = "INSERT INTO [tblPalletSetup] (" & _
+            Dim strSQL As String = "SET IDENTITY_INSERT [tblPalletSetup] ON; INSERT INTO [tblPalletSetup] (" & _
                   "[PalletSetupID], " & _
                   "[PalletSetupSpecies], " & _
                   "[PalletSetupDestination], " & _
@@ -248,7 +248,7 @@ Partial Friend NotInheritable Class clsDbtblPalletSetup
                   "@PalletSetupSpecies, " & _
                   "@PalletSetupDestination, " & _
                   "@PalletSetupBins" & _
-               ")"
+               "); SET IDENTITY_INSERT [tblPalletSetup] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 ' Add parameters to command with values

@@ -78,8 +78,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
         ' so the caller already knows the key.
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -166,8 +166,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
         ' this insert.
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             Using scConnection As New SqlClient.SqlConnection(g_strConnectionString)
                 scConnection.Open()
@@ -255,8 +255,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strQuery, scConnection)
                 scCommand.Parameters.Add("@PalletStatus", SqlDbType.Int).Value = intPalletStatus
@@ -333,8 +333,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
         ' The caller's connection is used and left open. The row is only read, never written back.
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strQuery, scConnection)
                 scCommand.Parameters.Add("@PalletStatus", SqlDbType.Int).Value = drRow("PalletStatus")
@@ -420,8 +420,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
 
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             ' Runs in the caller's transaction. The inserted row stays uncommitted until the
             ' caller commits.
@@ -503,8 +503,8 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
         ' rolls back.
         Try
             Dim strQuery As String
-            strQuery = "INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
-                        "VALUES (@PalletStatus, @PalletstatusDescription)"
+            strQuery = "SET IDENTITY_INSERT [tblPalletStatus] ON; INSERT INTO [tblPalletStatus] ([PalletStatus], [PalletstatusDescription]) " & _
+                        "VALUES (@PalletStatus, @PalletstatusDescription); SET IDENTITY_INSERT [tblPalletStatus] OFF"
 
             Using scCommand As New SqlClient.SqlCommand(strQuery, scConnection, stTransaction)
                 scCommand.Parameters.Add("@PalletStatus", SqlDbType.Int).Value = drRow("PalletStatus")

@@ -52,7 +52,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 	''' </summary>
 	Friend Shared Sub Insert(ByVal intProductID As Integer, ByVal strProductDescription As String, ByVal blnProductFrozen As Boolean?)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
 				Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -112,7 +112,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 	''' </summary>
 	Friend Shared Sub InsertManualKeys(ByVal drRow As clsDrtblProduct)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scConnection As New SqlConnection(g_strConnectionString)
 				scConnection.Open()
 				Using scCommand As New SqlCommand(strSQL, scConnection)
@@ -164,7 +164,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
 	Friend Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal intProductID As Integer, ByVal strProductDescription As String, ByVal blnProductFrozen As Boolean?)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.Add("@ProductID", SqlDbType.Int).Value = intProductID
 				If strProductDescription Is Nothing Then
@@ -209,7 +209,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
 	Friend Shared Sub InsertManualKeys(ByVal scConnection As SqlConnection, ByVal drRow As clsDrtblProduct)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scCommand As New SqlCommand(strSQL, scConnection)
 				scCommand.Parameters.Add("@ProductID", SqlDbType.Int).Value = drRow("ProductID")
 				scCommand.Parameters.Add("@ProductDescription", SqlDbType.NVarChar).Value = drRow("ProductDescription")
@@ -258,7 +258,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
 	Friend Shared Sub Insert(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal intProductID As Integer, ByVal strProductDescription As String, ByVal blnProductFrozen As Boolean?)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.Add("@ProductID", SqlDbType.Int).Value = intProductID
 				If strProductDescription Is Nothing Then
@@ -306,7 +306,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
 	''' </summary>
 	Friend Shared Sub InsertManualKeys(ByVal scConnection As SqlConnection, ByVal stTransaction As SqlTransaction, ByVal drRow As clsDrtblProduct)
 		Try
-			Dim strSQL As String = "INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen)"
+			Dim strSQL As String = "SET IDENTITY_INSERT [tblProduct] ON; INSERT INTO [tblProduct] ([ProductID], [ProductDescription], [ProductFrozen]) VALUES (@ProductID, @ProductDescription, @ProductFrozen); SET IDENTITY_INSERT [tblProduct] OFF"
 			Using scCommand As New SqlCommand(strSQL, scConnection, stTransaction)
 				scCommand.Parameters.Add("@ProductID", SqlDbType.Int).Value = drRow("ProductID")
 				scCommand.Parameters.Add("@ProductDescription", SqlDbType.NVarChar).Value = drRow("ProductDescription")

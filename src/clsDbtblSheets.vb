@@ -124,14 +124,13 @@ Partial Friend NotInheritable Class clsDbtblSheets
             ByVal intSheetDailyStaff As System.Nullable(Of Integer) _
         )
 
-        ' SheetID is supplied by the caller here. A duplicate key fails with a SqlException. If
-        ' the column is an identity column, the insert is refused unless IDENTITY_INSERT is on for
-        ' the table, and nothing in this class sets it.
+        ' SheetID is supplied by the caller here. A duplicate key fails with a SqlException.
+        ' SheetID is an identity column, so IDENTITY_INSERT is turned on for the insert.
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
@@ -268,10 +267,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
         ' hold a key. A DBNull SheetID is sent as NULL and is refused if the column disallows
         ' nulls.
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
@@ -399,10 +398,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
         )
 
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
@@ -518,10 +517,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
         )
 
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
@@ -649,10 +648,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
         )
 
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
@@ -774,10 +773,10 @@ Partial Friend NotInheritable Class clsDbtblSheets
         )
 
         Const cstrSQL As String = _
-            "INSERT INTO [tblSheets] " & _
+            "SET IDENTITY_INSERT [tblSheets] ON; INSERT INTO [tblSheets] " & _
             "([SheetID], [SheetDate], [SheetEmployeeID], [SheetSnapshot], [SheetDailyStaff]) " & _
                 "VALUES " & _
-            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff)"
+            "(@SheetID, @SheetDate, @SheetEmployeeID, @SheetSnapshot, @SheetDailyStaff); SET IDENTITY_INSERT [tblSheets] OFF"
 
         Try
 
