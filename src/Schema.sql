@@ -156,7 +156,7 @@ CREATE TABLE [tblLocalConfig] (                  -- clsDbtblLocalConfig*, clsDbt
     [LocalConfigMachine] varchar(255) NOT NULL,     -- SqlDbType.VarChar (clsDbtblLocalConfig.vb:31)
     [LocalConfigKey]     varchar(255) NOT NULL,
     [LocalConfigValue]   varchar(255) NOT NULL,
-    CONSTRAINT [PK_tblLocalConfig] PRIMARY KEY ([LocalConfigID])   -- assumed; Update() has no WHERE (clsDbtblLocalConfig.vb:235)
+    CONSTRAINT [PK_tblLocalConfig] PRIMARY KEY ([LocalConfigID])   -- assumed; Update() matches it (clsDbtblLocalConfig.vb:235)
 );
 
 CREATE TABLE [tblPalletAuto] (                   -- clsDbtblPalletAuto*, clsDbtblPalletAuto.7.vb:478-494; no key column at all

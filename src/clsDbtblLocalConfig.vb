@@ -234,7 +234,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             ' This uses its own connection, so the statement commits at once and is outside any
             ' caller transaction.
@@ -268,7 +268,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             Using cn As New SqlClient.SqlConnection(g_strConnectionString)
                 cn.Open()
@@ -356,7 +356,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             ' scConnection must already be open. It stays open afterwards, and a pending
             ' transaction on it makes this call fail.
@@ -386,7 +386,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             ' scConnection must already be open and is left open. Use the transaction overload if
             ' the caller has begun one.
@@ -457,7 +457,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             ' stTransaction must have been started on scConnection. This change becomes permanent
             ' only when the caller commits.
@@ -489,7 +489,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         Try
             Dim sSQL As String = "UPDATE [tblLocalConfig] SET [LocalConfigID] = @LocalConfigID, " & _
                                  "[LocalConfigMachine] = @LocalConfigMachine, [LocalConfigKey] = @LocalConfigKey, " & _
-                                 "[LocalConfigValue] = @LocalConfigValue"
+                                 "[LocalConfigValue] = @LocalConfigValue WHERE [LocalConfigID] = @LocalConfigID"
 
             ' stTransaction must belong to scConnection. A DBNull in drRow is written as SQL NULL.
             Using cmd As New SqlClient.SqlCommand(sSQL, scConnection, stTransaction)
