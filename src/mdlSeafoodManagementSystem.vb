@@ -2148,7 +2148,8 @@ L0:
                         INNER JOIN tblPalletReport ON fldPalletReportSpeciesID = PalletFishSpeciesID AND 
                         fldPalletReportProductID = PalletProductID AND 
                         fldPalletReportMinSize = PalletMinWeight AND
-                        fldPalletReportMaxSize = PalletMaxWeight
+                        fldPalletReportMaxSize = PalletMaxWeight AND
+                        fldPalletReportDestinationID = PalletDestinationID
                         WHERE PalletID = " & lngPalletID & "
                         GROUP BY PalletID, fldPalletReportBinKG, fldPalletReportCostPriceKG;")
 
@@ -2171,7 +2172,8 @@ L0:
                         INNER JOIN tblPalletReport ON fldPalletReportSpeciesID = PalletFishSpeciesID AND 
                         fldPalletReportProductID = PalletProductID AND 
                         fldPalletReportMinSize = PalletMinWeight AND
-                        fldPalletReportMaxSize = PalletMaxWeight
+                        fldPalletReportMaxSize = PalletMaxWeight AND
+                        fldPalletReportDestinationID = PalletDestinationID
                         WHERE PalletID = " & lngPalletID & "
                         GROUP BY PalletID, fldPalletReportBinKG, fldPalletReportSellPriceKG;")
 
@@ -2194,7 +2196,8 @@ L0:
                         INNER JOIN tblPalletReport ON fldPalletReportSpeciesID = PalletFishSpeciesID AND 
                         fldPalletReportProductID = PalletProductID AND 
                         fldPalletReportMinSize = PalletMinWeight AND
-                        fldPalletReportMaxSize = PalletMaxWeight
+                        fldPalletReportMaxSize = PalletMaxWeight AND
+                        fldPalletReportDestinationID = PalletDestinationID
                         WHERE PalletID = " & lngPalletID & ";")
 
         If dtTable.Rows.Count > 0 Then
@@ -2215,7 +2218,8 @@ L0:
                         INNER JOIN tblPalletReport ON fldPalletReportSpeciesID = PalletFishSpeciesID AND 
                         fldPalletReportProductID = PalletProductID AND 
                         fldPalletReportMinSize = PalletMinWeight AND
-                        fldPalletReportMaxSize = PalletMaxWeight
+                        fldPalletReportMaxSize = PalletMaxWeight AND
+                        fldPalletReportDestinationID = PalletDestinationID
                         WHERE PalletID = " & lngPalletID & ";")
 
         If dtTable.Rows.Count > 0 Then
