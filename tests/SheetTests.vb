@@ -341,6 +341,28 @@ Public Class SheetTests
     End Sub
 
     <Fact>
+    Public Sub BrowsingStepsOverADeletedSheet()
+        Dim intSheet1 As Integer = ArrangeSheet()
+        Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
+        Dim intDeleted As Integer = AddSheet()
+        Dim intSheet3 As Integer = AddSheet()
+        AddBin(intSheet3, 20.0F, 8)
+        m_fixture.Execute("DELETE FROM tblSheets WHERE SheetID = @s", New SqlParameter("@s", intDeleted))
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Assert.Equal(CStr(intSheet3), m_frmSheets.txtSheetNo.Text)
+
+            m_frmSheets.btnPrevious.PerformClick()
+            Assert.Equal(CStr(intSheet1), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
+
+            m_frmSheets.btnNext.PerformClick()
+            Assert.Equal(CStr(intSheet3), m_frmSheets.txtSheetNo.Text)
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FindSheetJumpsToItAndRefusesANumberThatIsNoSheet()
         Dim intSheet1 As Integer = ArrangeSheet()
         Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
