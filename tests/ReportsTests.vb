@@ -314,6 +314,44 @@ Public Class ReportsTests
     End Sub
 
     <Fact>
+    Public Sub StockValueTakesThePriceOfThePalletsOwnDestination()
+        Dim intDestination As Integer = AddRow("tblDestination", "DestinationID", "DestinationName", "Stock " & m_strTag, "DestinationLocal, DestinationStock, DestinationWeightResolution", "0, 1, 1")
+        Dim intOther As Integer = AddRow("tblDestination", "DestinationID", "DestinationName", "Other " & m_strTag, "DestinationLocal, DestinationStock, DestinationWeightResolution", "1, 1, 1")
+        Dim intSpecies As Integer = AddRow("tblFishSpecies", "FishSpeciesID", "FishSpeciesCommonName", "Kingfish " & m_strTag, "FishSpeciesName, FishSpeciesKg, FishSpeciesReject", "'Seriola', 1, 0")
+        Dim intProduct As Integer = AddRow("tblProduct", "ProductID", "ProductDescription", "Loin " & m_strTag, "ProductFrozen", "1")
+        If CInt(m_fixture.Scalar("SELECT COUNT(*) FROM tblPalletStatus WHERE PalletStatus = 1")) = 0 Then
+            m_fixture.Execute("SET IDENTITY_INSERT tblPalletStatus ON; INSERT INTO tblPalletStatus (PalletStatus, PalletstatusDescription) VALUES (1, 'In stock'); SET IDENTITY_INSERT tblPalletStatus OFF;")
+        End If
+        Dim intPalletID As Integer = CInt(m_fixture.Scalar("SELECT MAX(PalletID) + 1 FROM tblPallets"))
+        m_fixture.Execute("INSERT INTO tblPallets (PalletID, PalletDestinationID, PalletFishSpeciesID, PalletFishSpecies, PalletProductID, PalletMinWeight, PalletMaxWeight, PalletDate, PalletTime, PalletFinished, PalletStatus, PalletSelect) " &
+                          "VALUES (@ID, @Destination, @Species, @List, @Product, 3, 5, @Now, @Now, 1, 1, 0)",
+                          New SqlParameter("@ID", intPalletID), New SqlParameter("@Destination", intDestination), New SqlParameter("@Species", intSpecies),
+                          New SqlParameter("@List", "," & intSpecies & ":3,"), New SqlParameter("@Product", intProduct), New SqlParameter("@Now", Date.Now))
+        For intBin As Integer = 1 To 3
+            m_fixture.Execute("INSERT INTO tblBin (BinSheetID, BinDate, BinDestinationID, BinFishSpeciesID, BinProductID, BinTotalWeight, BinTotalCount, BinPalletID, BinNote) VALUES (0, @Now, @Destination, @Species, @Product, 20, 5, @Pallet, '')",
+                              New SqlParameter("@Now", Date.Now), New SqlParameter("@Destination", intDestination), New SqlParameter("@Species", intSpecies),
+                              New SqlParameter("@Product", intProduct), New SqlParameter("@Pallet", intPalletID))
+        Next
+        ' The same species, product and size range priced for two destinations
+        For Each tplPrice As Tuple(Of Integer, Decimal) In {Tuple.Create(intDestination, 8.5D), Tuple.Create(intOther, 5D)}
+            m_fixture.Execute("INSERT INTO tblPalletReport (fldPalletReportDestinationID, fldPalletReportSpeciesID, fldPalletReportProductID, fldPalletReportMinSize, fldPalletReportMaxSize, fldPalletReportBinCount, fldPalletReportBinKG, fldPalletReportCostPriceKG, fldPalletReportSellPriceKG) " &
+                              "VALUES (@Destination, @Species, @Product, 3, 5, 3, 25, @Cost, 11)",
+                              New SqlParameter("@Destination", tplPrice.Item1), New SqlParameter("@Species", intSpecies), New SqlParameter("@Product", intProduct), New SqlParameter("@Cost", tplPrice.Item2))
+        Next
+
+        Using frm As New frmStockValueReport, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            Dim drvPallet As DataRowView = Rows(ShowReport(frm.btnrptPalletStockValue)).Single(Function(r) CInt(r("PalletID")) = intPalletID)
+            Assert.Equal(3, CInt(drvPallet("BinCount")))
+            Assert.Equal(8.5D, CDec(drvPallet("PalletWeightRate")))
+            Assert.Equal(637.5D, CDec(drvPallet("Value")))
+            Assert.Empty(answers.Texts)
+        End Using
+        m_fixture.Execute("DELETE FROM tblPalletReport WHERE fldPalletReportSpeciesID = @Species", New SqlParameter("@Species", intSpecies))
+    End Sub
+
+    <Fact>
     Public Sub StockValueReportsPriceThePalletsFromThePriceListEditedInTheGrid()
         Dim intDestination As Integer = AddRow("tblDestination", "DestinationID", "DestinationName", "Stock " & m_strTag, "DestinationLocal, DestinationStock, DestinationWeightResolution", "0, 1, 1")
         Dim intSpecies As Integer = AddRow("tblFishSpecies", "FishSpeciesID", "FishSpeciesCommonName", "Trevally " & m_strTag, "FishSpeciesName, FishSpeciesKg, FishSpeciesReject", "'Caranx', 1, 0")
