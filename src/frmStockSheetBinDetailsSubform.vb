@@ -6,6 +6,9 @@ Public Class frmStockSheetBinDetailsSubform
 
     Private Sub frmStockSheetBinDetailsSubform_Load(sender As Object, e As EventArgs) Handles Me.Load
         dgGrid.DataSource = DataSource
+        If DataSource IsNot Nothing AndAlso DataSource.Tables.Count > 0 Then
+            dgGrid.DataMember = DataSource.Tables(0).TableName
+        End If
         dgGrid.Invalidate()
     End Sub
 
