@@ -8,6 +8,7 @@ Public Class frmSheetBinDetailsSubForm
     Public Property FishSpecies As New DataTable
     Public Property BinNo As Integer
     Private Property CellColour As Color = SystemColors.Window
+    Private _Combos As New List(Of UltraCombo)
 
     ''' <summary>
     ''' Reloads the bin entries, boats and species on every call, so BinNo must be set first.
@@ -78,6 +79,12 @@ Public Class frmSheetBinDetailsSubForm
         'add dropdowns to columns
         ugGrid.DisplayLayout.Bands(0).Columns("BinDetailsBoatID").ValueList = dropDownColumnBoats
         ugGrid.DisplayLayout.Bands(0).Columns("BinDetailsFishSpeciesID").ValueList = dropDownColumnFishSpecies
+
+        For Each OldCombo As UltraCombo In _Combos
+            OldCombo.Dispose()
+        Next
+        _Combos.Clear()
+        _Combos.AddRange({dropDownColumnBoats, dropDownColumnFishSpecies})
     End Sub
 
 End Class
