@@ -1,9 +1,9 @@
 Public Class frmDebugging
     Private Sub frmDebugging_Paint(sender As Object, e As PaintEventArgs) Handles Me.Paint
-        Dim g As Graphics
         ' Drawn from the form's Paint, so a repaint of pbTitle alone erases it.
-        g = pbTitle.CreateGraphics()
-        CreateShadowText(g, New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point), "Setup and Debugging Form", Brushes.White, 0, 0)
+        Using g As Graphics = pbTitle.CreateGraphics(), fTitle As New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
+            CreateShadowText(g, fTitle, "Setup and Debugging Form", Brushes.White, 0, 0)
+        End Using
     End Sub
 
     Private Sub btnClose_Click(sender As Object, e As EventArgs) Handles btnClose.Click
