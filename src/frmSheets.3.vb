@@ -305,6 +305,7 @@ Partial Public Class frmSheets
         frm.SheetID = SheetID
         frm.SheetsForm = Me
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 #End Region
@@ -652,6 +653,7 @@ Partial Public Class frmSheets
         Dim frm As New frmBulkPrintDestination
         frm.SheetID = SheetID
         frm.ShowDialog()
+        frm.Dispose()
 
     End Sub
 #End Region
