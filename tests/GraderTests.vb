@@ -160,6 +160,22 @@ Public Class GraderTests
     End Sub
 
     <Fact>
+    Public Sub FrameWithoutItsStartMakesNoBinWhenBayZeroIsProcessed()
+        ArrangeRun()
+        OpenAndStart()
+        ' The grader's Grader8Setup option (read from the registry on load) has bay 0 processed
+        blnGrader8Setup = True
+        Try
+            ' The end of a frame whose STX was lost
+            ReceiveText(New String("0"c, 40) & Chr(3))
+        Finally
+            blnGrader8Setup = False
+        End Try
+
+        Assert.Equal(0, CInt(m_dbFixture.Scalar("SELECT COUNT(*) FROM tblBin WHERE BinSheetID = @s", New SqlParameter("@s", m_intSheetID))))
+    End Sub
+
+    <Fact>
     Public Sub StartNeedsBoatProductAndSpeciesAndStopHandsTheSelectionBack()
         ArrangeRun()
         OpenGrader()
