@@ -363,6 +363,17 @@ Public Class SheetTests
     End Sub
 
     <Fact>
+    Public Sub BinGridShowsAnAfternoonBinsTimeOnThe24HourClock()
+        Dim intBin As Integer = AddBin(ArrangeSheet(), 10.0F, 5)
+        m_fixture.Execute("UPDATE tblBin SET BinTime = @Time WHERE BinID = @Bin", New SqlParameter("@Time", Date.Today.Add(New TimeSpan(14, 5, 9))), New SqlParameter("@Bin", intBin))
+        Using answers As New DialogAnswerer(DialogResult.OK)
+            OpenSheets()
+            Assert.Equal("14:05:09", BinRow(intBin).Cells("BinTime").Text)
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub FindSheetJumpsToItAndRefusesANumberThatIsNoSheet()
         Dim intSheet1 As Integer = ArrangeSheet()
         Dim intBin1 As Integer = AddBin(intSheet1, 10.0F, 5)
