@@ -76,6 +76,7 @@ Public Class frmMainMenu
 
         Dim frmLogon = New frmLogon
         frmLogon.ShowDialog()
+        frmLogon.Dispose()
 
     End Sub
 

@@ -124,6 +124,7 @@ Public Class frmPalletNew
             frmPalletBinsInstnace.PalletID = PalletID
 
             frmPalletBinsInstnace.ShowDialog()
+            frmPalletBinsInstnace.Dispose()
 
         Catch ex As Exception
             MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmPalletNew.btnAddBins_Click")
