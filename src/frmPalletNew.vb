@@ -187,7 +187,7 @@ Public Class frmPalletNew
             clsDbtblPallets.Insert(lNewPalletID,
                                     ucPalletDestinationID.Value,
                                     ucFishSpeciesID.Value,
-                                    m_dtFishSpecies.Rows(ucFishSpeciesID.SelectedRow.Index)("FishSpeciesCommonName"),
+                                    ucFishSpeciesID.SelectedRow.Cells("FishSpeciesCommonName").Value,
                                     ucProductID.Value,
                                     txtPalletMinWeight.Text,
                                     txtPalletMaxWeight.Text,

@@ -189,7 +189,7 @@ Public Class frmSheetBinSubForm
 
     Private Sub ugGrid_ClickCell(sender As Object, e As Infragistics.Win.UltraWinGrid.ClickCellEventArgs) Handles ugGrid.ClickCell
         ' CInt throws if this cell is DBNull, so a row with no value stops the click.
-        Me.BinNo = CInt(Me.BinListing.Rows(e.Cell.Row.Index).Item("BinID"))
+        Me.BinNo = CInt(e.Cell.Row.Cells("BinID").Value)
     End Sub
 
 End Class
