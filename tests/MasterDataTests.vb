@@ -153,6 +153,30 @@ Public Class MasterDataTests
     End Sub
 
     <Fact>
+    Public Sub DateRange_OkPressedWithNoDatePicked_LeavesTheDatesEmpty()
+        Dim frmReportsWindow As frmReports = Open(Of frmReports)()
+        Dim frmPicker As frmDateRange = Nothing
+        Dim tmrWatch As New Timer With {.Interval = 50}
+        AddHandler tmrWatch.Tick,
+            Sub()
+                For Each frm As Form In Application.OpenForms.Cast(Of Form)().ToList()
+                    If TypeOf frm Is frmDateRange AndAlso frm.Visible AndAlso frmPicker Is Nothing Then
+                        frmPicker = DirectCast(frm, frmDateRange)
+                        frmPicker.btnOk.PerformClick()
+                    End If
+                Next
+            End Sub
+        Using tmrWatch
+            tmrWatch.Start()
+            frmReportsWindow.btnDateRange.PerformClick()
+        End Using
+
+        Assert.NotNull(frmPicker)
+        Assert.Equal("", frmReportsWindow.txtStartDate.Text)
+        Assert.Equal("", frmReportsWindow.txtEndDate.Text)
+    End Sub
+
+    <Fact>
     Public Sub Boat_AddedEditedAndDeleted()
         Dim strName As String = m_strName & " Boat"
         Using answers As New DialogAnswerer(DialogResult.Yes)
@@ -240,6 +264,45 @@ Public Class MasterDataTests
             Application.DoEvents()
             Assert.Equal({"Are you sure you want to delete?"}, answers.Texts.ToArray())
             Assert.Equal(0, Count("SELECT COUNT(*) FROM tblFishSpecies WHERE FishSpeciesID = @ID", New SqlParameter("@ID", intID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Species_DeletedFromTheGrid_IsGoneFromTheDatabase()
+        m_fixture.Execute("INSERT INTO tblFishSpecies (FishSpeciesCommonName, FishSpeciesName, FishSpeciesKg, FishSpeciesReject) VALUES (@Name, 'Latris lineata', 1, 0)", New SqlParameter("@Name", m_strName & " Trumpeter"))
+        Dim intID As Integer = CInt(m_fixture.Scalar("SELECT FishSpeciesID FROM tblFishSpecies WHERE FishSpeciesCommonName = @Name", New SqlParameter("@Name", m_strName & " Trumpeter")))
+        Using answers As New DialogAnswerer(DialogResult.Yes)
+            Dim frm As frmFishSpecie = Open(Of frmFishSpecie)()
+            Dim rowSpecies As UltraGridRow = FindRow(frm.ugFishSpecies, "FishSpeciesID", intID)
+            Activate(frm.ugFishSpecies, rowSpecies)
+            rowSpecies.Selected = True
+            frm.ugFishSpecies.DeleteSelectedRows()
+            Application.DoEvents()
+            Assert.Empty(answers.Texts)
+            Assert.Equal(0, Count("SELECT COUNT(*) FROM tblFishSpecies WHERE FishSpeciesID = @ID", New SqlParameter("@ID", intID)))
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub Species_LastRecordNumberTypedAfterAGridDelete_IsIgnored()
+        For intSpecies As Integer = 1 To 2
+            m_fixture.Execute("INSERT INTO tblFishSpecies (FishSpeciesCommonName, FishSpeciesName, FishSpeciesKg, FishSpeciesReject) VALUES (@Name, 'Mugil cephalus', 1, 0)", New SqlParameter("@Name", m_strName & " Mullet " & intSpecies))
+        Next
+        Using answers As New DialogAnswerer(DialogResult.Yes)
+            Dim frm As frmFishSpecie = Open(Of frmFishSpecie)()
+            Dim intRows As Integer = frm.ugFishSpecies.Rows.Count
+            Dim rowSpecies As UltraGridRow = FindRow(frm.ugFishSpecies, "FishSpeciesCommonName", m_strName & " Mullet 1")
+            Activate(frm.ugFishSpecies, rowSpecies)
+            rowSpecies.Selected = True
+            frm.ugFishSpecies.DeleteSelectedRows()
+            Application.DoEvents()
+            Assert.Equal(intRows - 1, frm.ugFishSpecies.Rows.Count)
+
+            ' The box still counts the rows of the grid as it was loaded.
+            frm.grsRecordSelectorBinListing.txtRecordSelected.Text = CStr(intRows)
+            Application.DoEvents()
+            Assert.Empty(answers.Texts)
+            Assert.Equal(intRows - 1, frm.ugFishSpecies.Rows.Count)
         End Using
     End Sub
 
