@@ -369,6 +369,21 @@ Public Class PalletTests
     End Sub
 
     <Fact>
+    Public Sub LabelNoteTickedAgainGetsItsBestBeforeDateBack()
+        Using frm As New frmBulkPrint, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            frm.chkLabelNote.Checked = False
+            Assert.False(frm.txtLabelNote.Enabled)
+            Assert.Equal("", frm.txtLabelNote.Text)
+            frm.chkLabelNote.Checked = True
+            Assert.True(frm.txtLabelNote.Enabled)
+            Assert.StartsWith("BEST BEFORE : ", frm.txtLabelNote.Text)
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub PalletRollsOverAtTheBinCountOfItsSetup()
         Dim intDest As Integer = AddDestination("Roll Export", False)
         Dim intSpecies As Integer = AddSpecies("Roll Blue Cod")
@@ -444,6 +459,71 @@ Public Class PalletTests
             Assert.Equal(CStr(intSpecies), frm.txtSpecies.Text)
             frm.btnFilter.PerformClick()
             Assert.Equal({intWith}, frm.ugPalletListings.Rows.Select(Function(r) CInt(r.Cells("PalletID").Value)).ToArray())
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub ClearFilterDropsTheSpeciesSoTheNextFilterShowsEverySpecies()
+        Dim intDest As Integer = AddDestination("Clear Filter Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Clear Filter Tarakihi")
+        Dim intOtherSpecies As Integer = AddSpecies("Clear Filter Blue Cod")
+        Dim intProduct As Integer = AddProduct("Clear Filter Whole")
+        Dim intBoat As Integer = AddBoat("Clear Filter Boat")
+        Dim intStatus As Integer = AddStatus("Clear Filter Open")
+        Dim intWith As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intStatus)
+        Dim intWithout As Integer = AddPallet(intDest, intOtherSpecies, intProduct, 1, 2, intStatus)
+        AddBin(intWith, intDest, intSpecies, intProduct, intBoat, 1, 2)
+        AddBin(intWithout, intDest, intOtherSpecies, intProduct, intBoat, 1, 2)
+
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            frm.ucDestination.Value = intDest
+            frm.ucSpecies.Value = intSpecies
+            frm.btnFilter.PerformClick()
+            Assert.Equal({intWith}, frm.ugPalletListings.Rows.Select(Function(r) CInt(r.Cells("PalletID").Value)).ToArray())
+
+            frm.btnClearFilter.PerformClick()
+            Assert.Equal("", frm.txtSpecies.Text)
+            frm.ucDestination.Value = intDest
+            frm.btnFilter.PerformClick()
+            Assert.Equal({intWith, intWithout}, frm.ugPalletListings.Rows.Select(Function(r) CInt(r.Cells("PalletID").Value)).OrderBy(Function(i) i).ToArray())
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
+    <Fact>
+    Public Sub PalletClickedInTheSortedListingBecomesTheCurrentPallet()
+        Dim intDest As Integer = AddDestination("Sorted Dest", False)
+        Dim intSpecies As Integer = AddSpecies("Sorted Gemfish")
+        Dim intProduct As Integer = AddProduct("Sorted Whole")
+        Dim intStatus As Integer = AddStatus("Sorted Open")
+        Dim intFirst As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intStatus)
+        Dim intSecond As Integer = AddPallet(intDest, intSpecies, intProduct, 1, 2, intStatus)
+
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            frm.ucDestination.Value = intDest
+            frm.btnFilter.PerformClick()
+            Dim dgvView As DataGridView = frm.ugPalletListings.Controls.OfType(Of DataGridView)().Single()
+            Dim actClick As Action(Of Rectangle) =
+                Sub(rctAt)
+                    For Each intMessage As Integer In {&H201, &H202}
+                        Dim msg As Message = Message.Create(dgvView.Handle, intMessage, New IntPtr(If(intMessage = &H201, 1, 0)), New IntPtr(((rctAt.Y + rctAt.Height \ 2) << 16) Or (rctAt.X + rctAt.Width \ 2)))
+                        GetType(Control).GetMethod("WndProc", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(dgvView, {msg})
+                        Application.DoEvents()
+                    Next
+                End Sub
+            Dim intColumn As Integer = dgvView.Columns("PalletID").Index
+
+            ' Two clicks on the ID header sort the listing highest first, then a click on the top row
+            actClick(dgvView.GetCellDisplayRectangle(intColumn, -1, False))
+            actClick(dgvView.GetCellDisplayRectangle(intColumn, -1, False))
+            Assert.Equal(intSecond, CInt(dgvView.Rows(0).Cells(intColumn).Value))
+            actClick(dgvView.GetCellDisplayRectangle(intColumn, 0, False))
+            Assert.Equal(CLng(intSecond), frm.PalletID)
             Assert.Empty(answers.Texts)
         End Using
     End Sub
