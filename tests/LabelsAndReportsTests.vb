@@ -95,7 +95,7 @@ Public Class LabelsAndReportsTests
     End Sub
 
     <Fact>
-    Public Sub ReportWithoutDataTakesNoSubreportsOrParameters()
+    Public Sub ReportWithoutDataStillTakesItsSubreportsAndParameters()
         Dim dcParams As New Dictionary(Of String, String) From {{"PalletID", "3"}}
         Dim dcSubreports As New Dictionary(Of String, DataSet) From {{"rptStockSummarisedPalletSubform.rpt", New DataSet}}
 
@@ -103,8 +103,8 @@ Public Class LabelsAndReportsTests
 
         Assert.Equal(Path.Combine(Settings.ReportPath, "rptPalletBins.rpt"), rdReport.FileName)
         Assert.Null(rdReport.DataSource)
-        Assert.Equal(0, rdReport.Subreports.Count)
-        Assert.Equal(0, rdReport.ParameterFields.Count)
+        Assert.Equal(1, rdReport.Subreports.Count)
+        Assert.Equal(1, rdReport.ParameterFields.Count)
     End Sub
 
     ''' <summary>
