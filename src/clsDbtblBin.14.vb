@@ -214,13 +214,13 @@ Partial Friend NotInheritable Class clsDbtblBin
 
     ''' <summary>
     ''' Unlike the other builders, this one has no DBNull mapping. The array is placed in the
-    ''' parameter as given and typed as Image.
+    ''' parameter as given and typed as Timestamp.
     ''' </summary>
     Friend Shared Function ParamSSMA_TimeStamp(abytSSMA_TimeStamp() As Byte) As SqlParameter
         Dim prmParam As New SqlParameter
         With prmParam
             .ParameterName = "@SSMA_TimeStamp"
-            .SqlDbType = SqlDbType.Image
+            .SqlDbType = SqlDbType.Timestamp
             .Value = abytSSMA_TimeStamp
         End With
         Return prmParam

@@ -46,7 +46,7 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
         ' passed exactly as given.
         Dim sqlParam As SqlParameter = New SqlParameter
         sqlParam.ParameterName = "@SSMA_TimeStamp"
-        sqlParam.SqlDbType = SqlDbType.Image
+        sqlParam.SqlDbType = SqlDbType.Timestamp
         sqlParam.Value = abytSSMA_TimeStamp
 
         Return sqlParam

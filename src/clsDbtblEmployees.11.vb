@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp() As Byte) As SqlParameter
-            Return New SqlParameter("@SSMA_TimeStamp", SqlDbType.Image) With {.Value = abytSSMA_TimeStamp}
+            Return New SqlParameter("@SSMA_TimeStamp", SqlDbType.Timestamp) With {.Value = abytSSMA_TimeStamp}
         End Function
 
 #End Region

@@ -9,9 +9,9 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
     Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp As Byte()) As SqlClient.SqlParameter
 
-        ' The timestamp goes as a binary value of type Image, passed through unchanged.
+        ' The timestamp goes as a binary value of type Timestamp, passed through unchanged.
         Return New SqlClient.SqlParameter() With {.ParameterName = "@SSMA_TimeStamp",
-                                                  .SqlDbType = SqlDbType.Image,
+                                                  .SqlDbType = SqlDbType.Timestamp,
                                                   .Value = abytSSMA_TimeStamp}
 
     End Function

@@ -743,11 +743,11 @@ Partial Friend Class clsDbtblSheets
     ''' <para><b>[SheetEmployeeID]</b> int(32)</para>
     ''' <para><b>[SheetSnapshot]</b> bit(1)</para>
     ''' <para><b>[SheetDailyStaff]</b> int(32)</para>
-    ''' <para><b>[SSMA_TimeStamp]</b> image</para>
+    ''' <para><b>[SSMA_TimeStamp]</b> timestamp</para>
     ''' </remarks>
     Friend Shared Function ParamSSMA_TimeStamp(ByVal abytSSMA_TimeStamp() As Byte) As SqlParameter
 
-        Return New SqlParameter With {.ParameterName = "@SSMA_TimeStamp", .SqlDbType = SqlDbType.Image, .Value = abytSSMA_TimeStamp}
+        Return New SqlParameter With {.ParameterName = "@SSMA_TimeStamp", .SqlDbType = SqlDbType.Timestamp, .Value = abytSSMA_TimeStamp}
 
     End Function
 
