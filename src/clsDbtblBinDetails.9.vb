@@ -331,8 +331,8 @@ Partial Friend NotInheritable Class clsDbtblBinDetails
             Dim rowtblBinDetailsRow As clsDrtblBinDetails = CType(NewRow, clsDrtblBinDetails)
             ' Values are assigned by position, so they must follow the column order set in
             ' InitClass. For example, BinDetailsBoatCount is the fourth value and the fourth
-            ' column. SSMA_TimeStamp is not in this array.
-            Dim columnValuesArray() As Object = New Object() {BinDetailsID, BinDetailsBoatID, BinDetailsFishSpeciesID, BinDetailsBoatCount, BinDetailsBoatWeight, BinDetailsDate}
+            ' column. SSMA_TimeStamp gets an empty byte array.
+            Dim columnValuesArray() As Object = New Object() {BinDetailsID, BinDetailsBoatID, BinDetailsFishSpeciesID, BinDetailsBoatCount, BinDetailsBoatWeight, BinDetailsDate, New Byte() {}}
             rowtblBinDetailsRow.ItemArray = columnValuesArray
             Rows.Add(rowtblBinDetailsRow)
             Return rowtblBinDetailsRow

@@ -588,7 +588,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 
             Dim row As clsDrtblEmployees = CType(Me.NewRow, clsDrtblEmployees)
 
-            Dim columnValuesArray() As Object = New Object() {EmployeeID, FirstName, LastName, Address, Suburb, Post_Code, State, Country, DateOfBirth, HomePhone, WorkPhone, MobilePhone, Email, UserName, Password, Master, Logged}
+            Dim columnValuesArray() As Object = New Object() {EmployeeID, FirstName, LastName, Address, Suburb, Post_Code, State, Country, DateOfBirth, HomePhone, WorkPhone, MobilePhone, Email, UserName, Password, Master, Logged, New Byte() {}}
             row.ItemArray = columnValuesArray
             Me.Rows.Add(row)
             Return row

@@ -584,9 +584,9 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
 
             Dim rowtblFishSpeciesRow As clsDrtblFishSpecies = CType(Me.NewRow, clsDrtblFishSpecies)
             ' Values are assigned by position and must follow column order. SSMA_TimeStamp, the
-            ' seventh column, is not set here.
+            ' seventh column, gets an empty byte array.
             Dim columnValuesArray() As Object = New Object() _
-                {FishSpeciesID, FishSpeciesCommonName, FishSpeciesName, FishSpeciesKg, FishSpeciesIDMatch, FishSpeciesReject}
+                {FishSpeciesID, FishSpeciesCommonName, FishSpeciesName, FishSpeciesKg, FishSpeciesIDMatch, FishSpeciesReject, New Byte() {}}
             rowtblFishSpeciesRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowtblFishSpeciesRow)
             Return rowtblFishSpeciesRow

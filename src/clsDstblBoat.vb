@@ -24,9 +24,9 @@ Partial Friend NotInheritable Class clsDbtblBoat
                                                 ByVal BoatReal As Boolean) As clsDrtblBoat
             Dim rowtblBoatRow As clsDrtblBoat = CType(Me.NewRow, clsDrtblBoat)
             Dim columnValuesArray() As Object = New Object() {BoatID, BoatName, BoatLicenseNo,
-                                                              BoatReal}
+                                                              BoatReal, New Byte() {}}
             ' Values map to columns by position, in the order InitClass adds them. SSMA_TimeStamp
-            ' is not in the array, so this call never sets it.
+            ' gets an empty byte array.
             rowtblBoatRow.ItemArray = columnValuesArray
             Me.Rows.Add(rowtblBoatRow)
             Return rowtblBoatRow
