@@ -26,6 +26,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' command's collection. Each call therefore needs new parameter objects.
         Try
 
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
+
             ' Build the sort order from the columns of the table.
             strOrderBy = BuildOrderBy(strOrderBy)
 
@@ -605,6 +607,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' command's collection.
         Try
 
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
+
             ' Initialise the where statement for parameters.
             Dim strWhereStatement As List(Of String) = New List(Of String)
 
@@ -696,6 +700,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' "DestinationName" gives "... WHERE [DestinationLocal] = @DestinationLocal ORDER BY
         ' [DestinationName]".
         Try
+
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
 
             ' Build the sort order from the columns of the table.
             strOrderBy = BuildOrderBy(strOrderBy)
@@ -896,6 +902,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' the parameters are read and before a connection is opened. Each call needs new parameter
         ' objects, because they are added to this command's collection.
         Try
+
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
 
             ' Build the sort order from the columns of the table.
             strOrderBy = BuildOrderBy(strOrderBy)
@@ -1196,6 +1204,8 @@ Partial Friend NotInheritable Class clsDbtblDestination
         ' one row. With an empty array it returns every row in the table. Each call needs new
         ' parameter objects, because they are added to this command's collection.
         Try
+
+            If (aspParams Is Nothing) Then aspParams = New SqlParameter() {}
 
             ' Initialise the where statement for parameters.
             Dim strWhereStatement As List(Of String) = New List(Of String)
