@@ -50,7 +50,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' The text is wrapped in % so LIKE matches it anywhere. Each % in the input is
             ' bracketed so it matches itself rather than acting as a wildcard; "5%" becomes
             ' "%5[%]%". Passing Nothing throws on Replace, so callers must send a string.
-            .Value = "%" & strBoxSerialNo.Replace("%", "[%]") & "%"
+            .Value = "%" & strBoxSerialNo.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
         End With
         Return prmParam
     End Function
@@ -152,7 +152,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             .SqlDbType = SqlDbType.NVarChar
             ' Same wrapping and escaping as LikeParamBoxSerialNo; "A%" becomes "%A[%]%". Nothing
             ' is not accepted here either.
-            .Value = "%" & strBinPalletIDPart.Replace("%", "[%]") & "%"
+            .Value = "%" & strBinPalletIDPart.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
         End With
         Return prmParam
     End Function
@@ -178,7 +178,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             .SqlDbType = SqlDbType.NVarChar
             ' Same contains-match pattern as the other Like builders. The note must not be
             ' Nothing.
-            .Value = "%" & strBinNote.Replace("%", "[%]") & "%"
+            .Value = "%" & strBinNote.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
         End With
         Return prmParam
     End Function
@@ -206,7 +206,7 @@ Partial Friend NotInheritable Class clsDbtblBin
             ' Same contains-match pattern as the other Like builders. The weight is matched as
             ' text, not as a number, so "12" also matches "112.5". The argument must not be
             ' Nothing.
-            .Value = "%" & strBinNewWeight.Replace("%", "[%]") & "%"
+            .Value = "%" & strBinNewWeight.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
         End With
         Return prmParam
     End Function

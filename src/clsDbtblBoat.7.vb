@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
     End Function
 
     Friend Shared Function LikeParamBoatName(ByVal strBoatName As String) As SqlParameter
-        Return New SqlParameter() With {.ParameterName = "@BoatName", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strBoatName.Replace("%", "[%]") & "%"}
+        Return New SqlParameter() With {.ParameterName = "@BoatName", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strBoatName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
     End Function
 
     Friend Shared Function ParamBoatLicenseNo(ByVal strBoatLicenseNo As String) As SqlParameter
@@ -163,7 +163,7 @@ Partial Friend NotInheritable Class clsDbtblBoat
     End Function
 
     Friend Shared Function LikeParamBoatLicenseNo(ByVal strBoatLicenseNo As String) As SqlParameter
-        Return New SqlParameter() With {.ParameterName = "@BoatLicenseNo", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strBoatLicenseNo.Replace("%", "[%]") & "%"}
+        Return New SqlParameter() With {.ParameterName = "@BoatLicenseNo", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strBoatLicenseNo.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
     End Function
 
     Friend Shared Function ParamBoatReal(ByVal blnBoatReal As Nullable(Of Boolean)) As SqlParameter

@@ -319,7 +319,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 		Dim spParam As New SqlParameter()
 		spParam.ParameterName = "@DestinationName"
 		spParam.SqlDbType = SqlDbType.NVarChar
-		spParam.Value = "%" & strDestinationName.Replace("%", "[%]") & "%"
+		spParam.Value = "%" & strDestinationName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 		Return spParam
 	End Function
 

@@ -523,7 +523,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         ' Each '%' in the input is bracketed so it matches a literal percent sign, and the whole
         ' value is wrapped in '%' for a contains-match. For example, "Al%x" becomes "%Al[%]x%". A
         ' Nothing argument throws on Replace before any parameter is built.
-        Return New SqlParameter With {.ParameterName = "@FirstName", .SqlDbType = SqlDbType.NVarChar, .Value = "%" + strFirstName.Replace("%", "[%]") + "%"}
+        Return New SqlParameter With {.ParameterName = "@FirstName", .SqlDbType = SqlDbType.NVarChar, .Value = "%" + strFirstName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") + "%"}
     End Function
 
     Friend Shared Function ParamLastName(ByVal strLastName As String) As SqlParameter

@@ -7,7 +7,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
 #Region " Parameters "
 
         Friend Shared Function LikeParamLastName(ByVal strLastName As String) As SqlParameter
-            Return New SqlParameter("@LastName", SqlDbType.NVarChar) With {.Value = "%" & strLastName.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@LastName", SqlDbType.NVarChar) With {.Value = "%" & strLastName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamAddress(ByVal strAddress As String) As SqlParameter
@@ -25,7 +25,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamAddress(ByVal strAddress As String) As SqlParameter
-            Return New SqlParameter("@Address", SqlDbType.NVarChar) With {.Value = "%" & strAddress.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Address", SqlDbType.NVarChar) With {.Value = "%" & strAddress.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamSuburb(ByVal strSuburb As String) As SqlParameter
@@ -43,7 +43,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamSuburb(ByVal strSuburb As String) As SqlParameter
-            Return New SqlParameter("@Suburb", SqlDbType.NVarChar) With {.Value = "%" & strSuburb.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Suburb", SqlDbType.NVarChar) With {.Value = "%" & strSuburb.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamPost_Code(ByVal strPost_Code As String) As SqlParameter
@@ -61,7 +61,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamPost_Code(ByVal strPost_Code As String) As SqlParameter
-            Return New SqlParameter("@Post_Code", SqlDbType.NVarChar) With {.Value = "%" & strPost_Code.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Post_Code", SqlDbType.NVarChar) With {.Value = "%" & strPost_Code.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamState(ByVal strState As String) As SqlParameter
@@ -79,7 +79,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamState(ByVal strState As String) As SqlParameter
-            Return New SqlParameter("@State", SqlDbType.NVarChar) With {.Value = "%" & strState.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@State", SqlDbType.NVarChar) With {.Value = "%" & strState.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamCountry(ByVal strCountry As String) As SqlParameter
@@ -97,7 +97,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamCountry(ByVal strCountry As String) As SqlParameter
-            Return New SqlParameter("@Country", SqlDbType.NVarChar) With {.Value = "%" & strCountry.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Country", SqlDbType.NVarChar) With {.Value = "%" & strCountry.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamDateOfBirth(ByVal dtDateOfBirth As Date?) As SqlParameter
@@ -129,7 +129,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamHomePhone(ByVal strHomePhone As String) As SqlParameter
-            Return New SqlParameter("@HomePhone", SqlDbType.NVarChar) With {.Value = "%" & strHomePhone.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@HomePhone", SqlDbType.NVarChar) With {.Value = "%" & strHomePhone.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamWorkPhone(ByVal strWorkPhone As String) As SqlParameter
@@ -147,7 +147,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamWorkPhone(ByVal strWorkPhone As String) As SqlParameter
-            Return New SqlParameter("@WorkPhone", SqlDbType.NVarChar) With {.Value = "%" & strWorkPhone.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@WorkPhone", SqlDbType.NVarChar) With {.Value = "%" & strWorkPhone.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamMobilePhone(ByVal strMobilePhone As String) As SqlParameter
@@ -165,7 +165,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamMobilePhone(ByVal strMobilePhone As String) As SqlParameter
-            Return New SqlParameter("@MobilePhone", SqlDbType.NVarChar) With {.Value = "%" & strMobilePhone.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@MobilePhone", SqlDbType.NVarChar) With {.Value = "%" & strMobilePhone.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamEmail(ByVal strEmail As String) As SqlParameter
@@ -183,7 +183,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamEmail(ByVal strEmail As String) As SqlParameter
-            Return New SqlParameter("@Email", SqlDbType.NVarChar) With {.Value = "%" & strEmail.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Email", SqlDbType.NVarChar) With {.Value = "%" & strEmail.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamUserName(ByVal strUserName As String) As SqlParameter
@@ -201,7 +201,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamUserName(ByVal strUserName As String) As SqlParameter
-            Return New SqlParameter("@UserName", SqlDbType.NVarChar) With {.Value = "%" & strUserName.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@UserName", SqlDbType.NVarChar) With {.Value = "%" & strUserName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamPassword(ByVal strPassword As String) As SqlParameter
@@ -219,7 +219,7 @@ Partial Friend NotInheritable Class clsDbtblEmployees
         End Function
 
         Friend Shared Function LikeParamPassword(ByVal strPassword As String) As SqlParameter
-            Return New SqlParameter("@Password", SqlDbType.NVarChar) With {.Value = "%" & strPassword.Replace("%", "[%]") & "%"}
+            Return New SqlParameter("@Password", SqlDbType.NVarChar) With {.Value = "%" & strPassword.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
         End Function
 
         Friend Shared Function ParamMaster(ByVal blnMaster As Boolean?) As SqlParameter

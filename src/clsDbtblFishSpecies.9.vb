@@ -261,7 +261,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         spParam.SqlDbType = SqlDbType.NVarChar
         ' Wraps the text for a contains match and brackets any literal percent sign, so "Cod 5%"
         ' becomes "%Cod 5[%]%". A Nothing argument throws on Replace rather than becoming DBNull.
-        spParam.Value = "%" & strFishSpeciesCommonName.Replace("%", "[%]") & "%"
+        spParam.Value = "%" & strFishSpeciesCommonName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return spParam
     End Function
@@ -288,7 +288,7 @@ Partial Friend NotInheritable Class clsDbtblFishSpecies
         spParam.SqlDbType = SqlDbType.NVarChar
         ' Same pattern as the common name: "Salmo" becomes "%Salmo%", and a Nothing argument
         ' throws.
-        spParam.Value = "%" & strFishSpeciesName.Replace("%", "[%]") & "%"
+        spParam.Value = "%" & strFishSpeciesName.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return spParam
     End Function

@@ -930,7 +930,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
 
         ' "%" in the text is bracketed so it is matched literally. For example, "a%b" becomes
         ' "%a[%]b%".
-        aspParam.Value = "%" & strLocalConfigMachine.Replace("%", "[%]") & "%"
+        aspParam.Value = "%" & strLocalConfigMachine.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return aspParam
 
@@ -966,7 +966,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         aspParam.ParameterName = "@LocalConfigKey"
         aspParam.SqlDbType = SqlDbType.VarChar
 
-        aspParam.Value = "%" & strLocalConfigKey.Replace("%", "[%]") & "%"
+        aspParam.Value = "%" & strLocalConfigKey.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return aspParam
 
@@ -1003,7 +1003,7 @@ Partial Friend NotInheritable Class clsDbtblLocalConfig
         aspParam.ParameterName = "@LocalConfigValue"
         aspParam.SqlDbType = SqlDbType.VarChar
 
-        aspParam.Value = "%" & strLocalConfigValue.Replace("%", "[%]") & "%"
+        aspParam.Value = "%" & strLocalConfigValue.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return aspParam
 

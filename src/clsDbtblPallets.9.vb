@@ -397,7 +397,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
         Dim sparam As New SqlParameter
         sparam.ParameterName = "@PalletFishSpecies"
         sparam.SqlDbType = SqlDbType.NVarChar
-        sparam.Value = "%" & strPalletFishSpecies.Replace("%", "[%]") & "%"
+        sparam.Value = "%" & strPalletFishSpecies.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"
 
         Return sparam
     End Function

@@ -616,7 +616,7 @@ Partial Friend NotInheritable Class clsDbtblProduct
   ''' Replace is called on it and throws.
   ''' </summary>
   Friend Shared Function LikeParamProductDescription(ByVal strProductDescription As String) As System.Data.SqlClient.SqlParameter
-    Return New System.Data.SqlClient.SqlParameter With {.ParameterName = "@ProductDescription", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strProductDescription.Replace("%", "[%]") & "%"}
+    Return New System.Data.SqlClient.SqlParameter With {.ParameterName = "@ProductDescription", .SqlDbType = SqlDbType.NVarChar, .Value = "%" & strProductDescription.Replace("[", "[[]").Replace("%", "[%]").Replace("_", "[_]") & "%"}
   End Function
 
   ''' <summary>
