@@ -153,19 +153,19 @@ Err_Trap:
             ' ENQ is tested on the new chunk only, and one ACK is sent per chunk however many ENQs
             ' it holds. TXDString empties strRXDString, so bytes buffered just above are dropped
             ' when an ACK goes out.
-            If strtemp.Contains(Chr(5)) Then
+            If strtemp.Contains(Chr(intSCANVAEGT_ENQ)) Then
                 LogEvent("Recieved ENQ")
                 Call Send_SCANVAEGT_ACK()
                 LogEvent("Sent ACK")
             End If
 
-            If strRXDString.Contains(Chr(3)) AndAlso strRXDString.Contains(Chr(3)) Then
+            If strRXDString.Contains(Chr(intSCANVAEGT_ETX)) AndAlso strRXDString.Contains(Chr(intSCANVAEGT_ETX)) Then
                 Dim strData As String
 
                 ' The slice runs through the first ETX inclusive, along with any bytes before the
                 ' STX. For example, a buffer of x, STX, A, B, ETX, STX, C gives a 5-character
                 ' strData and leaves STX, C buffered.
-                strData = strRXDString.Substring(0, strRXDString.IndexOf(Chr(3)) + 1)
+                strData = strRXDString.Substring(0, strRXDString.IndexOf(Chr(intSCANVAEGT_ETX)) + 1)
                 ' Only the first complete packet is taken per call. Any later bytes, including a
                 ' second full packet, stay in strRXDString until the next DataReceived event.
                 strRXDString = strRXDString.Remove(0, strData.Length)
@@ -205,7 +205,7 @@ Err_Trap:
     Public Sub Send_SCANVAEGT_ACK()
         On Error GoTo Err_Trap
 
-        Call TXDString(Chr(6))
+        Call TXDString(Chr(intSCANVAEGT_ACK))
 
         Exit Sub
 Err_Trap:
@@ -215,7 +215,7 @@ Err_Trap:
     Public Sub Send_SCANVAEGT_NAK()
         On Error GoTo Err_Trap
 
-        Call TXDString(Chr(21))
+        Call TXDString(Chr(intSCANVAEGT_NAK))
 
         Exit Sub
 Err_Trap:
@@ -226,10 +226,10 @@ Err_Trap:
         ' Returns the text from the first STX through the next ETX after it. For x, STX, A, B,
         ' ETX, y, STX is at 1, ETX at 4, and the result is 4 characters. It returns empty when
         ' either marker is missing.
-        Dim STXPosition As Integer = strPacket.IndexOf(Chr(2))
+        Dim STXPosition As Integer = strPacket.IndexOf(Chr(intSCANVAEGT_STX))
         If STXPosition >= 0 Then
             ' STX found, search for ETX from STX position onwards
-            Dim ETXPosition As Integer = strPacket.IndexOf(Chr(3), STXPosition + 1)
+            Dim ETXPosition As Integer = strPacket.IndexOf(Chr(intSCANVAEGT_ETX), STXPosition + 1)
             If ETXPosition >= 0 Then
                 ' ETX found after STX, extract the packet
                 Return strPacket.Substring(STXPosition, ETXPosition - STXPosition + 1)
