@@ -33,7 +33,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 						' stores NULL in the column.
 						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 					Else
-						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 					End If
 					' A Boolean? with no value is stored as NULL. With a value, the boxed Boolean
 					' is sent as bit 0 or 1.
@@ -108,7 +108,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 					If strDestinationName Is Nothing Then
 						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 					Else
-						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 					End If
 					If Not (blnDestinationLocal.HasValue) Then
 						cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -260,7 +260,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 				If strDestinationName Is Nothing Then
 					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 				Else
-					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 				End If
 				If Not (blnDestinationLocal.HasValue) Then
 					cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -315,7 +315,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 				If strDestinationName Is Nothing Then
 					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 				Else
-					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 				End If
 				If Not (blnDestinationLocal.HasValue) Then
 					cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -443,7 +443,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 				If strDestinationName Is Nothing Then
 					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 				Else
-					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 				End If
 				If Not (blnDestinationLocal.HasValue) Then
 					cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -498,7 +498,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 				If strDestinationName Is Nothing Then
 					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 				Else
-					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+					cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 				End If
 				If Not (blnDestinationLocal.HasValue) Then
 					cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -630,11 +630,11 @@ Partial Friend NotInheritable Class clsDbtblDestination
 				' Update selected record in table "tblDestination" 
 				Using cmdToExecute As SqlCommand = New SqlCommand(strUpdate, scConnection)
 					' Fill command parameters by value 
-					cmdToExecute.Parameters.Add("@DestinationID", SqlDbType.Int).Value = CType(intDestinationID, Integer)
+					cmdToExecute.Parameters.Add("@DestinationID", SqlDbType.Int).Value = intDestinationID
 					If strDestinationName Is Nothing Then
 						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = DBNull.Value
 					Else
-						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = CType(strDestinationName, String)
+						cmdToExecute.Parameters.Add("@DestinationName", SqlDbType.NVarChar).Value = strDestinationName
 					End If
 					If Not (blnDestinationLocal.HasValue) Then
 						cmdToExecute.Parameters.Add("@DestinationLocal", SqlDbType.Bit).Value = DBNull.Value
@@ -646,7 +646,7 @@ Partial Friend NotInheritable Class clsDbtblDestination
 					Else
 						cmdToExecute.Parameters.Add("@DestinationStock", SqlDbType.Bit).Value = blnDestinationStock
 					End If
-					cmdToExecute.Parameters.Add("@DestinationWeightResolution", SqlDbType.Int).Value = CType(intDestinationWeightResolution, Integer)
+					cmdToExecute.Parameters.Add("@DestinationWeightResolution", SqlDbType.Int).Value = intDestinationWeightResolution
 
 					' Execute command 
 					cmdToExecute.ExecuteNonQuery()

@@ -17,7 +17,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 scConnection.Open()
                 Using objCommand As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                     ' Set parameters
-                    objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = CType(intPalletID, System.Int32)
+                    objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = intPalletID
                     ' A parameter whose Value is Nothing is treated by SqlClient as not supplied
                     ' and the command fails, so a missing value must be sent as DBNull.Value to
                     ' store NULL.
@@ -35,7 +35,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     If strPalletFishSpecies Is Nothing Then
                         objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = DBNull.Value
                     Else
-                        objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, System.String)
+                        objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                     End If
                     If intPalletProductID Is Nothing Then
                         objCommand.Parameters.Add("@PalletProductID", SqlDbType.Int).Value = DBNull.Value
@@ -169,7 +169,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 scConnection.Open()
                 Using objCommand As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                     ' Set parameters
-                    objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = CType(intPalletID, System.Int32)
+                    objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = intPalletID
                     ' The caller's SqlParameter objects are added as they are, so their type, size
                     ' and value, including DBNull.Value for null, are the caller's to set. A
                     ' SqlParameter can belong to only one parameter collection, so pass new
@@ -202,7 +202,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
             ' argument is sent as DBNull.Value.
             Using objCommand As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 ' Set parameters
-                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = CType(intPalletID, System.Int32)
+                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = intPalletID
                 If intPalletDestinationID Is Nothing Then
                     objCommand.Parameters.Add("@PalletDestinationID", SqlDbType.Int).Value = DBNull.Value
                 Else
@@ -216,7 +216,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 If strPalletFishSpecies Is Nothing Then
                     objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = DBNull.Value
                 Else
-                    objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, System.String)
+                    objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                 End If
                 If intPalletProductID Is Nothing Then
                     objCommand.Parameters.Add("@PalletProductID", SqlDbType.Int).Value = DBNull.Value
@@ -325,7 +325,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
             strSQL = "UPDATE [tblPallets] SET " & String.Join(", ", astrParams.ToArray()) & " WHERE [PalletID] = @PalletID"
             Using objCommand As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(strSQL, scConnection)
                 ' Set parameters
-                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = CType(intPalletID, System.Int32)
+                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = intPalletID
                 ' Same rules as the overload that opens its own connection: the caller sets each
                 ' parameter's type and value, and new SqlParameter objects are needed for each
                 ' call.
@@ -353,7 +353,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
             ' and must be rolled back by the caller.
             Using objCommand As System.Data.SqlClient.SqlCommand = New System.Data.SqlClient.SqlCommand(strSQL, scConnection, stTransaction)
                 ' Set parameters
-                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = CType(intPalletID, System.Int32)
+                objCommand.Parameters.Add("@PalletID", SqlDbType.Int).Value = intPalletID
                 If intPalletDestinationID Is Nothing Then
                     objCommand.Parameters.Add("@PalletDestinationID", SqlDbType.Int).Value = DBNull.Value
                 Else
@@ -367,7 +367,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                 If strPalletFishSpecies Is Nothing Then
                     objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = DBNull.Value
                 Else
-                    objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, System.String)
+                    objCommand.Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                 End If
                 If intPalletProductID Is Nothing Then
                     objCommand.Parameters.Add("@PalletProductID", SqlDbType.Int).Value = DBNull.Value

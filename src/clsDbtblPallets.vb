@@ -69,7 +69,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                             ' NVarChar is added with no size, so SqlClient takes the size from the
                             ' string's length. The column's own limit is what decides whether a
                             ' long name is accepted.
-                            .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, String)
+                            .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                         End If
                         ' Setting optional parameters
                         ' Parameter: Int
@@ -251,7 +251,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     If strPalletFishSpecies Is Nothing Then
                         .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = DBNull.Value
                     Else
-                        .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, String)
+                        .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                     End If
                     ' Setting optional parameters
                     ' Parameter: Int
@@ -404,7 +404,7 @@ Partial Friend NotInheritable Class clsDbtblPallets
                     If strPalletFishSpecies Is Nothing Then
                         .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = DBNull.Value
                     Else
-                        .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = CType(strPalletFishSpecies, String)
+                        .Parameters.Add("@PalletFishSpecies", SqlDbType.NVarChar).Value = strPalletFishSpecies
                     End If
                     ' Setting optional parameters
                     ' Parameter: Int

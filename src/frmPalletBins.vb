@@ -189,7 +189,7 @@ Public Class frmPalletBins
     Private Sub frmPalletBins_Paint(sender As System.Object, e As System.Windows.Forms.PaintEventArgs) Handles MyBase.Paint
         'This sub routine is used to draw with paint type text
 
-        Using FormGraph As Graphics = pbTitle.CreateGraphics, TitleFont As New Font("Arial", CSng(20), FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
+        Using FormGraph As Graphics = pbTitle.CreateGraphics, TitleFont As New Font("Arial", 20, FontStyle.Bold Or FontStyle.Italic, GraphicsUnit.Point)
 
             'Create a Paint type header on the form
             CreateShadowText(FormGraph, TitleFont, "UnAlocated Bins Form", Brushes.White, pbTitle.Width / 2, 10)

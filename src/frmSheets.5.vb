@@ -200,7 +200,7 @@ Partial Public Class frmSheets
             ' The bin grid passes the detail grid to the arrow key handler. The detail grid passes
             ' Nothing and -1 instead.
             ArrowKeysUltraGridHandle(tugGrid, e, ugSheetBinDetailsSubForm, 19)
-            sender = CType(tugGrid, Object)
+            sender = tugGrid
         Catch ex As Exception
             MsgBox(ex.Message(), MsgBoxStyle.Critical, "Error")
         End Try
@@ -210,7 +210,7 @@ Partial Public Class frmSheets
         Try
             Dim tugGrid As UltraGrid = CType(sender, UltraGrid)
             ArrowKeysUltraGridHandle(tugGrid, e, Nothing, -1)
-            sender = CType(tugGrid, Object)
+            sender = tugGrid
         Catch ex As Exception
             MsgBox(ex.Message(), MsgBoxStyle.Critical, "Error")
         End Try

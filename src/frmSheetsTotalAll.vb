@@ -2,7 +2,7 @@ Public Class frmSheetsTotalAll
     Property DataSource As New DataTable
     Property SheetID As Integer
 
-    Private Property CellColour As Color = Color.FromArgb(CInt(CByte(0)), CInt(CByte(255)), CInt(CByte(255)))
+    Private Property CellColour As Color = Color.FromArgb(0, 255, 255)
 
     ''' <summary>
     ''' SheetID must be set before this is called. The returned table must have SumOfBinTotalWeight

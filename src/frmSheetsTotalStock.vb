@@ -2,7 +2,7 @@ Public Class frmSheetsTotalStock
     Property DataSource As New DataTable
     Property SheetID As Integer
 
-    Private Property CellColour As Color = Color.FromArgb(CInt(CByte(0)), CInt(CByte(255)), CInt(CByte(0)))
+    Private Property CellColour As Color = Color.FromArgb(0, 255, 0)
 
     ''' <summary>
     ''' Set SheetID first. The stock query must return SumOfBinTotalWeight and CountOfBinID, or the
