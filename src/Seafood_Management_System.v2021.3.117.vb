@@ -541,7 +541,7 @@ HandleError:
     ''' <summary>
     ''' Only bays 1 to 8 have a pallet checkbox. Bay 9 and any other value return False.
     ''' </summary>
-    Public Function CheckPallating(intBinGraderBay As Integer) As Boolean
+    Public Function CheckPalletising(intBinGraderBay As Integer) As Boolean
 
         On Error GoTo HandleError
 
@@ -549,39 +549,39 @@ HandleError:
         ' Tests if the selected bay is marked for Pallating
         '
 
-        CheckPallating = False
+        CheckPalletising = False
 
         Select Case intBinGraderBay
             Case Is = 1
                 If chkPalletBay1.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 2
                 If chkPalletBay2.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 3
                 If chkPalletBay3.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 4
                 If chkPalletBay4.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 5
                 If chkPalletBay5.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 6
                 If chkPalletBay6.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 7
                 If chkPalletBay7.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
             Case Is = 8
                 If chkPalletBay8.Checked = False Then Exit Function
-                CheckPallating = True
+                CheckPalletising = True
         End Select
 
         Exit Function
 
 HandleError:
-        MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmGraderInterface.CheckPallating")
+        MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmGraderInterface.CheckPalletising")
 
     End Function
 

@@ -165,11 +165,11 @@ Partial Friend NotInheritable Class clsDbtblPalletReport
 
         Public Property PalletReportID() As System.Guid
             Get
-                Dim xx As Object = Me(m_dttblPalletReport.PalletReportIDColumn)
-                If (xx Is Nothing) Then
+                Dim objValue As Object = Me(m_dttblPalletReport.PalletReportIDColumn)
+                If (objValue Is Nothing) Then
                     Return Nothing
                 Else
-                    Return CType(xx, System.Guid)
+                    Return CType(objValue, System.Guid)
                 End If
             End Get
             Set(ByVal value As System.Guid)

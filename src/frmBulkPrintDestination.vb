@@ -105,7 +105,7 @@ ExitPrint:
 
     End Sub
 
-    Private Function GetSheetDestinationBinCount(ByVal lngSheetID As Long, ByVal intDestintation As Integer) As Integer
+    Private Function GetSheetDestinationBinCount(ByVal lngSheetID As Long, ByVal intDestination As Integer) As Integer
 
         ' Returns 0 when the query yields no row or fails.
         GetSheetDestinationBinCount = 0
@@ -114,7 +114,7 @@ ExitPrint:
 
         Try
 
-            dt = clsDbGeneral.GetDataTable("SELECT Count(tblBin.BinID) AS CountOfBinID FROM tblBin WHERE (((tblBin.BinDestinationID)=" & intDestintation & ") AND ((tblBin.BinSheetID)=" & lngSheetID & "));")
+            dt = clsDbGeneral.GetDataTable("SELECT Count(tblBin.BinID) AS CountOfBinID FROM tblBin WHERE (((tblBin.BinDestinationID)=" & intDestination & ") AND ((tblBin.BinSheetID)=" & lngSheetID & "));")
 
             If dt.Rows.Count > 0 Then
                 GetSheetDestinationBinCount = dt.Rows(0).Item("CountOfBinID")

@@ -33,7 +33,7 @@ Public Class frmDestination
         ugDestinations.PerformAction(UltraGridAction.LastRowInBand, False, False)
     End Sub
 
-    Private Sub ResetFeilds()
+    Private Sub ResetFields()
         ' Bindings are cleared before blanking each control, so the blanks are not written into
         ' the current row. LoadGrid is what binds them again.
         ClearBindings(txtDestinationID)
@@ -98,7 +98,7 @@ Public Class frmDestination
                     MsgBox("Invalid Fields", MsgBoxStyle.Information, "Alert")
                 End If
             Else
-                Me.ResetFeilds()
+                Me.ResetFields()
             End If
         Catch ex As Exception
             MsgBox(ex.Message, MsgBoxStyle.Critical, "Error - btnAddRecord_Click")

@@ -21,7 +21,7 @@ Public Class frmFishSpecie
         BindCheckBox(chkRejects, m_dtFishSpecies, "FishSpeciesReject", False)
 
     End Sub
-    Private Sub ResetFeilds()
+    Private Sub ResetFields()
         ClearBindings(txtFishSpeciesID)
         txtFishSpeciesID.Text = ""
         ClearBindings(txtFishSpeciesCommonName)
@@ -70,7 +70,7 @@ Public Class frmFishSpecie
                                                chkUnitKG.Checked,
                                                If(String.IsNullOrWhiteSpace(txtFemaleMatch.Text), CType(Nothing, Integer?), CInt(txtFemaleMatch.Text)),
                                                chkRejects.Checked)
-                    ' Reloading rebinds the fields that ResetFeilds cleared. SelectLastRow assumes
+                    ' Reloading rebinds the fields that ResetFields cleared. SelectLastRow assumes
                     ' the new record sorts last.
                     LoadGrid()
                     SelectLastRow(ugFishSpecies)
@@ -79,7 +79,7 @@ Public Class frmFishSpecie
                 End If
 
             Else
-                ResetFeilds()
+                ResetFields()
             End If
 
         Catch ex As Exception

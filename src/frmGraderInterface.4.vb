@@ -335,7 +335,7 @@ Partial Public Class frmGraderInterface
             intSpeciesID = cmbSpecies.Value
             intProductID = cmbProduct.Value
             ' Bays not set for palletising skip the pallet search and get pallet 0.
-            If CheckPallating(intSCANVAEGTBay) = True Then
+            If CheckPalletising(intSCANVAEGTBay) = True Then
                 lngPalletID = FindPalletNo(intDestination, intSpeciesID, intProductID, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, blnAddNote)
             Else
                 lngPalletID = 0
@@ -346,16 +346,16 @@ Partial Public Class frmGraderInterface
         Dim strBinNote As String = strLabelNote
 
         ' Process SCANVAEGT Message 
-        Me.BeginInvoke(New _Bin5_BinProcessMessage_Fields(Sub() Bin5_BinProcessMessage(intSCANVAEGTBay, sngSCANVAEGTWeight, intSCANVAEGTCount, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, lngPalletID, strBinNote, strNewWeight)))
+        Me.BeginInvoke(New ProcessBinMessageCallback(Sub() ProcessBinMessage(intSCANVAEGTBay, sngSCANVAEGTWeight, intSCANVAEGTCount, sngSCANVAEGTMinWeight, sngSCANVAEGTMaxWeight, lngPalletID, strBinNote, strNewWeight)))
 
     End Sub
     ''' <summary>
     ''' The UI-thread step queued by Process_SCANVAEGT_RXD_Data: the bin is saved and labelled, then
     ''' the bay's pallet and bin count are shown.
     ''' </summary>
-    Private Delegate Sub _Bin5_BinProcessMessage_Fields()
+    Private Delegate Sub ProcessBinMessageCallback()
 
-    Private Sub Bin5_BinProcessMessage(ByVal intBinGraderBay As Integer, ByVal sngWeight As Single, ByVal intCount As Integer, ByVal sngBinGradeMinWeight As Single, ByVal sngBinGradeMaxWeight As Single, ByVal lngPalletID As Long, ByVal strNote As String, ByVal strNewWeight As String)
+    Private Sub ProcessBinMessage(ByVal intBinGraderBay As Integer, ByVal sngWeight As Single, ByVal intCount As Integer, ByVal sngBinGradeMinWeight As Single, ByVal sngBinGradeMaxWeight As Single, ByVal lngPalletID As Long, ByVal strNote As String, ByVal strNewWeight As String)
         ProcessGraderData(intBinGraderBay, sngWeight, intCount, sngBinGradeMinWeight, sngBinGradeMaxWeight, lngPalletID, strNote, strNewWeight)
         UpdateGraderInterfaceScreen(intBinGraderBay, lngPalletID)
     End Sub

@@ -159,11 +159,11 @@ ERROR_HANDLER:
 
     Private Sub btnBoatSplits_Click(sender As Object, e As EventArgs) Handles btnBoatSplits.Click
 
-        Dim fGradpl As New frmBoatSplits
+        Dim fBoatSplits As New frmBoatSplits
 
         'Opens the form modally.
-        fGradpl.ShowDialog()
-        fGradpl.Dispose()
+        fBoatSplits.ShowDialog()
+        fBoatSplits.Dispose()
     End Sub
 
 

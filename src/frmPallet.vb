@@ -14,7 +14,7 @@ Public Class frmPallet
     Private m_dtProducts As DataTable
     Private m_dtDestinations As DataTable
     Private m_dtPalletStatus As DataTable
-    Private m_dtPalletSatusFilter As DataTable
+    Private m_dtPalletStatusFilter As DataTable
     Private m_dtDestinationsFilter As DataTable
     Private m_dtSpeciesFilter As DataTable
     Private m_strFilter As String = ""
@@ -81,14 +81,14 @@ Public Class frmPallet
         End If
     End Sub
     Private Sub SetFilters()
-        m_dtPalletSatusFilter = clsDbGeneral.GetDataTable(qryPalletStatus)
+        m_dtPalletStatusFilter = clsDbGeneral.GetDataTable(qryPalletStatus)
         m_dtDestinationsFilter = clsDbGeneral.GetDataTable(qryDestinations)
         m_dtSpeciesFilter = clsDbGeneral.GetDataTable(qrySpecies)
-        ucStatus.DataSource = m_dtPalletSatusFilter
+        ucStatus.DataSource = m_dtPalletStatusFilter
         ucStatus.DisplayMember = "PalletStatus"
         ucStatus.ValueMember = "PalletStatus"
         ' The filter and bulk-update combos share one DataTable.
-        ucStatusUpdate.DataSource = m_dtPalletSatusFilter
+        ucStatusUpdate.DataSource = m_dtPalletStatusFilter
         ucStatusUpdate.DisplayMember = "PalletStatus"
         ucStatusUpdate.ValueMember = "PalletStatus"
         ucDestination.DataSource = m_dtDestinationsFilter
@@ -285,7 +285,7 @@ Public Class frmPallet
     Private Function MakeFilterString(ByVal strData As String, ByVal strChar As String) As String
         Dim strPart As String = ""
         Dim StrFilter As String = "[PalletFishSpecies] Like '%,"
-        Dim End1 As String = ":%'"
+        Dim strFilterEnd As String = ":%'"
         Dim strThis As String
         Dim iPointer As Integer
         Dim boolRunOnce As Boolean
@@ -295,7 +295,7 @@ Public Class frmPallet
             iPointer = InStr(1, strData, strChar)
             ' Input with no delimiter skips the loop, so the single value is added here instead.
             If iPointer = 0 And (Not IsNull(txtSpecies.Text) Or txtSpecies.Text = "") Then
-                strPart = strPart & StrFilter & strData & End1
+                strPart = strPart & StrFilter & strData & strFilterEnd
             End If
             ' The loop condition is tested before each new search, so one more pass runs after the
             ' last delimiter and picks up the trailing value.
@@ -308,7 +308,7 @@ Public Class frmPallet
                 End If
                 strData = Mid(strData, iPointer + 1)
                 If boolRunOnce = True Then strPart = strPart & " Or "
-                strPart = strPart & StrFilter & strThis & End1
+                strPart = strPart & StrFilter & strThis & strFilterEnd
                 boolRunOnce = True
             Loop
             MakeFilterString = strPart

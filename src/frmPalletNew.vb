@@ -112,7 +112,7 @@ Public Class frmPalletNew
     End Sub
 
     Private Sub btnAddBins_Click(sender As Object, e As EventArgs) Handles btnAddBins.Click
-        Dim frmPalletBinsInstnace As frmPalletBins
+        Dim frmPalletBinsInstance As frmPalletBins
 
         Try
             'unselect previously selected pallets
@@ -120,11 +120,11 @@ Public Class frmPalletNew
             RefreshPallets()
 
             'create instance of pallet bins form and set the current pallet id
-            frmPalletBinsInstnace = New frmPalletBins(Me)
-            frmPalletBinsInstnace.PalletID = PalletID
+            frmPalletBinsInstance = New frmPalletBins(Me)
+            frmPalletBinsInstance.PalletID = PalletID
 
-            frmPalletBinsInstnace.ShowDialog()
-            frmPalletBinsInstnace.Dispose()
+            frmPalletBinsInstance.ShowDialog()
+            frmPalletBinsInstance.Dispose()
 
         Catch ex As Exception
             MsgBox("Error " & Err.Number & ": " & Err.Description, MsgBoxStyle.Critical, "Form_frmPalletNew.btnAddBins_Click")

@@ -908,7 +908,7 @@ cmdrptBoatCatchAll_Click_Error:
         End If
 
         'if file already exists delete
-        If FileExists2("C:\SMS Map Data\" & varFilename) = True Then
+        If FileExists("C:\SMS Map Data\" & varFilename) = True Then
             Kill("C:\SMS Map Data\" & varFilename)
         End If
 

@@ -125,7 +125,7 @@ Partial Public Class frmSheets
             SetSheetDestTotals()
             SetSheetBoatTotals()
             SetSheetBinSubForm()
-            SetSheetBinDetailSubFrom()
+            SetSheetBinDetailSubForm()
 
             ' Red when the sheet shown has no boat trip information (checked here, where SheetID
             ' is set, for every sheet shown).

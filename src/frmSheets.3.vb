@@ -10,7 +10,7 @@ Partial Public Class frmSheets
 
 #Region " User Defined Functions "
 
-    Private Sub SetSheetBinDetailSubFrom()
+    Private Sub SetSheetBinDetailSubForm()
 
         ' Populate the tblBinDetails 
 
@@ -191,7 +191,7 @@ Partial Public Class frmSheets
         SetSheetDestTotals()
         SetSheetBoatTotals()
         SetSheetBinSubForm()
-        SetSheetBinDetailSubFrom()
+        SetSheetBinDetailSubForm()
 
     End Sub
 
@@ -211,7 +211,7 @@ Partial Public Class frmSheets
         SetSheetTotalAll()
         SetSheetDestTotals()
         SetSheetBoatTotals()
-        SetSheetBinDetailSubFrom()
+        SetSheetBinDetailSubForm()
 
     End Sub
 

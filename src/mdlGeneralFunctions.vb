@@ -30,7 +30,7 @@ Module mdlGeneralFunctions
         System.IO.Directory.CreateDirectory(LocalPath(strFolder))
     End Sub
 
-    Public Function FileExists2(ByVal strFile As String) As Boolean
+    Public Function FileExists(ByVal strFile As String) As Boolean
         Return System.IO.File.Exists(LocalPath(strFile))
     End Function
 
