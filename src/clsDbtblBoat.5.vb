@@ -1047,6 +1047,5 @@ Partial Friend NotInheritable Class clsDbtblBoat
 	End Sub
 
 #End Region
-	' CheckOrderBy is declared once, in clsDbtblBoat.4.vb.
 
 End Class

@@ -16,7 +16,6 @@ Partial Friend NotInheritable Class clsDbtblPalletStatus
     ''' </summary>
     Private Const ORDER_BY_PATTERN As String = "^\s*" & ORDER_BY_ITEM & "(\s*,\s*" & ORDER_BY_ITEM & ")*\s*$"
 
-    ' CheckOrderBy is declared once, in clsDbtblPalletStatus.2.vb.
 
 #Region "SELECT STATEMENTS"
 

@@ -1012,7 +1012,6 @@ Partial Friend NotInheritable Class clsDbtblProduct
 
 #Region " Helper Functions "
 
-    ' ValidateOrderBy is declared once, as a Function, in clsDbtblProduct.2.vb.
 
 #End Region
 
