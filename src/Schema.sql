@@ -7,7 +7,7 @@
 
 CREATE TABLE [tblAbsent] (                       -- clsDbtblAbsent*, tblAbsent.Designer.vb:17-29
     [AbsentID]        int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY after insert w/o key: clsDbtblAbsent.vb:15/51
-    [AbsentDate]      datetime2(0)  NULL,          -- SqlDbType.DateTime2 (clsDbtblAbsent.2.vb:38)
+    [AbsentDate]      datetime2(0)  NULL,          -- SqlDbType.DateTime2 (clsDbtblAbsent.UpdateAndRows.vb:38)
     [AbsentBoatID]    int           NULL,          -- -> tblBoat.BoatID
     [AbsentReasonID]  int           NULL,
     [AbsentNote]      nvarchar(255) NULL,          -- length assumed
