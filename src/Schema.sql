@@ -14,9 +14,9 @@ CREATE TABLE [tblAbsent] (                       -- clsDbtblAbsent*, tblAbsent.D
     CONSTRAINT [PK_tblAbsent] PRIMARY KEY ([AbsentID])
 );  -- no SSMA_TimeStamp column is ever selected for tblAbsent
 
-CREATE TABLE [tblBin] (                          -- clsDbtblBin*, clsDbtblBin.16.vb:100-179, PalletBinTableAdapter
-    [BinID]             int IDENTITY(1,1) NOT NULL, -- @@IDENTITY clsDbtblBin.vb:231; SCOPE_IDENTITY clsDbtblBin.15.vb:14;
-                                                    -- explicit BinID inserts with IDENTITY_INSERT: clsDbtblBin.vb:257, clsDbtblBin.15.vb:87
+CREATE TABLE [tblBin] (                          -- clsDbtblBin*, clsDbtblBin.TypedTableAndRow.vb:100-179, PalletBinTableAdapter
+    [BinID]             int IDENTITY(1,1) NOT NULL, -- @@IDENTITY clsDbtblBin.vb:231; SCOPE_IDENTITY clsDbtblBin.DataRowInsertAndUpdate.vb:14;
+                                                    -- explicit BinID inserts with IDENTITY_INSERT: clsDbtblBin.vb:257, clsDbtblBin.DataRowInsertAndUpdate.vb:87
     [BinSheetID]        int           NULL,        -- -> tblSheets.SheetID
     [BinDate]           datetime2(0)  NULL,
     [BinTime]           datetime2(0)  NULL,        -- full DateTime sent (clsDbtblBin.vb:114)
@@ -39,7 +39,7 @@ CREATE TABLE [tblBin] (                          -- clsDbtblBin*, clsDbtblBin.16
     [BinPalletIDPart]   nvarchar(255) NULL,
     [BinNote]           nvarchar(255) NULL,
     [BinNewWeight]      nvarchar(255) NULL,        -- text, not numeric (clsDbtblBin.vb:218)
-    [SSMA_TimeStamp]    rowversion    NOT NULL,    -- Byte() AllowDBNull=False (clsDbtblBin.16.vb:178); SqlDbType.Timestamp (PalletBinTableAdapter:164)
+    [SSMA_TimeStamp]    rowversion    NOT NULL,    -- Byte() AllowDBNull=False (clsDbtblBin.TypedTableAndRow.vb:178); SqlDbType.Timestamp (PalletBinTableAdapter:164)
     CONSTRAINT [PK_tblBin] PRIMARY KEY ([BinID])
 );
 
