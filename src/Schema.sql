@@ -43,7 +43,7 @@ CREATE TABLE [tblBin] (                          -- clsDbtblBin*, clsDbtblBin.Ty
     CONSTRAINT [PK_tblBin] PRIMARY KEY ([BinID])
 );
 
-CREATE TABLE [tblBinDetails] (                   -- clsDbtblBinDetails*, clsDbtblBinDetails.9.vb:373-391
+CREATE TABLE [tblBinDetails] (                   -- clsDbtblBinDetails*, clsDbtblBinDetails.QueriesAndTypedTable.vb:373-391
     [BinDetailsID]            int NOT NULL,        -- = tblBin.BinID (JOIN tblBin.BinID = tblBinDetails.BinDetailsID); NOT identity
     [BinDetailsBoatID]        int NOT NULL,        -- -> tblBoat
     [BinDetailsFishSpeciesID] int NOT NULL,        -- -> tblFishSpecies
@@ -52,7 +52,7 @@ CREATE TABLE [tblBinDetails] (                   -- clsDbtblBinDetails*, clsDbtb
     [BinDetailsDate]          datetime2(0) NULL,
     [SSMA_TimeStamp]          rowversion   NOT NULL,
     CONSTRAINT [PK_tblBinDetails] PRIMARY KEY ([BinDetailsID],[BinDetailsBoatID],[BinDetailsFishSpeciesID])
-                                                   -- 3-column key in every UPDATE/DELETE WHERE (clsDbtblBinDetails.8.vb:660)
+                                                   -- 3-column key in every UPDATE/DELETE WHERE (clsDbtblBinDetails.TransactionFillAndDelete.vb:660)
 );
 
 CREATE TABLE [tblBinSnapshot] (                  -- only INSERT..SELECT from tblBin: mdlSQLQueries.vb:118
