@@ -96,7 +96,7 @@ CREATE TABLE [tblBoatTrip] (                     -- clsDbtblBoatTrip*, clsDbtblB
     CONSTRAINT [PK_tblBoatTrip] PRIMARY KEY ([fldBoatTripSheetID],[fldBoatTripBoatID])  -- clsDbtblBoatTrip.8.vb:282
 );
 
-CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.8.vb:573, clsDbtblBoat.7.vb:256, clsDbtblSheets.9.vb:10
+CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.8.vb:573, clsDbtblBoat.DeleteAndQueries.vb:256, clsDbtblSheets.9.vb:10
     [fldBoatTripSheetID]    int  NOT NULL,
     [fldBoatTripBoatID]     int  NOT NULL,
     [fldBoatTripLineNo]     int  NOT NULL,         -- type assumed
