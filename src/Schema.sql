@@ -93,10 +93,10 @@ CREATE TABLE [tblBoatTrip] (                     -- clsDbtblBoatTrip*, clsDbtblB
     [fldBoatTripMoonPhase] real NULL,
     [fldBoatTripTemp]      real NULL,
     [SSMA_TimeStamp]       rowversion NOT NULL,
-    CONSTRAINT [PK_tblBoatTrip] PRIMARY KEY ([fldBoatTripSheetID],[fldBoatTripBoatID])  -- clsDbtblBoatTrip.8.vb:282
+    CONSTRAINT [PK_tblBoatTrip] PRIMARY KEY ([fldBoatTripSheetID],[fldBoatTripBoatID])  -- clsDbtblBoatTrip.TransactionFillAndDelete.vb:282
 );
 
-CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.8.vb:573, clsDbtblBoat.DeleteAndQueries.vb:256, clsDbtblSheets.9.vb:10
+CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.TransactionFillAndDelete.vb:573, clsDbtblBoat.DeleteAndQueries.vb:256, clsDbtblSheets.9.vb:10
     [fldBoatTripSheetID]    int  NOT NULL,
     [fldBoatTripBoatID]     int  NOT NULL,
     [fldBoatTripLineNo]     int  NOT NULL,         -- type assumed
