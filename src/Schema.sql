@@ -118,8 +118,8 @@ CREATE TABLE [tblDestination] (                  -- clsDbtblDestination*, clsDtt
     CONSTRAINT [PK_tblDestination] PRIMARY KEY ([DestinationID])
 );  -- DestinationID=1 sentinel excluded in combos (mdlSQLQueries.vb:156)
 
-CREATE TABLE [tblEmployees] (                    -- clsDbtblEmployees*, clsDbtblEmployees.12.vb:41-100
-    [EmployeeID]   int IDENTITY(1,1) NOT NULL,     -- @@IDENTITY (clsDbtblEmployees.2.vb:236 insert w/o key)
+CREATE TABLE [tblEmployees] (                    -- clsDbtblEmployees*, clsDbtblEmployees.TypedTableAndRow.vb:41-100
+    [EmployeeID]   int IDENTITY(1,1) NOT NULL,     -- @@IDENTITY (clsDbtblEmployees.ConnectionAndTransactionInsert.vb:236 insert w/o key)
     [FirstName]    nvarchar(255) NULL,
     [LastName]     nvarchar(255) NULL,
     [Address]      nvarchar(255) NULL,
