@@ -141,7 +141,7 @@ CREATE TABLE [tblEmployees] (                    -- clsDbtblEmployees*, clsDbtbl
 );
 
 CREATE TABLE [tblFishSpecies] (                  -- clsDbtblFishSpecies*, DsTables.Designer.vb:32-50
-    [FishSpeciesID]         int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblFishSpecies.2.vb:26)
+    [FishSpeciesID]         int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblFishSpecies.Update.vb:26)
     [FishSpeciesCommonName] nvarchar(255) NULL,
     [FishSpeciesName]       nvarchar(255) NULL,
     [FishSpeciesKg]         bit NULL,
