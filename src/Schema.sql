@@ -159,7 +159,7 @@ CREATE TABLE [tblLocalConfig] (                  -- clsDbtblLocalConfig*, clsDbt
     CONSTRAINT [PK_tblLocalConfig] PRIMARY KEY ([LocalConfigID])   -- assumed; Update() matches it (clsDbtblLocalConfig.vb:235)
 );
 
-CREATE TABLE [tblPalletAuto] (                   -- clsDbtblPalletAuto*, clsDbtblPalletAuto.7.vb:478-494; no key column at all
+CREATE TABLE [tblPalletAuto] (                   -- clsDbtblPalletAuto*, clsDbtblPalletAuto.DeleteAndTypedTable.vb:478-494; no key column at all
     [fldPalletAutoQTY]       bigint NOT NULL,
     [fldPalletAutoMinSize]   bigint NOT NULL,
     [fldPalletAutoMaxSize]   bigint NOT NULL,
