@@ -169,7 +169,7 @@ CREATE TABLE [tblPalletAuto] (                   -- clsDbtblPalletAuto*, clsDbtb
 
 CREATE TABLE [tblPalletReport] (                 -- clsDbtblPalletReport*, clsDstblPalletReport.vb:57-84
     [PalletReportID]               uniqueidentifier NOT NULL CONSTRAINT [DF_tblPalletReport_ID] DEFAULT (newid()),
-                                                   -- omitted from INSERT at clsDbtblPalletReport.8.vb:241 -> needs a default
+                                                   -- omitted from INSERT at clsDbtblPalletReport.QueriesAndTypedTable.vb:241 -> needs a default
     [fldPalletReportDestinationID] bigint NOT NULL,
     [fldPalletReportSpeciesID]     bigint NOT NULL,
     [fldPalletReportProductID]     bigint NOT NULL,
