@@ -200,8 +200,8 @@ CREATE TABLE [tblPallets] (                      -- clsDbtblPallets*, clsDbtblPa
     CONSTRAINT [PK_tblPallets] PRIMARY KEY ([PalletID])
 );  -- PalletID=0 sentinel row excluded everywhere ("PalletID <> 0")
 
-CREATE TABLE [tblPalletSetup] (                  -- clsDbtblPalletSetup*, clsDbtblPalletSetup.8.vb:288-297
-    [PalletSetupID]          int IDENTITY(1,1) NOT NULL,  -- omitted from INSERT at clsDbtblPalletSetup.8.vb:125, mdlSQLQueries.vb:149;
+CREATE TABLE [tblPalletSetup] (                  -- clsDbtblPalletSetup*, clsDbtblPalletSetup.TypedTableAndRow.vb:288-297
+    [PalletSetupID]          int IDENTITY(1,1) NOT NULL,  -- omitted from INSERT at clsDbtblPalletSetup.TypedTableAndRow.vb:125, mdlSQLQueries.vb:149;
                                                           -- explicit-key INSERT with IDENTITY_INSERT at clsDbtblPalletSetup.vb:14
     [PalletSetupSpecies]     int NOT NULL,
     [PalletSetupDestination] int NOT NULL,
