@@ -209,7 +209,7 @@ CREATE TABLE [tblPalletSetup] (                  -- clsDbtblPalletSetup*, clsDbt
     CONSTRAINT [PK_tblPalletSetup] PRIMARY KEY ([PalletSetupID])
 );  -- UPDATE/DELETE key on (Species, Destination): clsDbtblPalletSetup.vb:282 -> effectively unique
 
-CREATE TABLE [tblPalletStatus] (                 -- clsDbtblPalletStatus*, clsDbtblPalletStatus.8.vb:107-110
+CREATE TABLE [tblPalletStatus] (                 -- clsDbtblPalletStatus*, clsDbtblPalletStatus.TypedTableAndRow.vb:107-110
     [PalletStatus]            int IDENTITY(1,1) NOT NULL,   -- @@IDENTITY after insert w/o key (clsDbtblPalletStatus.vb:19)
     [PalletstatusDescription] nvarchar(255) NULL,
     CONSTRAINT [PK_tblPalletStatus] PRIMARY KEY ([PalletStatus])
