@@ -215,7 +215,7 @@ CREATE TABLE [tblPalletStatus] (                 -- clsDbtblPalletStatus*, clsDb
     CONSTRAINT [PK_tblPalletStatus] PRIMARY KEY ([PalletStatus])
 );  -- no SSMA_TimeStamp selected
 
-CREATE TABLE [tblProduct] (                      -- clsDbtblProduct*, clsDbtblProduct.8.vb:225-234
+CREATE TABLE [tblProduct] (                      -- clsDbtblProduct*, clsDbtblProduct.TypedTableAndRow.vb:225-234
     [ProductID]          int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblProduct.vb:10)
     [ProductDescription] nvarchar(255) NULL,
     [ProductFrozen]      bit NULL,
