@@ -96,7 +96,7 @@ CREATE TABLE [tblBoatTrip] (                     -- clsDbtblBoatTrip*, clsDbtblB
     CONSTRAINT [PK_tblBoatTrip] PRIMARY KEY ([fldBoatTripSheetID],[fldBoatTripBoatID])  -- clsDbtblBoatTrip.TransactionFillAndDelete.vb:282
 );
 
-CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.TransactionFillAndDelete.vb:573, clsDbtblBoat.DeleteAndQueries.vb:256, clsDbtblSheets.9.vb:10
+CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.TransactionFillAndDelete.vb:573, clsDbtblBoat.DeleteAndQueries.vb:256, clsDbtblSheets.QueriesAndTypedTable.vb:10
     [fldBoatTripSheetID]    int  NOT NULL,
     [fldBoatTripBoatID]     int  NOT NULL,
     [fldBoatTripLineNo]     int  NOT NULL,         -- type assumed
@@ -244,12 +244,12 @@ CREATE TABLE [tblRegistration] (                 -- clsDbtblRegistration*, clsDb
     [SSMA_TimeStamp]   rowversion NOT NULL
 );  -- Update() has no WHERE (clsDbtblRegistration.2.vb:77) -> whole table = 1 row
 
-CREATE TABLE [tblSheets] (                       -- clsDbtblSheets*, clsDbtblSheets.9.vb:297-312
-    [SheetID]         int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblSheets.vb:21,84); "[Primary/Auto]" clsDbtblSheets.4.vb doc
-    [SheetDate]       datetime2(0) NULL,           -- docs disagree: datetime2(0) (clsDbtblSheets.8.vb:31) vs DateTime default getdate() (clsDbtblSheets.4.vb:27)
+CREATE TABLE [tblSheets] (                       -- clsDbtblSheets*, clsDbtblSheets.QueriesAndTypedTable.vb:297-312
+    [SheetID]         int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblSheets.vb:21,84); "[Primary/Auto]" clsDbtblSheets.ConnectionRowsAndTables.vb doc
+    [SheetDate]       datetime2(0) NULL,           -- docs disagree: datetime2(0) (clsDbtblSheets.TransactionFillAndDelete.vb:31) vs DateTime default getdate() (clsDbtblSheets.ConnectionRowsAndTables.vb:27)
     [SheetEmployeeID] int NULL,                    -- -> tblEmployees
-    [SheetSnapshot]   bit NULL,                    -- code: SqlDbType.Bit; clsDbtblSheets.4.vb doc says Text (wrong)
-    [SheetDailyStaff] int NULL,                    -- code: SqlDbType.Int; clsDbtblSheets.4.vb doc says NVarChar(400) (wrong)
+    [SheetSnapshot]   bit NULL,                    -- code: SqlDbType.Bit; clsDbtblSheets.ConnectionRowsAndTables.vb doc says Text (wrong)
+    [SheetDailyStaff] int NULL,                    -- code: SqlDbType.Int; clsDbtblSheets.ConnectionRowsAndTables.vb doc says NVarChar(400) (wrong)
     [SSMA_TimeStamp]  rowversion NOT NULL,
     CONSTRAINT [PK_tblSheets] PRIMARY KEY ([SheetID])
 );
