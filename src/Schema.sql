@@ -5,7 +5,7 @@
 -- decimal(18,2). The stand-in stubs/SqlServer runs this script on a fresh database.
 -- References are file:line in src/.
 
-CREATE TABLE [tblAbsent] (                       -- clsDbtblAbsent*, tblAbsent.Designer.vb:17-29
+CREATE TABLE [tblAbsent] (                       -- clsDbtblAbsent*, clsDstblAbsent.vb:17-29
     [AbsentID]        int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY after insert w/o key: clsDbtblAbsent.vb:15/51
     [AbsentDate]      datetime2(0)  NULL,          -- SqlDbType.DateTime2 (clsDbtblAbsent.UpdateAndRows.vb:38)
     [AbsentBoatID]    int           NULL,          -- -> tblBoat.BoatID
@@ -108,7 +108,7 @@ CREATE TABLE [tblBoatTripLine] (                 -- read only: clsDbtblBoatTrip.
     CONSTRAINT [PK_tblBoatTripLine] PRIMARY KEY ([fldBoatTripSheetID],[fldBoatTripBoatID],[fldBoatTripLineNo])  -- assumed
 );
 
-CREATE TABLE [tblDestination] (                  -- clsDbtblDestination*, clsDttblDestination.vb:126-142, tblDestination.Designer.vb
+CREATE TABLE [tblDestination] (                  -- clsDbtblDestination*, clsDttblDestination.vb:126-142, clsDstblDestination.vb
     [DestinationID]               int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblDestination.vb:20)
     [DestinationName]             nvarchar(255) NULL,
     [DestinationLocal]            bit NULL,          -- 'L' vs 'E' serial prefix
@@ -140,7 +140,7 @@ CREATE TABLE [tblEmployees] (                    -- clsDbtblEmployees*, clsDbtbl
     CONSTRAINT [PK_tblEmployees] PRIMARY KEY ([EmployeeID])
 );
 
-CREATE TABLE [tblFishSpecies] (                  -- clsDbtblFishSpecies*, DsTables.Designer.vb:32-50
+CREATE TABLE [tblFishSpecies] (                  -- clsDbtblFishSpecies*, clsDstblFishSpecies.vb:32-50
     [FishSpeciesID]         int IDENTITY(1,1) NOT NULL,  -- @@IDENTITY (clsDbtblFishSpecies.Update.vb:26)
     [FishSpeciesCommonName] nvarchar(255) NULL,
     [FishSpeciesName]       nvarchar(255) NULL,
