@@ -1,4 +1,3 @@
-Imports System.Collections.Generic
 Imports Infragistics.Win
 ''' <summary>
 ''' Grid panel listing the bins of one sheet. Set SheetID, then call SetUltraGrid; BinNo then holds
