@@ -107,7 +107,7 @@ Partial Public Class frmSheets
             ' The invariant culture keeps "/" as the separator even where the regional date
             ' separator is different.
             txtSheetDate.Text = SheetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
-            txtDailyStaff.Text = SheetDate.ToString("dd/MM/yyyy", System.Globalization.CultureInfo.InvariantCulture)
+            txtDailyStaff.Text = m_dtSheet.Rows(0).Item("SheetDailyStaff").ToString
             ' A sheet's snapshot is taken only once: the stored flag ticks the box and locks the button.
             chkSnapshot.Checked = Not IsDBNull(m_dtSheet.Rows(0).Item("SheetSnapshot")) AndAlso CBool(m_dtSheet.Rows(0).Item("SheetSnapshot"))
             btnSnapshot.Enabled = Not chkSnapshot.Checked

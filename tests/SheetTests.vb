@@ -313,13 +313,17 @@ Public Class SheetTests
         Dim intBin2 As Integer = AddBin(intSheet2, 20.0F, 8)
         ' Sheets that other tests stored without an employee get one (the program always gives one).
         m_fixture.Execute("UPDATE tblSheets SET SheetEmployeeID = @e WHERE SheetEmployeeID IS NULL", New SqlParameter("@e", m_intEmployeeID))
+        m_fixture.Execute("UPDATE tblSheets SET SheetDailyStaff = 7 WHERE SheetID = @s", New SqlParameter("@s", intSheet1))
         Using answers As New DialogAnswerer(DialogResult.OK)
             OpenSheets()
             Assert.Equal(CStr(intSheet2), m_frmSheets.txtSheetNo.Text)
+            Assert.Equal("0", m_frmSheets.txtDailyStaff.Text)
             Assert.Equal(intBin2, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
 
             m_frmSheets.btnPrevious.PerformClick()
             Assert.Equal(CStr(intSheet1), m_frmSheets.txtSheetNo.Text)
+            ' Each sheet shows its own daily staff, not its date
+            Assert.Equal("7", m_frmSheets.txtDailyStaff.Text)
             Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinID").Value))
             ' The first bin is selected, with its detail lines and totals
             Assert.Equal(intBin1, CInt(Assert.Single(m_frmSheets.ugSheetBinDetailsSubForm.Rows.Cast(Of UltraGridRow)()).Cells("BinDetailsID").Value))
