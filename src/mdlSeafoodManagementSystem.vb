@@ -745,13 +745,12 @@ L0:     ' An error has occured.
             If dtTempTable.Rows.Count > 0 Then
                 For Each drRow As DataRow In dtTempTable.Rows
                     If myDictionary.ContainsKey(drRow("PalletID")) Then
-                        ' Finished pallets add only the species ID, while open pallets add
-                        ' "ID:count".
+                        ' Finished pallets add "/ID", while open pallets add "/ID:count".
                         If drRow("PalletFinished") = True Then
                             ' pallet is finished so the BinFishSpeciesID is the total bin count for this pallet
-                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & drRow("BinFishSpeciesID")
+                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & "/" & drRow("BinFishSpeciesID")
                         Else
-                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & drRow("BinFishSpeciesID") & ":" & drRow("CountOfBinFishSpeciesID")
+                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & "/" & drRow("BinFishSpeciesID") & ":" & drRow("CountOfBinFishSpeciesID")
                         End If
 
                     Else
@@ -770,14 +769,14 @@ L0:     ' An error has occured.
                     strPallets = strPallets & ", " & kvp.Key & "-" & kvp.Value
                 Next
 
-                ' Strip off the final character
-                strPallets = Mid(strPallets, 1, Len(strPallets) - 1)
+                ' Strip off initial ","
+                strPallets = Mid(strPallets, 2)
 
             Else
                 strPallets = ""
             End If
 
-            ' Strip off initial ","
+            ' Strip off the space that followed it
             strPallets = Mid(strPallets, 2)
 
         Catch ex As Exception
@@ -834,9 +833,9 @@ L0:     ' An error has occured.
                     If myDictionary.ContainsKey(drRow("PalletID")) Then
                         If drRow("PalletFinished") = True Then
                             ' pallet is finished so the BinFishSpeciesID is the total bin count for this pallet
-                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & drRow("BinFishSpeciesID")
+                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & "/" & drRow("BinFishSpeciesID")
                         Else
-                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & drRow("BinFishSpeciesID") & ":" & drRow("CountOfBinFishSpeciesID")
+                            myDictionary(drRow("PalletID")) = myDictionary(drRow("PalletID")) & "/" & drRow("BinFishSpeciesID") & ":" & drRow("CountOfBinFishSpeciesID")
                         End If
 
                     Else
@@ -855,14 +854,14 @@ L0:     ' An error has occured.
                     strPallets = strPallets & ", " & kvp.Key & "-" & kvp.Value
                 Next
 
-                ' Strip off the final character
-                strPallets = Mid(strPallets, 1, Len(strPallets) - 1)
+                ' Strip off initial ","
+                strPallets = Mid(strPallets, 2)
 
             Else
                 strPallets = ""
             End If
 
-            ' Strip off initial ","
+            ' Strip off the space that followed it
             strPallets = Mid(strPallets, 2)
 
         Catch ex As Exception

@@ -665,4 +665,39 @@ Public Class PalletTests
         Assert.Equal("PalletID=" & intPallet, rdShown.ParameterFields.Cast(Of CrystalDecisions.Shared.ParameterField)().Select(Function(p) p.Name & "=" & CStr(p.CurrentValue)).Single())
     End Sub
 
+    <Fact>
+    Public Sub SummarisedReportsListThePalletsOfTheSameKindWithEachOnesSpecies()
+        Dim intDest As Integer = AddDestination("Summary Dest", False)
+        Dim intHoki As Integer = AddSpecies("Summary Hoki")
+        Dim intLing As Integer = AddSpecies("Summary Ling")
+        Dim intProduct As Integer = AddProduct("Summary Whole")
+        Dim intBoat As Integer = AddBoat("Summary Boat")
+        ' Status 1 itself (a status of 4 would stand for 1 or 2); both pallets open
+        Dim intMixed As Integer = AddPallet(intDest, intHoki, intProduct, 1, 2, 1)
+        Dim intPlain As Integer = AddPallet(intDest, intLing, intProduct, 1, 2, 1)
+        AddBin(intMixed, intDest, intHoki, intProduct, intBoat, 1, 2)
+        AddBin(intMixed, intDest, intHoki, intProduct, intBoat, 1, 2)
+        AddBin(intMixed, intDest, intLing, intProduct, intBoat, 1, 2)
+        AddBin(intPlain, intDest, intLing, intProduct, intBoat, 1, 2)
+
+        Using frm As New frmPallet, answers As New DialogAnswerer(DialogResult.OK)
+            frm.Show()
+            Application.DoEvents()
+            For Each tplReport As Tuple(Of Control, String) In {Tuple.Create(Of Control, String)(frm.btnPrintPalletSummerised, "PalletsReport"), Tuple.Create(Of Control, String)(frm.btnPrintPalletSummerised2, "PalletsReport2")}
+                Dim rdShown As CrystalDecisions.CrystalReports.Engine.ReportDocument = Nothing
+                Using tmrViewer As Timer = OnDialog("frmReportViewer",
+                    Sub(f)
+                        rdShown = DirectCast(CType(f, frmReportViewer).crvReport.ReportSource, CrystalDecisions.CrystalReports.Engine.ReportDocument)
+                        f.Close()
+                    End Sub)
+                    DirectCast(tplReport.Item1, IButtonControl).PerformClick()
+                End Using
+                ' The species of a pallet are parted by "/", the pallets by ", "
+                Dim drvMixed As DataRowView = DirectCast(rdShown.DataSource, DataView).Cast(Of DataRowView)().Single(Function(r) CInt(r("PalletID")) = intMixed)
+                Assert.Equal(intMixed & "-" & intHoki & ":2/" & intLing & ":1, " & intPlain & "-" & intLing & ":1", CStr(drvMixed(tplReport.Item2)))
+            Next
+            Assert.Empty(answers.Texts)
+        End Using
+    End Sub
+
 End Class
